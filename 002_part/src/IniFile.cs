@@ -1,0 +1,82 @@
+using System;
+using System.Runtime.InteropServices;
+
+
+public sealed class IniFile
+{
+	[DllImport("kernel32", EntryPoint = "GetPrivateProfileStringW", ExactSpelling = true, CharSet = CharSet.Unicode, SetLastError = true)]
+	private static extern int GetPrivateProfileString([MarshalAs(UnmanagedType.VBByRefStr)] ref string p0, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p1, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p2, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p3, int p4, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p5);
+
+	[DllImport("kernel32", EntryPoint = "WritePrivateProfileStringW", ExactSpelling = true, CharSet = CharSet.Unicode, SetLastError = true)]
+	private static extern int WritePrivateProfileString([MarshalAs(UnmanagedType.VBByRefStr)] ref string p0, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p1, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p2, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p3);
+
+
+    /// <summary>
+    /// Passing a null key and null value to WritePrivateProfileString removes the whole section.
+    /// </summary>
+    public static void WriteIniValue(string uFILE, string uSec)
+    {
+        string simpleNull = null;
+        string tmpNull = null;
+        int uResult = WritePrivateProfileString(ref uSec, ref simpleNull, ref tmpNull, ref uFILE);
+        return;
+    }
+
+    /// <summary>
+    /// A null value removes just this key from the section.
+    /// </summary>
+    public static void WriteIniValue(string uFILE, string uSec, string uKey)
+    {
+        string tmpNull = null;
+        int uResult = WritePrivateProfileString(ref uSec, ref uKey, ref tmpNull, ref uFILE);
+        return;
+    }
+
+    /// <summary>
+    /// With a null section the API fills the buffer with all section names, each ending in a null
+    /// character.
+    /// </summary>
+    public static string ReadIniValue(string uFILE)
+    {
+        var returnValue = ReadIniValue(uFILE, null, null, string.Empty);
+
+        return returnValue;    
+    }
+
+    /// <summary>
+    /// A null key returns every key name in the section, null-separated.
+    /// </summary>
+    public static string ReadIniEntry(string uFILE, string uSec)
+    {
+        var returnValue = ReadIniValue(uFILE, uSec, null, string.Empty);
+
+        return returnValue;    
+    }
+
+    public static string ReadIniEntryFromSection(string uFILE, string uSec, string uKey)
+    {
+        var returnValue = ReadIniValue(uFILE, uSec, uKey, string.Empty);
+
+        return returnValue;    
+    }
+
+    /// <summary>
+    /// The buffer holds 2048 characters; longer values are cut short. charRead excludes the final
+    /// terminator, so Substring trims the unused padding. A zero count, an empty value and a
+    /// missing key all come back as an empty string.
+    /// </summary>
+    public static string ReadIniValue(string uFILE, string uSec, string uKey, string uDefault)
+    {
+        var value = new String(' ', 2048);
+        int charRead = GetPrivateProfileString(ref uSec, ref uKey, ref uDefault, ref value, value.Length, ref uFILE);
+
+        if (charRead > 0) return value.Substring(0, charRead);
+        return string.Empty;
+    }
+
+    public static void WriteIniEntry(string uFILE, string uSec, string uKey, string uVal)
+    {
+        int uResult = WritePrivateProfileString(ref uSec, ref uKey, ref uVal, ref uFILE);
+        return;
+    }
+}

@@ -1,0 +1,430 @@
+Imports Microsoft.Win32
+
+Module ShellIntegration
+
+    Private Sub AddExtensionsInDB(ByVal ext As String, ByVal ls As ListView, ByVal il As ImageList)
+        Try
+            Dim lvi As ListViewItem
+            Dim icn As Icon
+            Dim arline(1) As String
+            arline(0) = OpenCommand(ext)
+            arline(1) = ext
+            lvi = New ListViewItem(arline)
+            lvi.Checked = False
+            icn = GetIcon(ext)
+            If Not icn Is Nothing Then
+                il.Images.Add(icn)
+                ' The image index is the position just appended, so images and items stay paired
+                ' only while each image is added right before its item.
+                lvi.ImageIndex = il.Images.Count - 1
+            End If
+            ls.Items.Add(lvi)
+        Catch ex As Exception
+        End Try
+    End Sub
+    Private Function GetIcon(ByVal Extension As String) As Icon
+        Dim ExtKey As RegistryKey
+        Dim Icon As Icon
+        Try
+            ExtKey = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(450603870) + Extension + ResourceStrings.GetString(450603945))
+            Dim ff As New IconExtractor
+            ' A missing extension key leaves ExtKey as Nothing; the call here then throws and is
+            ' caught below.
+            Dim DefaultIcon As String = System.Environment.ExpandEnvironmentVariables(CType(ExtKey.GetValue("", ""), String))
+            Dim str() As String = DefaultIcon.Split(","c)
+            Dim file As String = str(0)
+            ' Any failure to read, expand or convert the icon path or index lands in the Catch, so
+            ' an extension without a usable DefaultIcon entry gets Nothing and no image.
+            Icon = IconExtractor.GetIcon(file, CInt(CallByName(ExtKey.GetValue("", ""), ResourceStrings.GetString(450603966), CallType.Get, ResourceStrings.GetString(450603914))(1)))
+        Catch
+            Return Nothing
+        End Try
+        Return Icon
+    End Function
+    Private Function OpenCommand(ByVal Extension As String) As String
+        Dim ProgID As String
+        Try
+            Dim ExtKey As RegistryKey
+            ExtKey = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(450603870) + Extension)
+            ProgID = CType(ExtKey.GetValue("", ""), String)
+            ' An empty default value falls back to the built-in table, which returns an empty
+            ' string for unlisted extensions.
+            If (ProgID = String.Empty) Then
+                ProgID = OpenCommanduFormProgId(Extension)
+            End If
+        Catch ex As Exception
+            Return String.Empty
+        End Try
+        Return ProgID
+    End Function
+
+    Private Function OpenCommanduFormProgId(ByVal extension As String) As String
+        Select Case extension
+            Case ResourceStrings.GetString(450607616)
+                Return ResourceStrings.GetString(450607676)
+            Case ResourceStrings.GetString(450603906)
+                Return ResourceStrings.GetString(450602011)
+            Case ResourceStrings.GetString(450604029)
+                Return ResourceStrings.GetString(450602004)
+            Case ResourceStrings.GetString(450609013)
+                Return ResourceStrings.GetString(450608999)
+            Case ResourceStrings.GetString(450609045)
+                Return ResourceStrings.GetString(450602108)
+            Case ResourceStrings.GetString(450608023)
+                Return ResourceStrings.GetString(450602061)
+            Case ResourceStrings.GetString(450602024)
+                Return ResourceStrings.GetString(450607149)
+            Case ResourceStrings.GetString(450606115)
+                Return ResourceStrings.GetString(450608089)
+            Case ResourceStrings.GetString(450607602)
+                Return ResourceStrings.GetString(450607597)
+        End Select
+        Return String.Empty
+    End Function
+
+
+    Public Sub PopulateFileTypeList(ByVal list As ListView, ByVal ilist As ImageList)
+        Dim lvi As ListViewItem
+        Dim icn As Icon
+        Dim dic As New ArrayList
+        Dim arline(1) As String
+        Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602078))
+        Try
+            ' If the per-user key does not exist, rk is Nothing and the outer Try ends the loop;
+            ' the entries added below still appear.
+            For Each item As String In rk.GetValueNames()
+                Try
+                    arline(0) = OpenCommand(item)
+                    arline(1) = item
+                    dic.Add(item)
+                    lvi = New ListViewItem(arline)
+                    ' A value of 0, or a missing value, means checked; SaveFileTypeChecks writes 0
+                    ' for checked and 1 for unchecked, so the state survives a save and reload.
+                    If rk.GetValue(item, 0) = 0 Then
+                        lvi.Checked = True
+                    End If
+                    icn = GetIcon(item)
+                    If Not icn Is Nothing Then
+                        ilist.Images.Add(icn)
+                        lvi.ImageIndex = ilist.Images.Count - 1
+                    End If
+                    list.Items.Add(lvi)
+                Catch
+                End Try
+            Next
+        Catch
+        End Try
+        ' These extensions are always listed, unchecked, even when the per-user key has no value
+        ' for them; dic holds the names already read.
+        If Not dic.Contains(ResourceStrings.GetString(450609013)) Then
+            AddExtensionsInDB(ResourceStrings.GetString(450609013), list, ilist)
+        End If
+        If Not dic.Contains(ResourceStrings.GetString(450604029)) Then
+            AddExtensionsInDB(ResourceStrings.GetString(450604029), list, ilist)
+        End If
+        If Not dic.Contains(ResourceStrings.GetString(450607155)) Then
+            AddExtensionsInDB(ResourceStrings.GetString(450607155), list, ilist)
+        End If
+    End Sub
+    Public Sub SaveFileTypeChecks(ByVal lis As ListView)
+        Try
+            Dim lvi As ListViewItem
+            Dim currentext As RegistryKey
+            currentext = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602078))
+            For Each lvi In lis.Items
+                Try
+                    ' This one entry is stored as a value under a separate per-user key rather
+                    ' than in the list key.
+                    If lvi.SubItems(1).Text <> ResourceStrings.GetString(450607155) Then
+                        If lvi.Checked = True Then
+                            currentext.SetValue(lvi.SubItems(1).Text, 0)
+                        Else
+                            currentext.SetValue(lvi.SubItems(1).Text, 1)
+                        End If
+                    Else
+                        Dim reskey As RegistryKey
+                        reskey = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602214))
+                        If lvi.Checked = True Then
+                            reskey.SetValue(ResourceStrings.GetString(450607155), 0)
+                        Else
+                            reskey.SetValue(ResourceStrings.GetString(450607155), 1)
+                        End If
+                    End If
+                Catch
+                End Try
+            Next
+        Catch
+        End Try
+    End Sub
+
+
+    Public Function GetShellToggleState() As String
+        Try
+            Dim test As Byte
+            ' The value is converted to Byte, so a missing key or a value above 255 throws and
+            ' falls into the default state.
+            test = CType(Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(450602277)).GetValue(ResourceStrings.GetString(450602346), 0), Byte)
+            ' Set writes 84 for the first state string and 72 for any other; here 72 maps back to
+            ' the other string, and every other value maps to the first.
+            Select Case test
+                Case 72
+                    Return ResourceStrings.GetString(450607597)
+                Case 84
+                    Return ResourceStrings.GetString(450608999)
+                Case Else
+                    Return ResourceStrings.GetString(450608999)
+            End Select
+        Catch ex As Exception
+            Return ResourceStrings.GetString(450608999)
+        End Try
+    End Function
+
+    Public Sub SetShellToggleState(ByVal desitype As String)
+        Try
+            If desitype = ResourceStrings.GetString(450608999) Then
+                ' An Integer argument is stored as a DWORD.
+                Registry.ClassesRoot.CreateSubKey(ResourceStrings.GetString(450602277)).SetValue(ResourceStrings.GetString(450602346), 84)
+            Else
+                Registry.ClassesRoot.CreateSubKey(ResourceStrings.GetString(450602277)).SetValue(ResourceStrings.GetString(450602346), 72)
+            End If
+        Catch ex As Exception
+        End Try
+
+    End Sub
+End Module
+
+Module RegistrySettings
+    Dim DefaultIcon As String
+    Dim openIras As RegistryKey
+    Public Sub RemoveMachineKeyTree()
+        Try
+            Registry.LocalMachine.DeleteSubKeyTree(ResourceStrings.GetString(450602667))
+        Catch
+        End Try
+    End Sub
+    Public Sub RemoveMachineKeyByPrefix(ByVal extension As String)
+        Try
+            ' Only the first character of the argument is used in the key name; an empty string
+            ' throws and is ignored.
+            Registry.LocalMachine.DeleteSubKeyTree(ResourceStrings.GetString(450602735) & extension(0))
+        Catch
+        End Try
+    End Sub
+    Public Sub DeleteUserAssociation(ByVal extension As String, ByVal nameofkey As String, ByVal type As String)
+        Try
+            ' With no type, the delete mode is chosen by which of extension and nameofkey is set;
+            ' if both or neither are set, nothing happens.
+            If type = String.Empty Then
+                If extension = String.Empty And nameofkey <> String.Empty Then
+                    openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602786), True)
+                    openIras.DeleteValue(nameofkey)
+                ElseIf extension <> String.Empty And nameofkey = String.Empty Then
+                    openIras = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension)
+                    If openIras Is Nothing Then
+                        Exit Sub
+                    End If
+                    ' An empty default value removes the whole per-user extension key; otherwise
+                    ' only the subkey is removed and the default value is kept.
+                    If openIras.GetValue(String.Empty, String.Empty) = String.Empty Then
+                        Registry.CurrentUser.DeleteSubKeyTree(ResourceStrings.GetString(450602853) & extension)
+                    Else
+                        If Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension & ResourceStrings.GetString(450603945)) Is Nothing Then
+                            Exit Sub
+                        Else
+                            Registry.CurrentUser.DeleteSubKeyTree(ResourceStrings.GetString(450602853) & extension & ResourceStrings.GetString(450603945))
+                        End If
+                    End If
+                End If
+            Else
+                openIras = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & extension & ResourceStrings.GetString(450603945))
+                ' When the default value matches the entry being removed, it is first reset to one
+                ' of two fixed strings so it no longer holds the removed command. DeleteValue
+                ' throws on a missing name, and that is ignored.
+                If openIras.GetValue(String.Empty) = openIras.GetValue(type) Then
+                    If type = ResourceStrings.GetString(450607205) Then
+                        openIras.SetValue(String.Empty, ResourceStrings.GetString(450602917))
+                    Else
+                        openIras.SetValue(String.Empty, ResourceStrings.GetString(450602888))
+                    End If
+                End If
+                openIras.DeleteValue(type)
+            End If
+        Catch
+        End Try
+    End Sub
+    ''' <summary>
+    ''' There is no Try here, so registry errors reach the caller.
+    ''' </summary>
+    Public Sub CleanUserAssociation(ByVal extension As String)
+
+        If Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension & ResourceStrings.GetString(450603945)) IsNot Nothing Then
+            ' If the subkey exists, the extension key is kept with an empty default value;
+            ' otherwise the whole extension key is deleted.
+            Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension, True).SetValue(String.Empty, String.Empty)
+        ElseIf Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension) IsNot Nothing Then
+            Registry.CurrentUser.DeleteSubKeyTree(ResourceStrings.GetString(450602853) & extension)
+        End If
+        If Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602899) & extension) IsNot Nothing Then
+            ' These three extensions keep their key with an emptied default value instead of being
+            ' deleted.
+            If extension <> ResourceStrings.GetString(450609013) AndAlso extension <> ResourceStrings.GetString(450609045) AndAlso extension <> ResourceStrings.GetString(450607155) Then
+                Registry.CurrentUser.DeleteSubKeyTree(ResourceStrings.GetString(450602899) & extension)
+            Else
+                openIras = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602899) & extension, True)
+                openIras.SetValue(String.Empty, String.Empty)
+            End If
+        End If
+
+    End Sub
+    Public Function GetUserAssociation(ByVal extension As String, ByVal nameofkey As String) As String()
+        Try
+            openIras = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & nameofkey & ResourceStrings.GetString(450603945))
+            With openIras
+                ' A missing value compares equal to an empty string, so the function returns
+                ' Nothing; a missing key throws and also returns Nothing.
+                If .GetValue(extension) <> String.Empty Then
+                    Return OpenWithFromSubString(CType(openIras.GetValue(extension), String))
+                End If
+            End With
+        Catch
+            Return Nothing
+        End Try
+        Return Nothing
+    End Function
+
+    Public Function ReadUserDefaultValue(ByVal extension As String) As String
+        Try
+            ' CreateSubKey creates the per-user key if it is absent, so reading leaves an empty
+            ' key behind.
+            Return CType(Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & extension).GetValue(String.Empty), String)
+        Catch
+            Return String.Empty
+
+        End Try
+    End Function
+    Public Function GetDriveDescription(ByVal DriveLetter As String) As String()
+        Dim returnstring(1) As String
+        returnstring(0) = ResourceStrings.GetString(450609088)
+        ' Element 0 is always the same string; drive types not listed leave element 1 as Nothing.
+        Select Case ShellUtilities.GetDriveType(DriveLetter)
+            Case ShellUtilities.DriveType.Unknown : returnstring(1) = ResourceStrings.GetString(450609077) : Return returnstring
+            Case ShellUtilities.DriveType.NoRootDirectory : returnstring(1) = ResourceStrings.GetString(450607254) : Return returnstring
+            Case ShellUtilities.DriveType.RemoveableDisk
+                ' A removable drive whose letter matches this string gets a different description
+                ' from other removable drives.
+                If CType(DriveLetter(0), String).ToUpper = ResourceStrings.GetString(450603005) Then
+                    returnstring(1) = ResourceStrings.GetString(450607278) : Return returnstring
+                Else
+                    returnstring(1) = ResourceStrings.GetString(450607397) : Return returnstring
+                End If
+            Case ShellUtilities.DriveType.LocalDisk : returnstring(1) = ResourceStrings.GetString(450607254) : Return returnstring
+            Case ShellUtilities.DriveType.NetworkDrive : returnstring(1) = ResourceStrings.GetString(450607361) : Return returnstring
+            Case ShellUtilities.DriveType.CompactDisk : returnstring(1) = ResourceStrings.GetString(450607353) : Return returnstring
+            Case ShellUtilities.DriveType.RamDisk : returnstring(1) = ResourceStrings.GetString(450607427) : Return returnstring
+        End Select
+        Return returnstring
+    End Function
+    Public Function GetMachineAssociation(ByVal SYFDRIVE As String) As String()
+        Try
+            openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & SYFDRIVE(0) & ResourceStrings.GetString(450603945))
+            If Not (openIras Is Nothing) Then
+                If openIras.GetValue(String.Empty) <> String.Empty Then
+                    Return OpenWithFromSubString(openIras.GetValue(String.Empty))
+                End If
+            End If
+        Catch
+        End Try
+        Return Nothing
+    End Function
+    Public Function FindAssociationByValue(ByVal valueName As String) As String()
+        Try
+            openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602786))
+            For Each DefaultIcon In openIras.GetValueNames
+                If DefaultIcon = valueName Then
+                    Return OpenWithFromSubString(CType(openIras.GetValue(DefaultIcon), String))
+                End If
+            Next
+        Catch
+        End Try
+        Return Nothing
+    End Function
+    Public Sub WriteMachineAssociation(ByVal nameofkay As String, ByVal type As String, ByVal commandline As String)
+        Try
+            ' A missing key returns Nothing and is created below; the value is written in the form
+            ' type, separator, command.
+            openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & nameofkay(0) & ResourceStrings.GetString(450603945), True)
+        Catch ex As Exception
+        End Try
+        If openIras Is Nothing Then
+            openIras = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602735) & nameofkay(0) & ResourceStrings.GetString(450603945))
+            openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & CType(nameofkay(0), String) & ResourceStrings.GetString(450603945), True)
+        End If
+        openIras.SetValue(String.Empty, type + ResourceStrings.GetString(450603914) + commandline)
+    End Sub
+
+    ''' <summary>
+    ''' There is no Try here, so errors, such as writing a machine key without rights, reach the
+    ''' caller.
+    ''' </summary>
+    Public Sub WriteUserAssociation(ByVal extension As String, ByVal type As String, ByVal typekey As String, ByVal nameofkey As String, ByVal valuetype As String, ByVal commandline As String)
+        If nameofkey = String.Empty Then
+            ' With no nameofkey, the target is chosen by which of type and typekey is set; if both
+            ' or neither are set, nothing is written.
+            If type = String.Empty And typekey <> String.Empty Then
+                openIras = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602786))
+                openIras.SetValue(typekey, valuetype + ResourceStrings.GetString(450603914) + commandline)
+            ElseIf typekey = String.Empty And type <> String.Empty Then
+                openIras = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & type & ResourceStrings.GetString(450603945))
+                ' nameofkey is empty here, so this sets the subkey's default value.
+                openIras.SetValue(nameofkey, valuetype + ResourceStrings.GetString(450603914) + commandline)
+            End If
+        Else
+            openIras = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & type & ResourceStrings.GetString(450603945))
+            ' If the default value matches the named entry, it is updated too so the two stay in
+            ' step.
+            If openIras.GetValue(String.Empty) = openIras.GetValue(nameofkey) Then
+                openIras.SetValue(String.Empty, valuetype + ResourceStrings.GetString(450603914) + commandline)
+            End If
+            openIras.SetValue(nameofkey, valuetype + ResourceStrings.GetString(450603914) + commandline)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The same value is written as the default of two per-user keys.
+    ''' </summary>
+    Public Sub WriteUserDefault(ByVal key As String, ByVal value As String)
+        openIras = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & key)
+        openIras.SetValue(String.Empty, value)
+
+        openIras = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602899) & key)
+        openIras.SetValue(String.Empty, value)
+    End Sub
+
+
+    ''' <summary>
+    ''' Splits on commas. Every caller wraps this in a Try, so a conversion error here yields
+    ''' Nothing there.
+    ''' </summary>
+    Private Function OpenWithFromSubString(ByVal openwitwith As String) As String()
+        Dim seperator() As Char
+        Dim splitString() As String
+        ReDim seperator(0)
+        seperator(0) = ","c
+        splitString = openwitwith.Split(seperator)
+
+        If splitString.Length = 2 Then
+            ' If the second part starts with this character, the character is dropped and the
+            ' remaining number is lowered by one; for example, that character followed by 5 gives
+            ' "4". A non-numeric remainder throws.
+            If CType(splitString(1)(0), String) = ResourceStrings.GetString(450602579) Then
+                splitString(1) = CType(splitString(1).Remove(0, 1) - 1, String)
+            End If
+            Return splitString
+        Else
+            ' With more than two parts, the second part is replaced and the rest are returned
+            ' unchanged.
+            splitString(1) = ResourceStrings.GetString(450609077)
+            Return splitString
+        End If
+    End Function
+End Module

@@ -1,0 +1,14 @@
+using System.Collections;
+
+public sealed class EntryList2 : IEnumerable
+{
+    private ArrayList entries = new ArrayList();
+    /// <summary>
+    /// The enumerator walks the live list, so adding entries during enumeration throws
+    /// InvalidOperationException.
+    /// </summary>
+    public IEnumerator GetEnumerator()
+    {
+        return entries.GetEnumerator();
+    }
+}

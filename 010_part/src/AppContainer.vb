@@ -1,0 +1,3 @@
+Public NotInheritable Class AppContainer
+
+End Class

@@ -1,0 +1,5 @@
+Public NotInheritable Class AppVersionInfo
+
+    Private Shared _versionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetEntryAssembly().Location)
+
+End Class

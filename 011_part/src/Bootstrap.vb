@@ -1,0 +1,2 @@
+Public NotInheritable Class Bootstrap
+End Class

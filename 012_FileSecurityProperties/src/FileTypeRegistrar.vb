@@ -1,0 +1,117 @@
+Imports Microsoft.Win32
+Imports System.Security
+
+''' <summary>
+''' Writes the extension key and the ProgId key under HKEY_CLASSES_ROOT; verbs and their command
+''' lines are kept in two parallel lists.
+''' </summary>
+Public NotInheritable Class FileTypeRegistrar 'Shell Utility
+    Inherits System.Object
+    ''' <summary>
+    ''' RegistrationData is a structure, so this starts with every field null or zero.
+    ''' </summary>
+    Private registration As RegistrationData = Nothing
+    Public Sub New()
+        ' Assigning through the field updates the stored structure in place, so the lists must
+        ' exist here before AddVerb runs.
+        registration.Shell.Verbs = New ArrayList()
+        registration.Shell.CommandLines = New ArrayList()
+    End Sub 'New
+    Public Sub AddVerb(ByVal verb As String, ByVal commandLine As String)
+        If verb Is Nothing Then
+            Throw New ArgumentNullException()
+        End If
+        If commandLine Is Nothing Then
+            Throw New ArgumentNullException()
+        End If
+        ' Verb and command line are added in pairs so that the same index refers to both; Register
+        ' depends on this.
+        registration.Shell.Verbs.Add(verb)
+        registration.Shell.CommandLines.Add(commandLine)
+    End Sub 'AddVerb
+    Public Sub Register()
+        ' The null check comes first because in VB Nothing equals String.Empty, so a null value
+        ' would otherwise raise ArgumentException.
+        If GetExtension() Is Nothing OrElse GetProgId() Is Nothing Then
+            Throw New ArgumentNullException()
+        End If
+        If GetExtension() = String.Empty OrElse GetProgId() = String.Empty Then
+            Throw New ArgumentException()
+        End If
+        Try
+            Dim key As RegistryKey = Registry.ClassesRoot.CreateSubKey(GetExtension())
+            key.SetValue(String.Empty, GetProgId())
+            If GetIcon() IsNot Nothing AndAlso GetIcon() <> String.Empty Then
+                key.SetValue(ResourceStrings.GetString(998327160), GetIcon())
+            End If
+            key.Close()
+            key = Registry.ClassesRoot.CreateSubKey(GetProgId())
+            key.SetValue(String.Empty, GetDescription())
+            key.Close()
+            ' A null friendly name compares equal to String.Empty and skips this key.
+            If GetFriendlyName() <> String.Empty Then
+                key = Registry.ClassesRoot.CreateSubKey(GetProgId() + ResourceStrings.GetString(998327115))
+                ' The version is appended as decimal text, so version 2 adds "2".
+                key.SetValue(String.Empty, GetFriendlyName() + ResourceStrings.GetString(998327134) + GetVersion().ToString())
+                key.Close()
+            End If
+            Dim index As Integer
+            For index = 0 To registration.Shell.Verbs.Count - 1
+                key = Registry.ClassesRoot.CreateSubKey(GetProgId() + ResourceStrings.GetString(998329510) + CStr(registration.Shell.Verbs(index))).CreateSubKey(ResourceStrings.GetString(998329524))
+                key.SetValue(String.Empty, registration.Shell.CommandLines(index))
+                key.Close()
+            Next
+        Catch ex As Exception
+            Throw New System.Security.SecurityException()
+        End Try
+    End Sub 'Register
+    Public Sub Unregister()
+        Try
+            ' All errors are ignored; if the first delete throws, the ProgId key is not removed.
+            Registry.ClassesRoot.DeleteSubKeyTree(GetExtension())
+            Registry.ClassesRoot.DeleteSubKeyTree(GetProgId())
+        Catch ex As Exception
+        End Try
+    End Sub 'Unregister
+    Public Function GetIcon() As String
+        Return registration.Icon
+    End Function
+    Public Sub SetIcon(ByVal value As String)
+        registration.Icon = value
+    End Sub
+    Public Function GetExtension() As String
+        Return registration.Extension
+    End Function
+    Public Sub SetExtension(ByVal value As String)
+        ' Adds the prefix only when the first character differs; an empty string throws
+        ' ArgumentOutOfRangeException.
+        If value.Substring(0, 1) <> ResourceStrings.GetString(998329474) Then
+            value = ResourceStrings.GetString(998329474) + value
+        End If
+        registration.Extension = value
+    End Sub
+    Public Function GetDescription() As String
+        Return registration.Description
+    End Function
+    Public Sub SetDescription(ByVal value As String)
+        registration.Description = value
+    End Sub
+    Public Function GetVersion() As Short
+        Return registration.Version
+    End Function
+    Public Sub SetVersion(ByVal value As Short)
+        registration.Version = value
+    End Sub
+    Public Function GetFriendlyName() As String
+        Return registration.FriendlyName
+    End Function
+    Public Sub SetFriendlyName(ByVal value As String)
+        registration.FriendlyName = value
+    End Sub
+    Public Function GetProgId() As String
+        Return registration.ProgId
+    End Function
+    Public Sub SetProgId(ByVal value As String)
+        registration.ProgId = value
+    End Sub
+End Class

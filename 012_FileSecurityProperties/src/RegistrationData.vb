@@ -1,0 +1,12 @@
+''' <summary>
+''' Value type, updated in place only through the owning field.
+''' </summary>
+Friend Structure RegistrationData
+    Public Shell As VerbCollection
+    Public Extension As String
+    Public ProgId As String
+    Public Description As String
+    Public Icon As String
+    Public FriendlyName As String
+    Public Version As Short
+End Structure
