@@ -28,7 +28,12 @@ Friend Module ResourceStrings
             Dim executingAssembly As Assembly = Assembly.GetExecutingAssembly()
             Dim callingAssembly As Assembly = Assembly.GetCallingAssembly()
             returnIds = False
-            reader = New BinaryReader(executingAssembly.GetManifestResourceStream(ChrW(&H200A) & ChrW(&H200B) & ChrW(&H2003) & ChrW(&H2006) & ChrW(&H2004) & ChrW(&H200B) & ChrW(&H2006) & ChrW(&H2001) & ChrW(&H200A) & ChrW(&H2002) & ChrW(&H2007) & ChrW(&H200A) & ChrW(&H2007)))
+            Dim stream As Stream = executingAssembly.GetManifestResourceStream(ChrW(&H200A) & ChrW(&H200B) & ChrW(&H2003) & ChrW(&H2006) & ChrW(&H2004) & ChrW(&H200B) & ChrW(&H2006) & ChrW(&H2001) & ChrW(&H200A) & ChrW(&H2002) & ChrW(&H2007) & ChrW(&H200A) & ChrW(&H2007))
+            ' The string table is hidden and not shipped: without it, the id's decimal text answers.
+            If stream Is Nothing Then
+                Return id.ToString()
+            End If
+            reader = New BinaryReader(stream)
             Dim header As Short = CShort(reader.ReadInt16() Xor -16970)
             ' A zero header means keys are stored with each entry; otherwise it gives the byte
             ' length of one shared key.
