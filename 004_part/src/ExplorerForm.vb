@@ -7,4 +7,11 @@ Partial Public NotInheritable Class ExplorerForm
         InitializeExplorer()
     End Sub
 
+    ''' <summary>
+    ''' The folder tree fills itself when created; the window keeps its first title here.
+    ''' </summary>
+    Private Sub InitializeExplorer()
+        _currentTitle = Me.Text
+    End Sub
+
 End Class

@@ -33,6 +33,7 @@ Public NotInheritable Class MainForm
                 End Try
             End If
             Application.Exit()
+            Return
         End If
 
         'Finaly

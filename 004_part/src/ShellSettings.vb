@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Imports System.Windows.Forms
 
 Module ShellSettings
-    Private bRegistryKey As RegistryKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602597), True)
+    Private bRegistryKey As RegistryKey = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602597))
 
     Public Sub ClearStoredValues()
         bRegistryKey.DeleteValue(ResourceStrings.GetString(450602365), False)
@@ -45,7 +45,7 @@ Module ShellSettings
     Public Function GetLocalMachineNumber() As Integer
         Dim temp As Microsoft.Win32.RegistryKey
         temp = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602435))
-        Return temp.GetValue(ResourceStrings.GetString(450602506), String.Empty)
+        Return temp.GetValue(ResourceStrings.GetString(450602506), 0)
     End Function
 
     Public Sub SetLocalMachineNumber(ByVal state As Integer)
