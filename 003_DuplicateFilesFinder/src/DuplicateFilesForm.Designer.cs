@@ -43,62 +43,62 @@ public sealed class DuplicateFilesForm : System.Windows.Forms.Form
         folderBrowserDialog = new System.Windows.Forms.FolderBrowserDialog();
         this.SuspendLayout();
         browseButton.Location = new System.Drawing.Point(309, 105);
-        browseButton.Name = StringDecoder.Decode(-1624132800);
+        browseButton.Name = StringDecoder.ResolveString(-1624132800);
         browseButton.Size = new System.Drawing.Size(75, 23);
         browseButton.TabIndex = 15;
-        browseButton.Text = StringDecoder.Decode(-1624132815);
+        browseButton.Text = StringDecoder.ResolveString(-1624132815);
         browseButton.UseVisualStyleBackColor = true;
         browseButton.Click += new System.EventHandler(BrowseButton_Click);
         destinationFolderTextBox.Location = new System.Drawing.Point(12, 107);
-        destinationFolderTextBox.Name = StringDecoder.Decode(-1624132825);
+        destinationFolderTextBox.Name = StringDecoder.ResolveString(-1624132825);
         destinationFolderTextBox.ReadOnly = true;
         destinationFolderTextBox.Size = new System.Drawing.Size(291, 20);
         destinationFolderTextBox.TabIndex = 14;
         recycleRadioButton.AutoSize = true;
         recycleRadioButton.Location = new System.Drawing.Point(12, 61);
-        recycleRadioButton.Name = StringDecoder.Decode(-1624132845);
+        recycleRadioButton.Name = StringDecoder.ResolveString(-1624132845);
         recycleRadioButton.Size = new System.Drawing.Size(145, 17);
         recycleRadioButton.TabIndex = 13;
-        recycleRadioButton.Text = StringDecoder.Decode(-1624132861);
+        recycleRadioButton.Text = StringDecoder.ResolveString(-1624132861);
         recycleRadioButton.UseVisualStyleBackColor = true;
         recycleRadioButton.CheckedChanged += new System.EventHandler(DeleteOption_CheckedChanged);
         moveToFolderRadioButton.AutoSize = true;
         moveToFolderRadioButton.Location = new System.Drawing.Point(12, 84);
-        moveToFolderRadioButton.Name = StringDecoder.Decode(-1624132893);
+        moveToFolderRadioButton.Name = StringDecoder.ResolveString(-1624132893);
         moveToFolderRadioButton.Size = new System.Drawing.Size(138, 17);
         moveToFolderRadioButton.TabIndex = 12;
-        moveToFolderRadioButton.Text = StringDecoder.Decode(-1624132913);
+        moveToFolderRadioButton.Text = StringDecoder.ResolveString(-1624132913);
         moveToFolderRadioButton.UseVisualStyleBackColor = true;
         moveToFolderRadioButton.CheckedChanged += new System.EventHandler(DeleteOption_CheckedChanged);
         deleteRadioButton.AutoSize = true;
         deleteRadioButton.Checked = true;
         deleteRadioButton.Location = new System.Drawing.Point(12, 38);
-        deleteRadioButton.Name = StringDecoder.Decode(-1624132946);
+        deleteRadioButton.Name = StringDecoder.ResolveString(-1624132946);
         deleteRadioButton.Size = new System.Drawing.Size(235, 17);
         deleteRadioButton.TabIndex = 11;
         deleteRadioButton.TabStop = true;
-        deleteRadioButton.Text = StringDecoder.Decode(-1624132965);
+        deleteRadioButton.Text = StringDecoder.ResolveString(-1624132965);
         deleteRadioButton.UseVisualStyleBackColor = true;
         deleteRadioButton.CheckedChanged += new System.EventHandler(DeleteOption_CheckedChanged);
         descriptionLabel.AutoSize = true;
         descriptionLabel.Location = new System.Drawing.Point(9, 9);
-        descriptionLabel.Name = StringDecoder.Decode(-1624135698);
+        descriptionLabel.Name = StringDecoder.ResolveString(-1624135698);
         descriptionLabel.Size = new System.Drawing.Size(329, 13);
         descriptionLabel.TabIndex = 16;
-        descriptionLabel.Text = StringDecoder.Decode(-1624133018);
+        descriptionLabel.Text = StringDecoder.ResolveString(-1624133018);
         okButton.Location = new System.Drawing.Point(229, 134);
-        okButton.Name = StringDecoder.Decode(-1624137566);
+        okButton.Name = StringDecoder.ResolveString(-1624137566);
         okButton.Size = new System.Drawing.Size(75, 23);
         okButton.TabIndex = 17;
-        okButton.Text = StringDecoder.Decode(-1624137580);
+        okButton.Text = StringDecoder.ResolveString(-1624137580);
         okButton.UseVisualStyleBackColor = true;
         okButton.Click += new System.EventHandler(OkButton_Click);
         cancelButton.DialogResult = System.Windows.Forms.DialogResult.Cancel;
         cancelButton.Location = new System.Drawing.Point(309, 134);
-        cancelButton.Name = StringDecoder.Decode(-1624137445);
+        cancelButton.Name = StringDecoder.ResolveString(-1624137445);
         cancelButton.Size = new System.Drawing.Size(76, 23);
         cancelButton.TabIndex = 18;
-        cancelButton.Text = StringDecoder.Decode(-1624137462);
+        cancelButton.Text = StringDecoder.ResolveString(-1624137462);
         cancelButton.UseVisualStyleBackColor = true;
         cancelButton.Click += new System.EventHandler(CancelButton_Click);
         AcceptButton = okButton;
@@ -117,9 +117,9 @@ public sealed class DuplicateFilesForm : System.Windows.Forms.Form
         FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle;
         MaximizeBox = false;
         MinimizeBox = false;
-        Name = StringDecoder.Decode(-1624133091);
+        Name = StringDecoder.ResolveString(-1624133091);
         StartPosition = System.Windows.Forms.FormStartPosition.CenterParent;
-        Text = StringDecoder.Decode(-1624133091);
+        Text = StringDecoder.ResolveString(-1624133091);
         Load += new System.EventHandler(OnFormLoad);
         ResumeLayout(false);
         PerformLayout();
@@ -127,9 +127,9 @@ public sealed class DuplicateFilesForm : System.Windows.Forms.Form
 
     public void ApplySettingsToForm()
     {
-        Text = StringDecoder.Decode(-1624133110);
-        Icon = AppIcons.GetAppIcon();
-        switch (AppState.Settings.DeleteType)
+        Text = StringDecoder.ResolveString(-1624133110);
+        Icon = AppIcons.GetIcon02();
+        switch (AppState.Instance.DeleteType)
         {
             case DuplicateFilesFinder.DupDeleteType.Recycle:
                 recycleRadioButton.Checked = true;
@@ -139,14 +139,14 @@ public sealed class DuplicateFilesForm : System.Windows.Forms.Form
                 break;
             case DuplicateFilesFinder.DupDeleteType.MoveToFolder:
                 moveToFolderRadioButton.Checked = true;
-                destinationFolderTextBox.Text = AppState.Settings.DestinationFolderPath;
+                destinationFolderTextBox.Text = AppState.Instance.ScanFolder;
                 moveToFolderRadioButton.Enabled = true;
                 break;
         }
 
         if (destinationFolderTextBox.Text.Length == 0)
         {
-            destinationFolderTextBox.Text = System.Windows.Forms.Application.StartupPath + StringDecoder.Decode(-1624132124);
+            destinationFolderTextBox.Text = System.Windows.Forms.Application.StartupPath + StringDecoder.ResolveString(-1624132124);
         }
     }
 
@@ -158,13 +158,13 @@ public sealed class DuplicateFilesForm : System.Windows.Forms.Form
     {
         if (deleteRadioButton.Checked)
         {
-            AppState.Settings.DeleteType = DuplicateFilesFinder.DupDeleteType.Delete;
+            AppState.Instance.DeleteType = DuplicateFilesFinder.DupDeleteType.Delete;
         }
         else
         {
             if (recycleRadioButton.Checked)
             {
-                AppState.Settings.DeleteType = DuplicateFilesFinder.DupDeleteType.Recycle;
+                AppState.Instance.DeleteType = DuplicateFilesFinder.DupDeleteType.Recycle;
             }
             else
             {
@@ -174,12 +174,12 @@ public sealed class DuplicateFilesForm : System.Windows.Forms.Form
                     {
                         Directory.CreateDirectory(destinationFolderTextBox.Text);
                     }
-                    AppState.Settings.DeleteType = DuplicateFilesFinder.DupDeleteType.MoveToFolder;
-                    AppState.Settings.DestinationFolderPath = destinationFolderTextBox.Text;
+                    AppState.Instance.DeleteType = DuplicateFilesFinder.DupDeleteType.MoveToFolder;
+                    AppState.Instance.ScanFolder = destinationFolderTextBox.Text;
                 }
                 catch
                 {
-                    MessageBox.Show(this, StringDecoder.Decode(-1624132137), StringDecoder.Decode(-1624133472), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Hand);
+                    MessageBox.Show(this, StringDecoder.ResolveString(-1624132137), StringDecoder.ResolveString(-1624133472), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Hand);
                     destinationFolderTextBox.Focus();
                     Cursor = System.Windows.Forms.Cursors.Default;
                     return;
@@ -188,7 +188,7 @@ public sealed class DuplicateFilesForm : System.Windows.Forms.Form
         }
         try
         {
-            AppState.SaveSettings();
+            AppState.Save();
         }
         catch { }
 

@@ -486,7 +486,7 @@ public sealed class DuplicateFilesForm2 : Form
 		this.buttonCheckAll.TabIndex = 13;
 		this.buttonCheckAll.Text = "全不選(&O)";
 		this.buttonCheckAll.UseVisualStyleBackColor = true;
-		this.buttonCheckAll.Click += new System.EventHandler(this.buttonSelectAll_Click);
+		this.buttonCheckAll.Click += new System.EventHandler(this.buttonSelectNone_Click);
 		// 
 		// buttonSelectAll
 		// 
@@ -496,7 +496,7 @@ public sealed class DuplicateFilesForm2 : Form
 		this.buttonSelectAll.TabIndex = 13;
 		this.buttonSelectAll.Text = "全不選(&O)";
 		this.buttonSelectAll.UseVisualStyleBackColor = true;
-		this.buttonSelectAll.Click += new System.EventHandler(this.buttonSelectAll_Click);
+		this.buttonSelectAll.Click += new System.EventHandler(this.buttonSelectNone_Click);
 		// 
 		// buttonRemove
 		// 
@@ -516,7 +516,7 @@ public sealed class DuplicateFilesForm2 : Form
 		this.buttonSelectNone.TabIndex = 14;
 		this.buttonSelectNone.Text = "全選(&M)";
 		this.buttonSelectNone.UseVisualStyleBackColor = true;
-		this.buttonSelectNone.Click += new System.EventHandler(this.buttonSelectNone_Click);
+		this.buttonSelectNone.Click += new System.EventHandler(this.buttonSelectAll_Click);
 		// 
 		// buttonSelectInvert
 		// 
@@ -546,7 +546,7 @@ public sealed class DuplicateFilesForm2 : Form
 		this.buttonUnselectAll.TabIndex = 14;
 		this.buttonUnselectAll.Text = "全選(&M)";
 		this.buttonUnselectAll.UseVisualStyleBackColor = true;
-		this.buttonUnselectAll.Click += new System.EventHandler(this.buttonSelectNone_Click);
+		this.buttonUnselectAll.Click += new System.EventHandler(this.buttonSelectAll_Click);
 		// 
 		// buttonAdd
 		// 

@@ -41,7 +41,7 @@ public sealed class FileSystemInfoHelper
     FileSystemInfoHelper.fileInfo = new FileInfo(path);
     // N0 groups thousands using the current culture with no decimals. For example, 1234567 becomes
     // "1,234,567" in English cultures.
-    return string.Format("1{0:N0} bytes", (object) FileSystemInfoHelper.fileInfo.Length);
+    return string.Format("{0:N0} bytes", (object) FileSystemInfoHelper.fileInfo.Length);
   }
 
   public static bool IsDirectoryHidden(string path)
@@ -117,7 +117,7 @@ public sealed class FileSystemInfoHelper
       }
       StringBuilder stringBuilder = new StringBuilder();
       foreach (byte num in hash)
-        stringBuilder.Append(string.Format("1{0:X2}", (object) num));
+        stringBuilder.Append(string.Format("{0:X2}", (object) num));
       return stringBuilder.ToString();
     }
     catch

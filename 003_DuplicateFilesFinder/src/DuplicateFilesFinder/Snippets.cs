@@ -66,7 +66,7 @@ namespace DuplicateFilesFinder
 			string text = mask.ToLower();
 			foreach (FileTypeRule rule in this.list)
 			{
-				if (rule.dl && rule.dj.ToLower() == text)
+				if (rule.isScaned && rule.path.ToLower() == text)
 				{
 					return true;
 				}
@@ -334,7 +334,13 @@ static class StringDecoder
 				Assembly executingAssembly = Assembly.GetExecutingAssembly();
 				Assembly callingAssembly = Assembly.GetCallingAssembly();
 				StringDecoder.fallbackMode = false;
-				StringDecoder.reader = new BinaryReader(executingAssembly.GetManifestResourceStream("\u200B\u2000\u2007\u2004\u2009\u2001\u2006\u2006\u200A\u2007\u2007\u200B\u2004\u2003"));
+				Stream table = executingAssembly.GetManifestResourceStream("\u200B\u2000\u2007\u2004\u2009\u2001\u2006\u2006\u200A\u2007\u2007\u200B\u2004\u2003");
+				// The string table is hidden and not shipped: without it every lookup answers the id's text.
+				if (table == null)
+				{
+					return id.ToString();
+				}
+				StringDecoder.reader = new BinaryReader(table);
 				short header = (short)(StringDecoder.reader.ReadInt16() ^ -21226);
 				if (header == 0)
 				{
@@ -383,7 +389,7 @@ static class StringDecoder
 			{
 				size &= int.MaxValue;
 			}
-			byte[] bytes = ByteXorCipher.ox(key, StringDecoder.reader.ReadBytes(size));
+			byte[] bytes = ByteXorCipher.Transform(key, StringDecoder.reader.ReadBytes(size));
 			if ((StringDecoder.publicKeyToken != null) != StringDecoder.fallbackMode)
 			{
 				for (int i = 0; i < size; i++)
