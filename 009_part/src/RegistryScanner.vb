@@ -108,7 +108,7 @@ Partial Public NotInheritable Class RegistryScanner
             For i As Integer = 0 To findKeys.Length - 1
                 _RegSubKey = findKeys(i)
 
-                RaiseProgress(ResourceStrings.GetString(1497090004), _RegSubKey)
+                RegistryProgressChanged(ResourceStrings.GetString(1497090004), _RegSubKey)
                 Application.DoEvents()
 
                 Try
@@ -376,6 +376,8 @@ Partial Public NotInheritable Class RegistryScanner
         Application.DoEvents()
         Try
             Dim folderPath As String = Environment.GetFolderPath(Environment.SpecialFolder.Programs)
+            ' Mono has no Programs folder: use one under the user's home.
+            If folderPath = String.Empty Then folderPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Programs")
             Dim WinUserName As String = Environment.UserName
             ' String.Replace is case-sensitive and replaces every occurrence, so the user name is
             ' swapped wherever it appears in the path, not only in the profile segment.
@@ -626,7 +628,7 @@ Partial Public NotInheritable Class RegistryScanner
                 _RegSubKey = findKeys(n)
                 Try
                     If _RegSubKey.ToLower <> ResourceStrings.GetString(1497102762) Then
-                        FoundErrorValue(ResourceStrings.GetString(1497095125), ResourceStrings.GetString(1497103996), _RegSubKey, String.Empty, ResourceStrings.GetString(1497102723), ResourceStrings.GetString(1497089661))
+                        FoundErrorValue(ResourceStrings.GetString(1497095125), ResourceStrings.GetString(1497103996) & ResourceStrings.GetString(1497095391) & _RegSubKey, String.Empty, String.Empty, ResourceStrings.GetString(1497102723), ResourceStrings.GetString(1497091161))
                         Application.DoEvents()
                     End If
                 Catch ex As Exception
@@ -739,7 +741,7 @@ Partial Public NotInheritable Class RegistryScanner
                 _RegSubKey = findKeys(n)
                 Try
                     If _RegSubKey.ToLower <> ResourceStrings.GetString(1497102762) Then
-                        FoundErrorValue(ResourceStrings.GetString(1497095165), ResourceStrings.GetString(1497103358), _RegSubKey, String.Empty, ResourceStrings.GetString(1497103303), ResourceStrings.GetString(1497091161))
+                        FoundErrorValue(ResourceStrings.GetString(1497095165), ResourceStrings.GetString(1497103358) & ResourceStrings.GetString(1497095391) & _RegSubKey, String.Empty, String.Empty, ResourceStrings.GetString(1497103303), ResourceStrings.GetString(1497091161))
                         Application.DoEvents()
                     End If
                 Catch ex As Exception
@@ -1116,7 +1118,7 @@ Partial Public NotInheritable Class RegistryScanner
             Dim subKeys() As String = Registry.ClassesRoot.OpenSubKey(RegSubKeyPath, True).GetSubKeyNames
             For i As Integer = 0 To subKeys.Length - 1
                 Dim subKeyName As String = subKeys(i)
-                CheckClassesRootKey(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
+                FindRealPathForValues(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                 WalkClassesRootKeys(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                 Application.DoEvents()
             Next
@@ -1130,7 +1132,7 @@ Partial Public NotInheritable Class RegistryScanner
             Dim subKeys() As String = Registry.ClassesRoot.OpenSubKey(RegSubKeyPath, True).GetSubKeyNames
             For i As Integer = 0 To subKeys.Length - 1
                 Dim subKeyName As String = subKeys(i)
-                CheckClassesRootEntry(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
+                FindRealPathForValues(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                 WalkClassesRootEntries(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                 Application.DoEvents()
             Next
@@ -1203,7 +1205,7 @@ Partial Public NotInheritable Class RegistryScanner
             Dim subKeys() As String = Registry.ClassesRoot.OpenSubKey(RegSubKeyPath, True).GetSubKeyNames
             For i As Integer = 0 To subKeys.Length - 1
                 Dim subKeyName As String = subKeys(i)
-                CheckClassesRootBranch(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
+                FindRealPathForValues(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                 WalkClassesRootBranch(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                 Application.DoEvents()
             Next
