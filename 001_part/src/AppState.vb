@@ -47,6 +47,17 @@ Friend Module AppState
         Public Files As String()
         Private iCount As Integer
 
+        ''' <summary>
+        ''' Fills Files with every file under the folder, subfolders included; an unreadable folder
+        ''' throws to the caller.
+        ''' </summary>
+        Public Sub Search(ByVal path As String)
+            stchoice = path
+            stFilter = "*.*"
+            Files = IO.Directory.GetFiles(stchoice, stFilter, IO.SearchOption.AllDirectories)
+            iCount = Files.Length
+        End Sub
+
     End Class
 
 End Module

@@ -20,13 +20,16 @@ Public NotInheritable Class MainForm
         MyFileUD = New Crypto.CryptoState()
         stFile = New String(1) {}
         MyFileFinder = New AppState.FileScanner()
+        ' Images 0 and 1 mark a file done or failed; the file icons follow them.
+        ImageList1.Images.Add(SystemIcons.Information)
+        ImageList1.Images.Add(SystemIcons.Error)
     End Sub
 
     Private Function CheckFolder(ByVal path As String) As String
 
         ' Verify Directory
         If Directory.Exists(path) And Not File.Exists(path) Then
-            Return ""
+            Return path
         End If
         Return ""
     End Function
@@ -210,13 +213,14 @@ Public NotInheritable Class MainForm
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        Dim Pro As New StateHolder()
-        Pro.SetExtension("")
-        Pro.SetProgramId("")
+        ' The content type is kept as the icon, and the default icon is "executable,index".
+        Dim Pro As New FileSecurity.Properties.FileTypeRegistrar()
+        Pro.SetExtension(Crypto.EncryptedExtension)
+        Pro.SetProgId(Crypto.EncryptedExtension)
         Pro.SetDescription("")
-        Pro.SetContentType("")
-        Pro.SetExecutable(Application.ExecutablePath)
-        Pro.SetIconIndex(0S)
+        Pro.SetIcon("")
+        Pro.SetFriendlyName(Application.ExecutablePath)
+        Pro.SetVersion(0S)
         Pro.AddVerb("", Application.ExecutablePath)
         Pro.Register()
         ' Showing the form first, then calling DoEvents, paints the window before the possibly

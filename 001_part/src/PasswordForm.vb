@@ -7,6 +7,26 @@ Public NotInheritable Class PasswordForm
 
     Public Sub New()
         InitializeComponent()
+        ' The gradient is drawn while the form still stands at (0, 0), where it fills the image.
+        AppState.ApplyGradientBackground(Me, Color.White, Color.LightSteelBlue)
+        AppState.StylePasswordBox(txtLicense)
+        AppState.StylePasswordBox(txtContact)
+    End Sub
+
+    ''' <summary>
+    ''' An empty password, or one that the confirmation does not repeat, keeps the dialog open.
+    ''' </summary>
+    Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If txtLicense.Text = String.Empty OrElse txtLicense.Text <> txtContact.Text Then
+            txtLicense.Focus()
+            Exit Sub
+        End If
+        AppState.Password = txtLicense.Text
+        Me.DialogResult = DialogResult.OK
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        FormEffect1.Visible = AppState.IsCapsLockOn()
     End Sub
 
 End Class
