@@ -10,4 +10,19 @@ Public NotInheritable Class MainForm
         InitializeForm()
     End Sub
 
+    Private Sub InitializeForm()
+        Me.Text = AppInfo.GetProductName()
+        Me.Icon = Resources2.GetAppIcon()
+    End Sub
+
+    Private Sub ShowAbout(ByVal sender As Object, ByVal e As EventArgs)
+        Using about As New AboutForm()
+            about.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub ExitOption_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Me.Close()
+    End Sub
+
 End Class

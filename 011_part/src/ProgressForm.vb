@@ -11,4 +11,9 @@ Public NotInheritable Class ProgressForm
         InitializeForm()
     End Sub
 
+    Private Sub InitializeForm()
+        Me.Text = AppInfo.GetProductName()
+        Me.Icon = Resources2.GetAppIcon()
+    End Sub
+
 End Class
