@@ -107,7 +107,7 @@ Friend Module DataFile
         Dim rest As String = line.Substring(2)
         If line.StartsWith("""") Then
             Dim j As Integer = ReadQuoted(line, 0, name)
-            rest = line.Substring(j + 1)
+            rest = line.Substring(j + 2)
         End If
         If rest = "-" Then
             key.DeleteValue(name, False)
