@@ -53,7 +53,10 @@ public sealed partial class ProgressDialog : IDisposable
 			}
 			finally
 			{
-				Marshal.ReleaseComObject(pdProgDlg);
+				if (Marshal.IsComObject(pdProgDlg))
+				{
+					Marshal.ReleaseComObject(pdProgDlg);
+				}
 			}
 		}
 
