@@ -6,4 +6,17 @@ Public NotInheritable Class AboutForm
         InitializeForm()
     End Sub
 
+    ' Shows the program's version data.
+    Private Sub InitializeForm()
+        Dim info As FileVersionInfo = FileVersionInfo.GetVersionInfo(Application.ExecutablePath)
+        Me.Text = info.ProductName
+        Me.Icon = Resources2.GetAppIcon()
+        Pic.Image = Resources2.GetLogoBitmap()
+        Lbl_Version.Text = info.ProductName & " " & info.ProductVersion
+        Lbl_RevisionInfo.Text = info.FileVersion
+        Lbl_Developer.Text = info.CompanyName
+        Lbl_Copyright.Text = info.LegalCopyright
+        Txt_Comments.Text = info.Comments
+    End Sub
+
 End Class

@@ -3,4 +3,10 @@
 ''' </summary>
 Public NotInheritable Class ShellHelpers
 
+    Public Shared Sub RemoveSelected(ByVal list As ListView)
+        While list.SelectedItems.Count > 0
+            list.SelectedItems(0).Remove()
+        End While
+    End Sub
+
 End Class

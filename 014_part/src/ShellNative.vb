@@ -39,4 +39,41 @@ Partial Public NotInheritable Class ShellNative
 #End Region
 
 
+    Public Enum ThumbnailSize
+        Large = 0
+        Small = 1
+    End Enum
+
+    <Flags()> Private Enum SHGFI
+        LargeIcon = &H0
+        SmallIcon = &H1
+        UseFileAttributes = &H10
+        Icon = &H100
+    End Enum
+
+    ''' <summary>
+    ''' The shell's icon for a file, saved as an .ico file when savePath is given. Nothing when the
+    ''' shell gives no icon.
+    ''' </summary>
+    Public Shared Function GetIcon(ByVal path As String, ByVal size As ThumbnailSize, ByVal savePath As String) As Icon
+        Try
+            Dim info As New ShellFileInfo
+            SHGetFileInfo(path, 256, info, Marshal.SizeOf(info), SHGFI.Icon Or SHGFI.UseFileAttributes Or CType(size, SHGFI))
+            If info.IconHandle = IntPtr.Zero Then Return Nothing
+            Dim result As Icon = Icon.FromHandle(info.IconHandle)
+            If savePath <> String.Empty Then
+                Using stream As New IO.FileStream(savePath, IO.FileMode.Create)
+                    result.Save(stream)
+                End Using
+            End If
+            Return result
+        Catch
+            Return Nothing
+        End Try
+    End Function
+
+    Public Shared Function GetFileIcon(ByVal path As String, ByVal size As ThumbnailSize, ByVal savePath As String) As Icon
+        Return GetIcon(path, size, savePath)
+    End Function
+
 End Class

@@ -88,7 +88,7 @@ Public NotInheritable Class StartupManager
         'Add Program To Startup
         Try
             'Attempt Create Filename
-            objDestination.Add(strName, strPath)
+            objDestination.SetValue(strName, strPath)
         Catch 'Error Occurred
             'Assume Object Is String Destination Path Need To Create
             Dim strfilename As String 'Holds Shortcut Filename
@@ -158,10 +158,10 @@ Public NotInheritable Class StartupManager
                     ' occurrence of the user name replaced by strCommonUserName.
                     ' strAllUsersStartup below gives the unchanged per-user folder. ExportEntries
                     ' writes the same two paths.
-                    Return System.Environment.GetFolderPath(Environment.SpecialFolder.Startup).Replace( _
+                    Return SpecialFolderPath(Environment.SpecialFolder.Startup).Replace( _
                         Environment.UserName, strCommonUserName)
                 Case strAllUsersStartup                'Startup Folder
-                    Return System.Environment.GetFolderPath(Environment.SpecialFolder.Startup)
+                    Return SpecialFolderPath(Environment.SpecialFolder.Startup)
             End Select
         Else
             'Disabled Locations
@@ -195,10 +195,10 @@ Public NotInheritable Class StartupManager
                 Case strCurrentUserStartup             'Start Menu Folder(Common)
                     ' Disabled folder entries live under the Start Menu folder plus
                     ' strStartMenuPath, with the same user-name replacement as the enabled folder.
-                    Return String.Concat(System.Environment.GetFolderPath(Environment.SpecialFolder.StartMenu), strStartMenuPath).Replace( _
+                    Return String.Concat(SpecialFolderPath(Environment.SpecialFolder.StartMenu), strStartMenuPath).Replace( _
                         Environment.UserName, strCommonUserName)
                 Case strAllUsersStartup                'Start Menu Folder
-                    Return String.Concat(System.Environment.GetFolderPath(Environment.SpecialFolder.StartMenu), strStartMenuPath)
+                    Return String.Concat(SpecialFolderPath(Environment.SpecialFolder.StartMenu), strStartMenuPath)
             End Select
         End If
         ' An unmatched location returns String.Empty instead of a key or folder.
@@ -965,14 +965,13 @@ Public NotInheritable Class StartupManager
             Next
             'Folder - Search And Enter Values Into File
             Dim strFolderArray() As String = New String(3) _
-                {System.Environment.GetFolderPath(Environment.SpecialFolder.Startup). _
+                {SpecialFolderPath(Environment.SpecialFolder.Startup). _
                 Replace(Environment.UserName, strCommonUserName), _
-                System.Environment.GetFolderPath(Environment.SpecialFolder.Startup), _
-                (System.Environment.GetFolderPath(Environment.SpecialFolder.StartMenu) & strStartMenuPath). _
+                SpecialFolderPath(Environment.SpecialFolder.Startup), _
+                (SpecialFolderPath(Environment.SpecialFolder.StartMenu) & strStartMenuPath). _
                 Replace(Environment.UserName, strCommonUserName), _
-                System.Environment.GetFolderPath(Environment.SpecialFolder.StartMenu) & _
+                SpecialFolderPath(Environment.SpecialFolder.StartMenu) & _
                 strStartMenuPath}
-            For intCount = 0 To 3
                 'Startup - Start CurrentUser | Strip Name And Replace With CommonName
                 For Each strPath As String In strFolderArray
                     If Directory.Exists(strPath) Then
@@ -987,7 +986,6 @@ Public NotInheritable Class StartupManager
                         Next
                     End If
                 Next
-            Next
         Catch ex As Exception
             ' Lines written before the error stay in the file, because Finally still closes and
             ' flushes the writer.

@@ -93,6 +93,14 @@ Public NotInheritable Class TaskListForm
         End If
     End Sub
 
+    Private Sub ListView1_SelectedIndexChanged(sender As Object, e As EventArgs)
+        ' Details of the selected task: when it last ran, and the arguments it runs with.
+        If ListView1.SelectedItems.Count = 0 Then Return
+        schand = myTasks.OpenTask(ListView1.SelectedItems(0).Text & StringLookup.GetString(604371097))
+        Lbl_1.Text = CStr(schand.MostRecentRunTime)
+        Lbl_2.Text = schand.Parameters
+    End Sub
+
     Private Sub Btn_Modify_Click(sender As Object, e As EventArgs)
         Close()
     End Sub
