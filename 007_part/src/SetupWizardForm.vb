@@ -13,4 +13,11 @@ Partial Public NotInheritable Class SetupWizardForm
 
     End Sub
 
+    ''' <summary>
+    ''' Opens the wizard on its first page.
+    ''' </summary>
+    Private Sub InitializeWizard()
+        AdvancedWizard1.ShowPage(0)
+    End Sub
+
 End Class
