@@ -158,6 +158,9 @@ Public Class MainFormTests
         Assert.True(selection.Visible)
         CType(selection.Controls("Button2"), Button).PerformClick()
         Assert.False(selection.Visible)
+        ' Application.Exit leaves a quit message on this thread; it is taken here, or the next
+        ' modal dialog would end at once.
+        Application.DoEvents()
     End Sub
 
 End Class
