@@ -33,9 +33,9 @@ Public NotInheritable Class AppInfo
 		Dim Mutex As Threading.Mutex = New Threading.Mutex(False, Chr(35) + GetProcessName(), CreatedNew)
 
 		If CreatedNew Then
-			Return False
-		Else
 			Return True
+		Else
+			Return False
 		End If
 	End Function
 End Class

@@ -2,4 +2,12 @@ Public NotInheritable Class AppVersionInfo
 
     Private Shared _versionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetEntryAssembly().Location)
 
+    Public Shared Function bk() As String
+        Return _versionInfo.CompanyName
+    End Function
+
+    Public Shared Function bl() As String
+        Return _versionInfo.ProductName
+    End Function
+
 End Class

@@ -24,8 +24,8 @@ Friend Module DiskUsageReporter
             If drive.IsReady Then
                 If drive.DriveType = DriveType.Fixed Then
                     Try
-                        totalSize += FormatMegabytes(drive.TotalSize)
-                        totalFree += FormatMegabytes(drive.TotalFreeSpace)
+                        totalSize += drive.TotalSize / 1024 / 1024
+                        totalFree += drive.TotalFreeSpace / 1024 / 1024
                     Catch ex As Exception
                     End Try
                 End If

@@ -8,7 +8,7 @@ Friend Module AppConstants
     Public _dateValueName As String = StringDecoder.pr(-434018028)
 
     <STAThread()>
-    Private Sub Main()
+    Sub Main()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
         Application.Run(New MainForm)

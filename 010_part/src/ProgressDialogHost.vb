@@ -35,7 +35,7 @@ Partial Public NotInheritable Class ProgressDialogHost
             Try
                 Me._dialog.StopProgressDialog()
             Finally
-                Marshal.ReleaseComObject(Me._dialog)
+                If Marshal.IsComObject(Me._dialog) Then Marshal.ReleaseComObject(Me._dialog)
             End Try
         End If
     End Sub
