@@ -127,7 +127,8 @@ Public NotInheritable Class MainForm2
         If itemlength <> Me.FavoritesList.CheckedItems.Count Then
             If MessageBox.Show("Write dead favorites to file?", "Write file", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 Dim writer As StreamWriter
-                Dim deadFile As String = Environment.SystemDirectory & "\iem_dead.url"
+                ' Mono answers "" for the system directory, so the user's home stands in.
+                Dim deadFile As String = If(Environment.SystemDirectory = String.Empty, Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), Environment.SystemDirectory) & "\iem_dead.url"
                 ' The file is truncated first with errors ignored, then reopened in append mode
                 ' for the content.
                 Try
@@ -157,7 +158,7 @@ Public NotInheritable Class MainForm2
     End Sub
 
     Private Function remove_http(ByVal favoriten_url As String) As String
-        Dim url_without_http As String = favoriten_url.Remove(0, 7)
+        Dim url_without_http As String = favoriten_url.Remove(0, favoriten_url.IndexOf("://") + 3)
         Dim i As Integer = 0
         Dim slash As Integer = url_without_http.IndexOf("/")
         If slash < 0 Then
@@ -241,14 +242,14 @@ Public NotInheritable Class MainForm2
             Application.DoEvents()
 
             ' display progress form
-            Me.progress.SetAnimation(ProgressDialog.ProgressStep.DeleteToRecycleBin)
-            Me.progress.Show(Me.Handle.ToInt32(), "IE Manager Favorite", "Deleted. Please Wait..", selected.Count)
+            Me.progress.SetAnimation(CType(162, ProgressAnimation)) ' the shell's delete to recycle bin animation
+            Me.progress.StartDialog(Me.Handle.ToInt32(), "IE Manager Favorite", "Deleted. Please Wait..", selected.Count)
             Thread.Sleep(1000)
 
             ' remove list entries
             For Each item As ListViewItem In selected
                 ' detect cancels
-                If Me.progress.HandleProgress_Step(count, selected.Count, "Deleting " & item.Text) Then
+                If Me.progress.UpdateProgress(count, selected.Count, "Deleting " & item.Text) Then
                     ' dispose progress before exit
                     Me.progress.Dispose()
                     ' On cancel, items already handled stay deleted and out of the list. The rest
@@ -259,7 +260,7 @@ Public NotInheritable Class MainForm2
                 Try
                     ' SubItems(4) holds the favorite's file path. The item leaves the list only if
                     ' the call does not throw.
-                    FileHelper.DeleteFile(item.SubItems(4).Text, False)
+                    ShellFileOperation.DeleteFiles(item.SubItems(4).Text, False)
                     item.Remove()
                 Catch ex As Exception
                 End Try
@@ -274,18 +275,18 @@ Public NotInheritable Class MainForm2
             Application.DoEvents()
 
             ' display progress form
-            Me.progress.SetAnimation(ProgressDialog.ProgressStep.FileMove)
-            Me.progress.Show(Me.Handle.ToInt32(), "IE Manager Favorite", "Moving. Please Wait..", selected.Count)
+            Me.progress.SetAnimation(CType(160, ProgressAnimation)) ' the shell's file move animation
+            Me.progress.StartDialog(Me.Handle.ToInt32(), "IE Manager Favorite", "Moving. Please Wait..", selected.Count)
             Thread.Sleep(1000)
 
-            Dim targetFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.Favorites) & "\Dead Links"
+            Dim targetFolder As String = FavoritesFolder() & "\Dead Links"
             If Not Directory.Exists(targetFolder) Then
                 Directory.CreateDirectory(targetFolder)
             End If
 
             For Each item As ListViewItem In selected
                 ' detect cancels
-                If Me.progress.HandleProgress_Step(count, selected.Count, "Moving " & item.Text) Then
+                If Me.progress.UpdateProgress(count, selected.Count, "Moving " & item.Text) Then
                     ' dispose progress before exit
                     Me.progress.Dispose()
                     Return
@@ -294,7 +295,7 @@ Public NotInheritable Class MainForm2
                 Try
                     ' Same rule as deleting: the item is removed from the list only after a move
                     ' that does not throw.
-                    FileHelper.MoveFile(item.SubItems(4).Text, targetFolder, False, True)
+                    ShellFileOperation.MoveDirectory(item.SubItems(4).Text, targetFolder, False, True)
                     item.Remove()
                 Catch ex As Exception
                 End Try

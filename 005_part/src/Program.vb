@@ -12,7 +12,7 @@ Friend Module Program
     ''' Windows Forms dialogs and clipboard need a single-threaded apartment.
     ''' </summary>
     <STAThread()> _
-    Private Sub Main()
+    Sub Main()
         Application.EnableVisualStyles()
         ' Must run before any window is created, otherwise it throws InvalidOperationException.
         Application.SetCompatibleTextRenderingDefault(False)
