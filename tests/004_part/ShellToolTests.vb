@@ -87,6 +87,7 @@ Public Class ShellToolTests
     <Fact>
     Public Sub DesktopItemsListTheirVisibilityAndSaveTheChecks()
         Dim listKey As String = S(450602078), extraKey As String = S(450602214)
+        DropKey(Registry.CurrentUser, listKey)
         Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey(listKey)
         key.SetValue("{shown-item}", 0)
         key.SetValue("{hidden-item}", 1)
