@@ -7,6 +7,16 @@ public sealed class EntryList2 : IEnumerable
     /// The enumerator walks the live list, so adding entries during enumeration throws
     /// InvalidOperationException.
     /// </summary>
+    public void ac(object entry)
+    {
+        entries.Add(entry);
+    }
+
+    public int Count
+    {
+        get { return entries.Count; }
+    }
+
     public IEnumerator GetEnumerator()
     {
         return entries.GetEnumerator();

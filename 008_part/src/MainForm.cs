@@ -380,16 +380,16 @@ public sealed class MainForm : Form
 	private void CollectEntries()
 	{
 		this.deletedCount = 0;
-		ServiceHost.Instance.Store.gj();
+		ServiceHost.Instance.Store.Clear();
 		foreach (TreeNode node in this.categoryTree.Nodes[0].Nodes)
 		{
 			if (node.Checked)
 			{
 				CacheCategory item = (CacheCategory)node.Tag;
-				ServiceHost.Instance.Store.bg(item);
+				ServiceHost.Instance.Store.AddRecord(item);
 			}
 		}
-		if (ServiceHost.Instance.Store.bg() == 0)
+		if (ServiceHost.Instance.Store.GetRecordCount() == 0)
 		{
 			MessageBox.Show(this, PrivacyCleaner.Localization.Strings.nothinglist, PrivacyCleaner.Localization.Strings.information, MessageBoxButtons.OK, MessageBoxIcon.Information);
 			return;
@@ -469,13 +469,13 @@ public sealed class MainForm : Form
 	}
 
 	/// <summary>
-	/// While EnvironmentGuard.bb() is false, deletion stops once deletedCount reaches 5. Only
+	/// While EnvironmentGuard.IsRegistrationValid() is false, deletion stops once deletedCount reaches 5. Only
 	/// CollectEntries resets the count, so deletions from several clear-selected runs add up toward
 	/// that limit.
 	/// </summary>
-	private void DeleteEntries(EntryList pc)
+	private void DeleteEntries(EntryList2 pc)
 	{
-		bool enabled = EnvironmentGuard.bb();
+		bool enabled = EnvironmentGuard.IsRegistrationValid();
 		if (!enabled && this.deletedCount >= 5)
 		{
 			MessageBox.Show(this, closeBrowserTimeout, PrivacyCleaner.Localization.Strings.close_browser_window, MessageBoxButtons.OK, MessageBoxIcon.Warning);
@@ -497,20 +497,20 @@ public sealed class MainForm : Form
 			try
 			{
 				int i = 0;
-				cpw.br((ProgressDialog.ProgressStyle)164);
-				cpw.br(0, PrivacyCleaner.Localization.Strings.wait, PrivacyCleaner.Localization.Strings.clearing);
+				cpw.SetAnimation((ProgressAnimation)164);
+				cpw.StartWithLines(0, PrivacyCleaner.Localization.Strings.wait, PrivacyCleaner.Localization.Strings.clearing);
 				Application.DoEvents();
 				this.statusLabel.Text = PrivacyCleaner.Localization.Strings.cleaning;
 				Application.DoEvents();
-				IEnumerator entries = pc.gz();
+				IEnumerator entries = pc.GetEnumerator();
 				try
 				{
 					while (entries.MoveNext())
 					{
 						Packet result = (Packet)entries.Current;
-						// A true result from cpw.br ends the loop early, and the summary is still
+						// A true result from cpw.UpdateProgress ends the loop early, and the summary is still
 						// shown.
-						if (cpw.br(i, pc.fn(), PrivacyCleaner.Localization.Strings.deleting + result.Title))
+						if (cpw.UpdateProgress(i, pc.Count, PrivacyCleaner.Localization.Strings.deleting + result.Title))
 						{
 							break;
 						}
@@ -571,17 +571,17 @@ public sealed class MainForm : Form
 
 	private void DeleteCheckedEntries()
 	{
-		EntryList pc = new EntryList();
+		EntryList2 pc = new EntryList2();
 		foreach (DataGridViewRow row in this.entryGrid.Rows)
 		{
 			DataGridViewCheckBoxCell cell = (DataGridViewCheckBoxCell)row.Cells[0];
 			if (bool.Parse(cell.Value.ToString()))
 			{
 				Packet result = (Packet)row.Tag;
-				pc.fn(result);
+				pc.ac(result);
 			}
 		}
-		if (pc.fn() == 0)
+		if (pc.Count == 0)
 		{
 			MessageBox.Show(this, PrivacyCleaner.Localization.Strings.nothingselected, PrivacyCleaner.Localization.Strings.information, MessageBoxButtons.OK, MessageBoxIcon.Information);
 			return;
@@ -611,7 +611,7 @@ public sealed class MainForm : Form
 	{
 		// When both conditions hold, the application exits whichever answer is given. Only the Yes
 		// path first tries to start AppLinks.fp.
-		if ((!EnvironmentGuard.bb()) && (EnvironmentGuard.gh() == 0))
+		if ((!EnvironmentGuard.IsRegistrationValid()) && (EnvironmentGuard.GetTrialDaysLeft() == 0))
 		{
 			if (DialogResult.Yes == MessageBox.Show(this, PrivacyCleaner.Localization.Strings.runuac, PrivacyCleaner.Localization.Strings.restart, MessageBoxButtons.YesNo, MessageBoxIcon.Information))
 			{
@@ -806,8 +806,8 @@ public sealed class MainForm : Form
 		// Reachable only from the context menu, which is attached after a row was selected.
 		DataGridViewRow row = this.entryGrid.SelectedRows[0];
 		Packet result = (Packet)row.Tag;
-		EntryList pc = new EntryList();
-		pc.fn(result);
+		EntryList2 pc = new EntryList2();
+		pc.ac(result);
 		DeleteEntries(pc);
 		UpdateCommandStates();
 	}

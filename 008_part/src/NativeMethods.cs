@@ -35,15 +35,15 @@ public sealed class NativeMethods
                 {
                     break;
                 }
-                // When the next entry did not fit, grow the buffer to the reported size and keep
-                // the loop going.
+                // When the next entry did not fit, grow the buffer to the reported size and read
+                // that entry again.
                 if (!found && size > bufferSize)
                 {
                     bufferSize = size;
                     // ReAllocHGlobal can move the block. Reassigning buffer keeps the finally
                     // freeing the current one.
                     buffer = Marshal.ReAllocHGlobal(buffer, (IntPtr)bufferSize);
-                    found = true;
+                    found = WinInetNative.FindNextUrlCacheEntry(findHandle, buffer, ref size);
                 }
             }
             while (found);
