@@ -14,7 +14,7 @@ Public NotInheritable Class InstalledAppsScanner
     ''' DirSearch is called with recursive True.
     ''' </summary>
     Private step_Renamed As Short
-    Private filePath() As String
+    Private filePath() As String = {}
     Private fileShortcutPath() As String
     ''' <summary>
     ''' The saved program list file is kept in the application's startup folder.
@@ -112,7 +112,7 @@ Public NotInheritable Class InstalledAppsScanner
                 programPath = path.Split(New Char() {""""c})(1)
             ElseIf InStr(path, ".exe", CompareMethod.Binary) > 0 Then
                 Dim iPosition As Byte = InStr(path, ".exe", CompareMethod.Binary)
-                programPath = path.Substring(1, iPosition + 3)
+                programPath = path.Substring(0, iPosition + 3)
             ElseIf InStr(path, ".com", CompareMethod.Binary) > 0 Then
                 Dim iPosition As Byte = InStr(path, ".com", CompareMethod.Binary)
                 programPath = path.Substring(0, iPosition + 2)
@@ -130,7 +130,7 @@ Public NotInheritable Class InstalledAppsScanner
             programPath = System.IO.Path.GetDirectoryName(programPath)
             If InStr(programPath, My.Resources.Common_WinDir, CompareMethod.Binary) <> 3 _
             AndAlso InStr(programPath, "$ntuninstallkb", CompareMethod.Binary) <> 3 AndAlso
-            InStr(programPath, ".lnk", CompareMethod.Binary) = 2 Then
+            InStr(programPath, ".lnk", CompareMethod.Binary) = 0 Then
                 Return programPath
             End If
         End If
@@ -570,6 +570,8 @@ Public NotInheritable Class InstalledAppsScanner
         ' The current user's Start Menu comes first and restarts the shortcut list; the path is
         ' then changed to the shared user folder.
         Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.StartMenu)
+        ' The Start Menu folder is "" on Mono; it is then the one under the user's application data.
+        If path = String.Empty Then path = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Microsoft", "Windows", "Start Menu")
         DirSearch(path, True, My.Resources.Common_Lnk)
         If InStr(path, My.Resources.Common_C_Users & Environment.UserName & My.Resources.Common_C_Users, CompareMethod.Binary) > 0 Then
             'normal in many cases

@@ -82,23 +82,23 @@ Public NotInheritable Class MainForm2
 
 	Private Sub startUninstall(ByVal sender As Object, ByVal e As EventArgs)
 
-		Dim k As New ProgressDialog2
+		Dim k As New ProgressDialog
 
 		Dim checkedItems As ListView.CheckedListViewItemCollection = programList.CheckedItems
 
 		If MessageBox.Show(Me, ResourceStrings.LookupString(-46782494), ResourceStrings.LookupString(-46782559), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
 
-		k.hv(CType(162, ProgressDialog2.ProgressStyle))
-		k.hv(0, ResourceStrings.LookupString(-46782648), ResourceStrings.LookupString(-46782625))
+		k.SetAnimation(CType(162, ProgressAnimation))
+		k.StartWithLines(0, ResourceStrings.LookupString(-46782648), ResourceStrings.LookupString(-46782625))
 
 		' DoEvents lets the progress dialog paint and take a cancel while this loop runs on the UI
 		' thread.
 		Application.DoEvents()
 
+		Dim k1 As Integer = 0
 		For Each aUninstaller As ListViewItem In checkedItems
-			Dim k1 As Integer = 0
 
-			If k.hv(k1, checkedItems.Count, ResourceStrings.LookupString(-46783752) & aUninstaller.Text) Then
+			If k.UpdateProgress(k1, checkedItems.Count, ResourceStrings.LookupString(-46783752) & aUninstaller.Text) Then
 				k.Dispose()
 				'Function exited or cancel pressed
 				Me.Enabled = True
@@ -112,7 +112,6 @@ Public NotInheritable Class MainForm2
 			End Try
 
 			aUninstaller.Remove()
-			ListViewHelper.RemoveSelectedItems(programList)
 			k1 += 1
 
 			Application.DoEvents()
@@ -137,6 +136,8 @@ Public NotInheritable Class MainForm2
 		' Clearing first keeps a rescan from listing folders twice.
 		Me.programList.Items.Clear()
 		Dim folder As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString()
+		' The ProgramFiles folder is "" on Mono; the ProgramFiles variable names it there.
+		If folder = String.Empty Then folder = Environment.GetEnvironmentVariable("ProgramFiles")
 		FileScanner.ah(folder, Me.programList, StatusLabel)
 		Me.Cursor = Cursors.Default
 		validateForm(Nothing, Nothing)

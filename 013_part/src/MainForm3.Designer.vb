@@ -156,6 +156,7 @@ Partial Class MainForm3
         '
         'ExpertPreviewToolStripMenuItem
         '
+        Me.ExpertPreviewToolStripMenuItem.Checked = True
         Me.ExpertPreviewToolStripMenuItem.Name = "ExpertPreviewToolStripMenuItem"
         Me.ExpertPreviewToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.ExpertPreviewToolStripMenuItem.Text = "Expert Preview"

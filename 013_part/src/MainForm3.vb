@@ -29,8 +29,9 @@ Public NotInheritable Class MainForm3
         Me.RefreshToolStripMenuItem.Image = AppIcons.GetRestoreIcon().ToBitmap()
         Me.CloseToolStripMenuItem.Image = AppIcons.GetExitIcon().ToBitmap()
 
-        ' Parent of the system directory, for example C:\Windows\System32 gives C:\Windows.
-        WinPath = Directory.GetParent(System.Environment.SystemDirectory).ToString
+        ' Parent of the system directory, for example C:\Windows\System32 gives C:\Windows. The
+        ' system directory is "" on Mono, and WinPath then stays empty.
+        If System.Environment.SystemDirectory <> String.Empty Then WinPath = Directory.GetParent(System.Environment.SystemDirectory).ToString
 
         ilsmall.Images.Add(AppIcons.GetSmallDefaultImage())
         _largeImages.Images.Add(AppIcons.GetLargeDefaultImage())
@@ -113,7 +114,7 @@ Public NotInheritable Class MainForm3
         ' redrawn item by item.
         _itemList.BeginUpdate()
         Dim frmWait As New ProgressDialog
-        frmWait.Show()
+        frmWait.StartWithFlags(0)
         Application.DoEvents()
         _itemList.Items.Clear()
         ' Index 0 of both image lists is the default image added in InitializeObjects, and it is
@@ -128,7 +129,7 @@ Public NotInheritable Class MainForm3
         Application.DoEvents()
         ButtonAdd.Text = ResourceStrings.LookupString(-46777168) & _itemList.Items.Count
         _statusLabel.Text = ResourceStrings.LookupString(-46777264)
-        frmWait.Close()
+        frmWait.Dispose()
         _itemList.EndUpdate()
         Application.DoEvents()
         Try
@@ -342,12 +343,14 @@ Public NotInheritable Class MainForm3
 #Region "View"
 
     Private Sub ExpertPreviewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpertPreviewToolStripMenuItem.Click
+        ExpertPreviewToolStripMenuItem.Checked = True
         DetailsToolStripMenuItem.Checked = False
         BeginnerPreviewToolStripMenuItem.Checked = False
         _itemList.View = View.LargeIcon
     End Sub
 
     Private Sub DetailsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DetailsToolStripMenuItem.Click
+        DetailsToolStripMenuItem.Checked = True
         ExpertPreviewToolStripMenuItem.Checked = False
         BeginnerPreviewToolStripMenuItem.Checked = False
         ClmName.Width = 350
@@ -355,6 +358,7 @@ Public NotInheritable Class MainForm3
     End Sub
 
     Private Sub BeginnerPreviewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BeginnerPreviewToolStripMenuItem.Click
+        BeginnerPreviewToolStripMenuItem.Checked = True
         ExpertPreviewToolStripMenuItem.Checked = False
         DetailsToolStripMenuItem.Checked = False
         _itemList.View = View.Details
@@ -449,7 +453,7 @@ Public NotInheritable Class MainForm3
             If Found = _itemList.Items.Count Then
                 Found = 0
             End If
-            If InStr(Me._itemList.Items.Item(Found).Text.ToLower, Me.txtSearch.Text.ToLower) Then
+            If Found < _itemList.Items.Count AndAlso InStr(Me._itemList.Items.Item(Found).Text.ToLower, Me.txtSearch.Text.ToLower) Then
                 Me._itemList.Focus()
                 Me._itemList.Items.Item(Found).Selected = True
                 Me._itemList.Items.Item(Found).EnsureVisible()
@@ -473,21 +477,21 @@ Public NotInheritable Class MainForm3
             ' The backup copy is taken before any value is rewritten, and overwrite True replaces
             ' any earlier backup at that path.
             File.Copy(WinPath + ResourceStrings.LookupString(-46776845), Application.StartupPath + ResourceStrings.LookupString(-46776956), True)
-            Dim KeyNames As String = FileEditor.ReadKeyNames(WinPath + ResourceStrings.LookupString(-46776845), ResourceStrings.LookupString(-46776916))
+            Dim KeyNames As String = IniFile.ReadIniEntry(WinPath + ResourceStrings.LookupString(-46776845), ResourceStrings.LookupString(-46776916))
             ' A one-element Char array holds ChrW(0), so the key names are split on NUL.
             Dim separatorApplication(0) As Char
             For Each FileName As String In KeyNames.Split(separatorApplication)
-                RegistrySeparator = FileEditor.ReadValue(WinPath + ResourceStrings.LookupString(-46776845), ResourceStrings.LookupString(-46776916), FileName)
+                RegistrySeparator = IniFile.ReadIniEntryFromSection(WinPath + ResourceStrings.LookupString(-46776845), ResourceStrings.LookupString(-46776916), FileName)
                 ' Strips the "DisplayName=" or "InstallDate=" prefix and writes the remainder back
                 ' under the same key. A value containing both prefixes is written twice, and the
                 ' second write wins.
                 If InStr(RegistrySeparator, "DisplayName=", CompareMethod.Binary) Then
                     SearcRegItemPath = RegistrySeparator.Replace("DisplayName=", String.Empty)
-                    FileEditor.WriteValue(WinPath + ResourceStrings.LookupString(-46776845), ResourceStrings.LookupString(-46776916), FileName, SearcRegItemPath)
+                    IniFile.WriteIniEntry(WinPath + ResourceStrings.LookupString(-46776845), ResourceStrings.LookupString(-46776916), FileName, SearcRegItemPath)
                 End If
                 If InStr(RegistrySeparator, "InstallDate=", CompareMethod.Binary) Then
                     indstallDateReg = RegistrySeparator.Replace("InstallDate=", String.Empty)
-                    FileEditor.WriteValue(WinPath + ResourceStrings.LookupString(-46776845), ResourceStrings.LookupString(-46776916), FileName, indstallDateReg)
+                    IniFile.WriteIniEntry(WinPath + ResourceStrings.LookupString(-46776845), ResourceStrings.LookupString(-46776916), FileName, indstallDateReg)
                 End If
             Next
             Dim Msg As String = ResourceStrings.LookupString(-46777017)
