@@ -23,8 +23,8 @@ Public NotInheritable Class InstalledAppsScanner
     ''' <summary>
     ''' Set registry key to open registry services.
     ''' </summary>
-    ''' <remarks></remarks>
-    Private myKey As RegistryKey = Registry.LocalMachine.OpenSubKey(My.Resources.Reg_Uninstall, True)
+    ''' <remarks>A fresh Mono registry has no Uninstall key, so it is created when missing.</remarks>
+    Private myKey As RegistryKey = Registry.LocalMachine.CreateSubKey(My.Resources.Reg_Uninstall)
 
 #Region "Subroutines"
     ''' <summary>
