@@ -235,7 +235,7 @@ Partial Class MainForm
         Me.Btn_SeeElements.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.Btn_SeeElements.Text = "Elements"
         Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.SplitContainer1.Size = New System.Drawing.Size(960, 514)
+        Me.SplitContainer1.Size = New System.Drawing.Size(880, 474)
         Me.SplitContainer1.SplitterDistance = 150
         Me.SplitContainer1.Panel1.Controls.Add(Me.TreeView1)
         Me.SplitContainer1.Panel1.Controls.Add(Me.Btn_SeeElements)
@@ -248,9 +248,9 @@ Partial Class MainForm
         Me.Btn_SeeDetails.Dock = System.Windows.Forms.DockStyle.Right
         Me.Btn_SeeDetails.Text = "Details"
         Me.SplitContainer2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.SplitContainer2.Size = New System.Drawing.Size(806, 514)
+        Me.SplitContainer2.Size = New System.Drawing.Size(726, 474)
         Me.SplitContainer2.Orientation = System.Windows.Forms.Orientation.Horizontal
-        Me.SplitContainer2.SplitterDistance = 380
+        Me.SplitContainer2.SplitterDistance = 350
         Me.SplitContainer2.Panel1.Controls.Add(Me.TaskList)
         Me.SplitContainer2.Panel2.Controls.Add(Me.TextBox4)
         Me.SplitContainer2.Panel2.Controls.Add(Me.Pic_Shortcut)
@@ -260,7 +260,7 @@ Partial Class MainForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0F, 13.0F)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(960, 560)
+        Me.ClientSize = New System.Drawing.Size(880, 520)
         Me.Controls.Add(Me.SplitContainer1)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.ToolStrip1)
