@@ -6,7 +6,7 @@ Imports System.Text
 ''' Writes the registry to a .reg file and reads one back into it, through Microsoft.Win32.Registry
 ''' (there is no regedit to do it).
 ''' </summary>
-Friend Module DataFile
+Public Module DataFile
     Private ReadOnly Hives As RegistryKey() = {Registry.ClassesRoot, Registry.CurrentUser, Registry.LocalMachine, Registry.Users}
     Private Const Header As String = "Windows Registry Editor Version 5.00"
 
@@ -29,10 +29,15 @@ Friend Module DataFile
 
     ''' <summary>Writes every key and value of the registry to a .reg file.</summary>
     Public Sub Export(ByVal path As String)
+        Export(path, Hives)
+    End Sub
+
+    ''' <summary>Writes the given keys, with their subkeys and values, to a .reg file.</summary>
+    Public Sub Export(ByVal path As String, ByVal ParamArray keys As RegistryKey())
         Using writer As New StreamWriter(path, False, Encoding.Unicode)
             writer.WriteLine(Header)
-            For Each hive As RegistryKey In Hives
-                ExportKey(writer, hive)
+            For Each key As RegistryKey In keys
+                ExportKey(writer, key)
             Next
         End Using
     End Sub
