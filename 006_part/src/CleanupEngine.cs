@@ -1,3 +1,4 @@
+extern alias DupFinder;
 using System;
 using System.Collections;
 using System.IO;
@@ -181,16 +182,16 @@ public sealed partial class CleanupEngine
 		{
 			if (Path.GetExtension(path).ToLower() == StringResources.ResolveString(-1199450772))
 			{
-				ShortcutPath shortcut = new ShortcutPath(path);
+				clsShortcut.ShellShortcut shortcut = new clsShortcut.ShellShortcut(path);
 				// Takes the first character of the target's file name; an empty name throws, the
 				// catch returns false, and the shortcut is kept.
-				char firstChar = Path.GetFileNameWithoutExtension(shortcut.GetTarget())[0];
-				if (firstChar.ToString() != StringResources.ResolveString(-1199450765) && !File.Exists(shortcut.GetTarget()) && !Directory.Exists(shortcut.GetTarget()))
+				char firstChar = Path.GetFileNameWithoutExtension(shortcut.Path)[0];
+				if (firstChar.ToString() != StringResources.ResolveString(-1199450765) && !File.Exists(shortcut.Path) && !Directory.Exists(shortcut.Path))
 				{
 					// Retries the target with its first character, the drive letter of an absolute
 					// target, swapped for the shortcut's own, so a shortcut whose files moved to
 					// another drive is not reported.
-					if (!File.Exists(path[0].ToString() + shortcut.GetTarget().Remove(0, 1)))
+					if (!File.Exists(path[0].ToString() + shortcut.Path.Remove(0, 1)))
 					{
 						return true;
 					}
@@ -225,7 +226,8 @@ public sealed partial class CleanupEngine
 					string tempPath = Path.GetTempPath().ToLower();
 					// Builds the Windows temp path from the parent of the system directory, the
 					// same path CleanAll empties.
-					string windowsTempPath = (Directory.GetParent(Environment.SystemDirectory).ToString() + StringResources.ResolveString(-1199450757)).ToLower();
+					// Mono has no system directory; the user's temp path then stands alone.
+					string windowsTempPath = Environment.SystemDirectory.Length == 0 ? tempPath : (Directory.GetParent(Environment.SystemDirectory).ToString() + StringResources.ResolveString(-1199450757)).ToLower();
 					if (path.ToLower().Contains(tempPath) || path.ToLower().Contains(windowsTempPath))
 					{
 						return true;
@@ -268,8 +270,8 @@ public sealed partial class CleanupEngine
 			{
 				// The matcher is rebuilt for each pattern and each path; a pattern that throws is
 				// ignored and the next one is tried.
-				LeftoverPattern matcher = new LeftoverPattern(pattern.ToLower(), true);
-				if (matcher.IsMatch(Path.GetFileName(path).ToLower()))
+				DupFinder::NameFilter matcher = new DupFinder::NameFilter(pattern.ToLower(), true);
+				if (matcher.em(Path.GetFileName(path).ToLower()))
 				{
 					return true;
 				}
@@ -544,7 +546,11 @@ public sealed partial class CleanupEngine
 			if (JunkCleaner.Options.CleanTempFolder)
 			{
 				CleanFolderContents(Path.GetTempPath());
-				CleanFolderContents(Directory.GetParent(Environment.SystemDirectory).ToString() + StringResources.ResolveString(-1199450757));
+				// Mono has no system directory, so there is no Windows temp folder beside it.
+				if (Environment.SystemDirectory.Length > 0)
+				{
+					CleanFolderContents(Directory.GetParent(Environment.SystemDirectory).ToString() + StringResources.ResolveString(-1199450757));
+				}
 			}
 			if (JunkCleaner.Options.ScanUserProfiles)
 			{

@@ -1,3 +1,4 @@
+extern alias DupFinder;
 using System;
 using System.Collections.Generic;
 using System.Diagnostics;
@@ -703,7 +704,7 @@ public sealed class MainForm2 : Form
     }
     private void InitializeView()
     {
-        this.Text = AppInfo.ey();
+        this.Text = DupFinder::AppInfo.GetProductName();
         this.Icon = Resources2.GetFormIcon();
         this.initialFormWidth = this.Width;
         this.initialColumnWidth = this.fileGrid.Columns[2].Width;
@@ -835,13 +836,13 @@ public sealed class MainForm2 : Form
                 // ratio. This relies on hp producing a value that Double.Parse accepts in the
                 // current culture. For example, 50 free out of 200 total gives 0.25, which the
                 // format string then renders.
-                var freeSpace = Double.Parse(SizeFormatter.hp(n.TotalFreeSpace));
-                var totalSpace = Double.Parse(SizeFormatter.hp(n.TotalSize));
+                var freeSpace = Double.Parse(DupFinder::DriveSpaceFormatter.FormatGigabytes(n.TotalFreeSpace));
+                var totalSpace = Double.Parse(DupFinder::DriveSpaceFormatter.FormatGigabytes(n.TotalSize));
                 // A drive whose formatted total parses as zero gives Infinity or NaN here instead
                 // of throwing.
                 var freeSpacePercent = freeSpace / totalSpace;
-                items[4] = SizeFormatter.hp(n.TotalSize) + StringResources.ResolveString(-1199448676);
-                items[5] = SizeFormatter.hp(n.TotalFreeSpace) + StringResources.ResolveString(-1199448670) + string.Format(StringResources.ResolveString(-1199448663), freeSpacePercent);
+                items[4] = DupFinder::DriveSpaceFormatter.FormatGigabytes(n.TotalSize) + StringResources.ResolveString(-1199448676);
+                items[5] = DupFinder::DriveSpaceFormatter.FormatGigabytes(n.TotalFreeSpace) + StringResources.ResolveString(-1199448670) + string.Format(StringResources.ResolveString(-1199448663), freeSpacePercent);
 
                 var i = new ListViewItem(items);
                 try
@@ -849,7 +850,7 @@ public sealed class MainForm2 : Form
                     // Icon lookup failures leave the item without an image and do not stop the
                     // listing. The image index is the last one added to driveIcons, which is never
                     // cleared, so icons build up across reloads while the indexes stay valid.
-                    var icon = IconProvider.ev(items[0], IconProvider.IconSize.SmallIcon, string.Empty);
+                    var icon = DupFinder::NativeIcons.GetShellFileIcon(items[0], DupFinder::FileAttributeFlags.SmallIcon, string.Empty);
                     this.driveIcons.Images.Add(icon);
                     i.ImageIndex = this.driveIcons.Images.Count - 1;
                 }
@@ -871,7 +872,8 @@ public sealed class MainForm2 : Form
         // re-checked by their trimmed root names.
         if (Session.ml.mr.Count == 0)
         {
-            char ch = Environment.SystemDirectory.ToLower()[0];
+            // Mono's SystemDirectory is empty; the separator then stands for the root drive.
+            char ch = (Environment.SystemDirectory + Path.DirectorySeparatorChar).ToLower()[0];
             foreach (ListViewItem i in this.listView1.Items)
             {
                 if (i.Text.ToLower()[0] == ch)
@@ -923,8 +925,8 @@ public sealed class MainForm2 : Form
     {
         // The deletion mode and target folder are copied from the session into the cleaner options
         // on every call, so changes made in the option dialogs apply to the next clean.
-        JunkCleaner.Options.nu = Session.ml.mq;
-        JunkCleaner.Options.nv = Session.ml.ms;
+        JunkCleaner.Options.DeleteMode = Session.ml.mq;
+        JunkCleaner.Options.ReportPath = Session.ml.ms;
 
         if (MessageBox.Show(this, StringResources.ResolveString(-1199448762), StringResources.ResolveString(-1199448807), MessageBoxButtons.YesNo, MessageBoxIcon.Warning) == DialogResult.No)
         {
@@ -968,10 +970,10 @@ public sealed class MainForm2 : Form
         {
             int i = 0;
             this.progressDialog = new ProgressDialog();
-            if (JunkCleaner.Options.nu == JunkFilesCleaner.JunkDeleteType.Delete)
+            if (JunkCleaner.Options.DeleteMode == JunkFilesCleaner.JunkDeleteType.Delete)
             {
-                this.progressDialog.bz(ProgressDialog.be.FileNuke);
-                this.progressDialog.bz(0, StringResources.ResolveString(-1199451189), StringResources.ResolveString(-1199451164));
+                this.progressDialog.SetAnimation(ProgressAnimation.efShield);
+                this.progressDialog.StartWithLines(0, StringResources.ResolveString(-1199451189), StringResources.ResolveString(-1199451164));
                 Application.DoEvents();
                 this.statusLabel.Text = StringResources.ResolveString(-1199451254);
                 Application.DoEvents();
@@ -979,7 +981,7 @@ public sealed class MainForm2 : Form
                 {
                     // bz returns true when the progress dialog was cancelled, and that ends the
                     // loop before the current item.
-                    if (this.progressDialog.bz(i, items.Count, StringResources.ResolveString(-1199451219) + item))
+                    if (this.progressDialog.UpdateProgress(i, items.Count, StringResources.ResolveString(-1199451219) + item))
                     {
                         break;
                     }
@@ -991,7 +993,7 @@ public sealed class MainForm2 : Form
                         // and the loop breaks on the third.
                         if (licensed == false && this.clearedCount >= 5)
                         {
-                            this.progressDialog.qk();
+                            this.progressDialog.StopDialog();
                             Application.DoEvents();
                             Application.DoEvents();
                             this.statusLabel.Text = StringResources.ResolveString(-1199448774);
@@ -1013,7 +1015,7 @@ public sealed class MainForm2 : Form
                         // Only a return value of zero counts as cleared. The row is removed
                         // afterwards either way, so an item that failed or threw still leaves the
                         // grid and is not offered again until the next scan.
-                        if (FileOperations.DeleteFileSilently(ref fName, false) == 0)
+                        if (DupFinder::ShellFileOperation.DeleteFiles(ref fName, false) == 0)
                         {
                             this.clearedCount++;
                         }
@@ -1029,23 +1031,23 @@ public sealed class MainForm2 : Form
                     Application.DoEvents();
                 }
             }
-            else if (JunkCleaner.Options.nu == JunkFilesCleaner.JunkDeleteType.Recycle)
+            else if (JunkCleaner.Options.DeleteMode == JunkFilesCleaner.JunkDeleteType.Recycle)
             {
                 // Before recycling, the user may confirm a call to CleanupService.cw. The fixed
                 // three-second pause gives it time before the first file is touched.
                 if (MessageBox.Show(this, StringResources.ResolveString(-1199451305), StringResources.ResolveString(-1199451271), MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes)
                 {
-                    CleanupService.cw();
+                    DupFinder::RecycleBinEmptier.EmptyRecycleBin();
                     Thread.Sleep(3000);
                 }
-                this.progressDialog.bz(ProgressDialog.be.FileDelete);
-                this.progressDialog.bz(0, StringResources.ResolveString(-1199451189), StringResources.ResolveString(-1199451371), items.Count);
+                this.progressDialog.SetAnimation(ProgressAnimation.efShield);
+                this.progressDialog.StartDialog(0, StringResources.ResolveString(-1199451189), StringResources.ResolveString(-1199451371), items.Count);
                 Application.DoEvents();
                 this.statusLabel.Text = StringResources.ResolveString(-1199451334);
                 Application.DoEvents();
                 foreach (var item in items)
                 {
-                    if (this.progressDialog.bz(i, items.Count, StringResources.ResolveString(-1199451219) + item))
+                    if (this.progressDialog.UpdateProgress(i, items.Count, StringResources.ResolveString(-1199451219) + item))
                     {
 
                         break;
@@ -1054,7 +1056,7 @@ public sealed class MainForm2 : Form
                     {
                         if (licensed == false && this.clearedCount >= 5)
                         {
-                            this.progressDialog.qk();
+                            this.progressDialog.StopDialog();
                             Application.DoEvents();
                             Application.DoEvents();
                             this.statusLabel.Text = StringResources.ResolveString(-1199448774);
@@ -1073,7 +1075,7 @@ public sealed class MainForm2 : Form
                             break;
                         }
                         var fName = item;
-                        if (FileOperations.DeleteFile(ref fName, false) == 0)
+                        if (DupFinder::ShellFileOperation.RecycleFiles(ref fName, false) == 0)
                         {
                             this.clearedCount++;
                         }
@@ -1087,24 +1089,24 @@ public sealed class MainForm2 : Form
                     Application.DoEvents();
                 }
             }
-            else if (JunkCleaner.Options.nu == JunkFilesCleaner.JunkDeleteType.MoveToFolder)
+            else if (JunkCleaner.Options.DeleteMode == JunkFilesCleaner.JunkDeleteType.MoveToFolder)
             {
                 // This repeats the condition of the enclosing branch, so it is always true here.
-                if (JunkCleaner.Options.nu == JunkFilesCleaner.JunkDeleteType.MoveToFolder)
+                if (JunkCleaner.Options.DeleteMode == JunkFilesCleaner.JunkDeleteType.MoveToFolder)
                 {
                     // An empty target folder falls back to a folder under the application's
                     // startup path. If the configured folder cannot be created, the fallback
                     // folder is created instead, but nv still points to the configured folder, so
                     // MoveFolder receives that path.
-                    if (JunkCleaner.Options.nv == string.Empty)
+                    if (JunkCleaner.Options.ReportPath == string.Empty)
                     {
-                        JunkCleaner.Options.nv = Application.StartupPath + StringResources.ResolveString(-1199452728);
+                        JunkCleaner.Options.ReportPath = Application.StartupPath + StringResources.ResolveString(-1199452728);
                     }
-                    if (!Directory.Exists(JunkCleaner.Options.nv))
+                    if (!Directory.Exists(JunkCleaner.Options.ReportPath))
                     {
                         try
                         {
-                            Directory.CreateDirectory(JunkCleaner.Options.nv);
+                            Directory.CreateDirectory(JunkCleaner.Options.ReportPath);
                         }
                         catch
                         {
@@ -1113,15 +1115,15 @@ public sealed class MainForm2 : Form
                     }
                 }
 
-                this.progressDialog.bz(ProgressDialog.be.FileMove);
-                this.progressDialog.bz(0, StringResources.ResolveString(-1199451917), StringResources.ResolveString(-1199452018));
+                this.progressDialog.SetAnimation(ProgressAnimation.efShield);
+                this.progressDialog.StartWithLines(0, StringResources.ResolveString(-1199451917), StringResources.ResolveString(-1199452018));
                 Application.DoEvents();
                 this.statusLabel.Text = StringResources.ResolveString(-1199451979);
                 Application.DoEvents();
                 foreach (var item in items)
                 {
 
-                    if (this.progressDialog.bz(i, items.Count, StringResources.ResolveString(-1199452051) + item))
+                    if (this.progressDialog.UpdateProgress(i, items.Count, StringResources.ResolveString(-1199452051) + item))
                     {
                         break;
                     }
@@ -1129,7 +1131,7 @@ public sealed class MainForm2 : Form
                     {
                         if (licensed == false && this.clearedCount >= 5)
                         {
-                            this.progressDialog.qk();
+                            this.progressDialog.StopDialog();
                             Application.DoEvents();
                             Application.DoEvents();
                             this.statusLabel.Text = StringResources.ResolveString(-1199448774);
@@ -1149,7 +1151,7 @@ public sealed class MainForm2 : Form
                         }
                         // MoveFolder is used for every item in this mode, whether the path is a
                         // file or a folder.
-                        if (FileOperations.MoveFolder(item, JunkCleaner.Options.nv, false, true) == 0)
+                        if (DupFinder::ShellFileOperation.MoveDirectory(item, JunkCleaner.Options.ReportPath, false, true) == 0)
                         {
                             this.clearedCount++;
                         }
@@ -1222,18 +1224,18 @@ public sealed class MainForm2 : Form
             MessageBox.Show(this, StringResources.ResolveString(-1199451754), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
             return;
         }
-        // The checked drive names are handed to the scan through Options.nd. ConfigureDialog is
+        // The checked drive names are handed to the scan through Options.IncludedPaths. ConfigureDialog is
         // modal, and nd, ne and nf are cleared only after it closes, so the scan sees the drives
         // while the dialog is open and the next scan starts from empty lists.
         foreach (ListViewItem item in this.listView1.CheckedItems)
         {
-            JunkCleaner.Options.nd.Add(item.Text);
+            JunkCleaner.Options.IncludedPaths.Add(item.Text);
         }
         new ConfigureDialog().ShowDialog(this);
 
-        JunkCleaner.Options.ne.Clear();
-        JunkCleaner.Options.nf.Clear();
-        JunkCleaner.Options.nd.Clear();
+        JunkCleaner.Options.ExcludedFileNames.Clear();
+        JunkCleaner.Options.ExcludedPathParts.Clear();
+        JunkCleaner.Options.IncludedPaths.Clear();
         this.UpdateCommandStates();
     }
     private void UpdateCommandStates()
@@ -1304,13 +1306,13 @@ public sealed class MainForm2 : Form
         // form, so other threads can write to the grid, tree and status label directly.
         Control.CheckForIllegalCrossThreadCalls = false;
         ConfigureDialog.df = this;
-        this.statusLabel.Text = StringResources.ResolveString(-1199450417) + AppInfo.ey();
+        this.statusLabel.Text = StringResources.ResolveString(-1199450417) + DupFinder::AppInfo.GetProductName();
         this.LoadDrives();
         // These three lists must exist before StartScan adds drive names to nd and clears ne and
         // nf. Creating them here, after LoadDrives, keeps a scan from starting against null lists.
-        JunkCleaner.Options.nf = new System.Collections.ArrayList();
-        JunkCleaner.Options.ne = new System.Collections.ArrayList();
-        JunkCleaner.Options.nd = new System.Collections.ArrayList();
+        JunkCleaner.Options.ExcludedPathParts = new System.Collections.ArrayList();
+        JunkCleaner.Options.ExcludedFileNames = new System.Collections.ArrayList();
+        JunkCleaner.Options.IncludedPaths = new System.Collections.ArrayList();
 
         this.UpdateCommandStates();
     }
@@ -1350,7 +1352,7 @@ public sealed class MainForm2 : Form
         Session.ml.mr.Clear();
         foreach (ListViewItem checkedItem in this.listView1.CheckedItems)
         {
-            Session.ml.mr.Add(new JunkDrive(checkedItem.Text));
+            Session.ml.mr.Add(new DupFinder::SerializableString(checkedItem.Text));
         }
 
     }
@@ -1477,7 +1479,7 @@ public sealed class MainForm2 : Form
         try
         {
             String fPath = this.fileGrid.SelectedRows[0].Cells[2].Value.ToString();
-            ShellLauncher.oi(fPath);
+            DupFinder::ShellHelper.OpenPath(fPath);
         }
         catch (Exception ex)
         {
@@ -1499,7 +1501,7 @@ public sealed class MainForm2 : Form
                 MessageBox.Show(this, StringResources.ResolveString(-1199456238), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Information);
                 return;
             }
-            Session.ml.mp.Add(new FileTarget(path));
+            Session.ml.mp.Add(new DupFinder::SerializableText(path));
             MessageBox.Show(this, StringResources.ResolveString(-1199450386), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Information);
         }
         else if (System.IO.Directory.Exists(path))
@@ -1509,7 +1511,7 @@ public sealed class MainForm2 : Form
                 MessageBox.Show(this, StringResources.ResolveString(-1199456147), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Information);
                 return;
             }
-            Session.ml.mo.Add(new FolderTarget(path));
+            Session.ml.mo.Add(new DupFinder::SerializableText(path));
             MessageBox.Show(this, StringResources.ResolveString(-1199450469), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Information);
         }
         else

@@ -1,0 +1,21 @@
+extern alias DupFinder;
+using System.IO;
+
+public sealed partial class CleanupEngine
+{
+	/// <summary>
+	/// A file is junk when its name matches one of the search masks and it is not on the skip-files
+	/// list.
+	/// </summary>
+	private bool IsJunkFile(string path)
+	{
+		foreach (string mask in JunkCleaner.Options.ExcludedFileNames)
+		{
+			if (new DupFinder::NameFilter(mask, true).em(Path.GetFileName(path)))
+			{
+				return !Session.ml.mp.Contains(path);
+			}
+		}
+		return false;
+	}
+}
