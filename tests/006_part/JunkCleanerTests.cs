@@ -1,0 +1,292 @@
+extern alias DupFinder;
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using JunkFilesCleaner;
+using Microsoft.Win32;
+using Xunit;
+
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
+public class JunkCleanerTests : IDisposable
+{
+	private string root = Path.Combine(Path.GetTempPath(), "jfc-" + Guid.NewGuid().ToString("N"));
+	private string scan;
+	private Timer answerer = new Timer { Interval = 100 };
+	private List<string> boxes = new List<string>();
+
+	/// <summary>
+	/// Message box captions (hidden texts, so their ids) and the answer the tests give.
+	/// </summary>
+	private Dictionary<string, DialogResult> answers = new Dictionary<string, DialogResult>
+	{
+		{ "-1199448807", DialogResult.Yes },  // confirm the clean
+		{ "-1199451587", DialogResult.Yes },  // trial notice
+		{ "-1199451271", DialogResult.No },   // empty the recycle bin first?
+		{ "-1199451413", DialogResult.No },   // trial limit: buy?
+		{ "-1199451861", DialogResult.No },   // trial expired: buy?
+		{ "-1199453422", DialogResult.OK },   // information
+		{ "-1199450403", DialogResult.OK },   // error
+	};
+
+	public JunkCleanerTests()
+	{
+		scan = Path.Combine(root, "scan");
+		Directory.CreateDirectory(scan);
+		// The settings file is relative: keep it in this test's folder.
+		Environment.CurrentDirectory = root;
+		Session.ml = new Session();
+		answerer.Tick += delegate
+		{
+			foreach (Form box in Application.OpenForms.Cast<Form>().Where(form => answers.ContainsKey(form.Text)).ToArray())
+			{
+				boxes.Add(box.Text);
+				box.DialogResult = answers[box.Text];
+			}
+		};
+		answerer.Start();
+	}
+
+	public void Dispose()
+	{
+		answerer.Stop();
+		foreach (Form form in Application.OpenForms.Cast<Form>().ToArray())
+		{
+			form.Close();
+		}
+		Environment.CurrentDirectory = Path.GetTempPath();
+		Directory.Delete(root, true);
+	}
+
+	private string Write(string name, string content)
+	{
+		string path = Path.Combine(scan, name);
+		Directory.CreateDirectory(Path.GetDirectoryName(path));
+		File.WriteAllText(path, content);
+		return path;
+	}
+
+	private static T Field<T>(object owner, string name)
+	{
+		return (T)owner.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(owner);
+	}
+
+	private static void Call(object owner, string name)
+	{
+		owner.GetType().GetMethod(name, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(owner, new object[] { null, EventArgs.Empty }.Take(name.EndsWith("_Click") ? 2 : 0).ToArray());
+	}
+
+	private static MainForm2 Open()
+	{
+		MainForm2 form = new MainForm2();
+		form.Show();
+		return form;
+	}
+
+	/// <summary>
+	/// Scans the test folder, as the one checked drive, for the given kinds.
+	/// </summary>
+	private MainForm2 Scan(MainForm2 form, params CleanupSearchKind[] kinds)
+	{
+		ListView drives = Field<ListView>(form, "listView1");
+		foreach (ListViewItem drive in drives.Items)
+		{
+			drive.Checked = false;
+		}
+		drives.Items.Add(scan).Checked = true;
+		foreach (TreeNode node in form.scanTree.Nodes[0].Nodes)
+		{
+			node.Checked = kinds.Contains((CleanupSearchKind)node.Tag);
+		}
+		Call(form, "StartScan");
+		return form;
+	}
+
+	private static string[] Found(MainForm2 form)
+	{
+		return form.fileGrid.Rows.Cast<DataGridViewRow>().Select(row => Path.GetFileName((string)row.Cells[2].Value)).OrderBy(name => name).ToArray();
+	}
+
+	private static void Select(MainForm2 form, string name)
+	{
+		form.fileGrid.Rows.Cast<DataGridViewRow>().Single(row => Path.GetFileName((string)row.Cells[2].Value) == name).Selected = true;
+	}
+
+	private static bool[] Checks(MainForm2 form)
+	{
+		return form.fileGrid.Rows.Cast<DataGridViewRow>().Select(row => (bool)row.Cells[0].Value).ToArray();
+	}
+
+	[Fact]
+	public void StartListsTheDrivesAndAnExpiredTrialExits()
+	{
+		MainForm2 form = Open();
+		ListView drives = Field<ListView>(form, "listView1");
+		Assert.NotEmpty(drives.Items);
+		// With no saved drives the root drive is checked.
+		Assert.True(drives.Items.Cast<ListViewItem>().Single(drive => drive.Text == "/").Checked);
+		form.Close();
+
+		object firstRun = Registry.GetValue(@"HKEY_LOCAL_MACHINE\" + Prerequisites.KeyPath, "FirstRun", null);
+		Registry.SetValue(@"HKEY_LOCAL_MACHINE\" + Prerequisites.KeyPath, "FirstRun", DateTime.Now.AddDays(-30).ToFileTime().ToString());
+		try
+		{
+			Assert.Equal(0, Prerequisites.rw());
+			form = Open();
+			Application.DoEvents();
+			Assert.Contains("-1199451861", boxes);
+			Assert.False(form.Visible);
+		}
+		finally
+		{
+			using (RegistryKey key = Registry.LocalMachine.CreateSubKey(Prerequisites.KeyPath))
+			{
+				if (firstRun == null)
+				{
+					key.DeleteValue("FirstRun");
+				}
+				else
+				{
+					key.SetValue("FirstRun", firstRun);
+				}
+			}
+			// Application.Exit leaves a quit message on this thread; it is taken here.
+			Application.DoEvents();
+		}
+	}
+
+	[Theory]
+	[InlineData(CleanupSearchKind.search_by_custom_masks, "junk.tmp")]
+	[InlineData(CleanupSearchKind.search_empty_files, "empty.dat")]
+	[InlineData(CleanupSearchKind.search_empty_folder, "emptyfolder")]
+	public void ScanListsExactlyTheJunkOfEachKind(CleanupSearchKind kind, string junk)
+	{
+		Session.ml.Masks.Add("*.TMP");
+		Write("junk.tmp", "junk");
+		Write("keep.txt", "keep");
+		Write("empty.dat", "");
+		Write("full/inner.txt", "keep");
+		Directory.CreateDirectory(Path.Combine(scan, "emptyfolder"));
+		MainForm2 form = Scan(Open(), kind);
+		Assert.Equal(new[] { junk }, Found(form));
+		Assert.Equal(new[] { true }, Checks(form));
+	}
+
+	[Fact]
+	public void SelectAndUnselectAllAndOne()
+	{
+		Session.ml.Masks.Add("*.tmp");
+		Write("a.tmp", "a");
+		Write("b.tmp", "b");
+		MainForm2 form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
+		Call(form, "UnselectAllButton_Click");
+		Assert.Equal(new[] { false, false }, Checks(form));
+		Assert.False(Field<ToolStripButton>(form, "toolStripButton2").Enabled);
+		form.fileGrid.Rows[1].Selected = true;
+		Call(form, "SelectItemMenuItem_Click");
+		Assert.Equal(new[] { false, true }, Checks(form));
+		Call(form, "SelectAllMenuItem_Click");
+		Assert.Equal(new[] { true, true }, Checks(form));
+		Assert.False(Field<ToolStripButton>(form, "toolStripButton1").Enabled);
+		Call(form, "UnselectItemMenuItem_Click");
+		Assert.Equal(new[] { true, false }, Checks(form));
+	}
+
+	[Theory]
+	[InlineData(JunkDeleteType.Delete)]
+	[InlineData(JunkDeleteType.Recycle)]
+	[InlineData(JunkDeleteType.MoveToFolder)]
+	public void CleanRemovesTheCheckedJunkAndItsRows(JunkDeleteType deleteType)
+	{
+		Session.ml.Masks.Add("*.tmp");
+		Session.ml.mq = deleteType;
+		Session.ml.ms = Path.Combine(root, "moved");
+		Write("a.tmp", "a");
+		Write("b.tmp", "b");
+		Write("keep.txt", "keep");
+		MainForm2 form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
+		Call(form, "DeleteButton_Click");
+		Assert.Empty(Found(form));
+		Assert.Equal(new[] { "keep.txt" }, Directory.GetFiles(scan).Select(Path.GetFileName));
+		if (deleteType == JunkDeleteType.MoveToFolder)
+		{
+			Assert.Equal(2, Directory.GetFiles(Session.ml.ms).Length);
+		}
+	}
+
+	[Fact]
+	public void TrialCopyCleansAtMostFiveItemsAScan()
+	{
+		Session.ml.Masks.Add("*.tmp");
+		Session.ml.mq = JunkDeleteType.Delete;
+		for (int i = 0; i < 7; i++)
+		{
+			Write(i + ".tmp", "junk");
+		}
+		MainForm2 form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
+		Call(form, "DeleteButton_Click");
+		Assert.Equal(2, Directory.GetFiles(scan).Length);
+		Assert.Equal(2, form.fileGrid.Rows.Count);
+		Assert.Contains("-1199451413", boxes);
+	}
+
+	[Fact]
+	public void OpenItemAndFolderAndSkippedItemsAreNotFoundAgain()
+	{
+		Session.ml.Masks.Add("*.tmp");
+		Write("a.tmp", "a");
+		Write("b.tmp", "b");
+		Directory.CreateDirectory(Path.Combine(scan, "emptyfolder"));
+		MainForm2 form = Scan(Open(), CleanupSearchKind.search_by_custom_masks, CleanupSearchKind.search_empty_folder);
+		Assert.Equal(new[] { "a.tmp", "b.tmp", "emptyfolder" }, Found(form));
+		Select(form, "a.tmp");
+		Call(form, "OpenItemMenuItem_Click");
+		Call(form, "OpenLocationMenuItem_Click");
+		Assert.DoesNotContain("-1199450403", boxes);
+		Call(form, "AddToSkipMenuItem_Click");
+		Select(form, "emptyfolder");
+		Call(form, "AddToSkipMenuItem_Click");
+		Scan(form, CleanupSearchKind.search_by_custom_masks, CleanupSearchKind.search_empty_folder);
+		Assert.Equal(new[] { "b.tmp" }, Found(form));
+	}
+
+	private static void Click(Form dialog, string text)
+	{
+		dialog.Controls.OfType<Button>().First(button => button.Text == text).PerformClick();
+	}
+
+	[Fact]
+	public void OptionDialogsChangeMasksDeleteModeAndSkipListsAndTheyPersist()
+	{
+		Session.ml.mp.Add(new DupFinder::SerializableText("/x/skipped.tmp"));
+		Session.ml.mo.Add(new DupFinder::SerializableText("/x/folder"));
+		GeneralOptionsDialog masks = new GeneralOptionsDialog();
+		masks.Show();
+		masks.maskTextBox.Text = "*.bak";
+		Click(masks, "Add");
+		Click(masks, "OK");
+		MainForm fileOptions = new MainForm();
+		fileOptions.Show();
+		fileOptions.moveRadioButton.Checked = true;
+		fileOptions.folderTextBox.Text = "/x/moved";
+		Click(fileOptions, "OK");
+		AboutDialog skipLists = new AboutDialog();
+		skipLists.Show();
+		skipLists.filesList.SelectedIndex = 0;
+		Click(skipLists, "Remove");
+		Click(skipLists, "OK");
+
+		// Restart: the settings are loaded from the saved file again.
+		Session.ml = null;
+		typeof(Session).TypeInitializer.Invoke(null, null);
+		Assert.Equal(new[] { "*.bak" }, Session.ml.Masks.Cast<string>());
+		Assert.Equal(JunkDeleteType.MoveToFolder, Session.ml.mq);
+		Assert.Equal("/x/moved", Session.ml.ms);
+		Assert.Equal(0, Session.ml.mp.Count);
+		Assert.True(Session.ml.mo.Contains("/x/folder"));
+	}
+}
