@@ -27,6 +27,10 @@ Public Class FileTypeRegistrarTests
             Next
         Finally
             registrar.Unregister()
+            ' The default icon and verb keys stand beside the ProgId key, under names that begin with it.
+            For Each name As String In Registry.ClassesRoot.GetSubKeyNames()
+                If name.StartsWith("FspTests.Document", StringComparison.OrdinalIgnoreCase) Then Registry.ClassesRoot.DeleteSubKeyTree(name)
+            Next
         End Try
         Assert.Null(Registry.ClassesRoot.OpenSubKey(registrar.GetExtension()))
         Assert.Null(Registry.ClassesRoot.OpenSubKey("FspTests.Document"))
