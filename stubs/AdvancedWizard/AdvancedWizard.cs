@@ -39,9 +39,6 @@ namespace ScbSoftware.Windows.Forms
         /// <summary>The pages, in the order the wizard steps through them.</summary>
         public Control.ControlCollection WizardPages => body.Controls;
 
-        /// <summary>The index of the page shown; -1 before the first ShowPage.</summary>
-        public int CurrentPageIndex => current;
-
         public void ShowPage(int index)
         {
             if (index < 0 || index >= body.Controls.Count) return;
