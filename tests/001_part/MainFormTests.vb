@@ -15,11 +15,11 @@ Public Class MainFormTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(folder, True)
-        ' Every MainForm registers the association on load; it is removed after each test.
-        Dim registrar As New FileTypeRegistrar()
-        registrar.SetExtension(Crypto.EncryptedExtension)
-        registrar.SetProgId(Crypto.EncryptedExtension)
-        registrar.Unregister()
+        ' Every MainForm registers the association on load: its keys (the extension, the ProgId
+        ' and the keys named after it) are removed after each test.
+        For Each name As String In Registry.ClassesRoot.GetSubKeyNames()
+            If name.IndexOf(Crypto.EncryptedExtension, StringComparison.OrdinalIgnoreCase) >= 0 Then Registry.ClassesRoot.DeleteSubKeyTree(name)
+        Next
     End Sub
 
     Private Function NewFile(ByVal name As String, ByVal text As String) As String
@@ -136,16 +136,13 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub ColumnClicksSortNaturallyInBothDirections()
-        Using form As New Form()
-            Dim list As New ListView() With {.View = View.Details}
-            list.Columns.Add("")
-            list.Items.AddRange({New ListViewItem("file9"), New ListViewItem("file10"), New ListViewItem("a")})
-            form.Controls.Add(list)
-            form.Show()
-            ListViewSorter.SortByColumn(list, New ColumnClickEventArgs(0))
-            Assert.Equal({"file10", "file9", "a"}, list.Items.Cast(Of ListViewItem)().Select(Function(row) row.Text))
-            ListViewSorter.SortByColumn(list, New ColumnClickEventArgs(0))
-            Assert.Equal({"a", "file9", "file10"}, list.Items.Cast(Of ListViewItem)().Select(Function(row) row.Text))
+        Dim names As String() = {NewFile("file9", ""), NewFile("file10", ""), NewFile("a", "")}
+        Using form As MainForm = OpenMainForm(names)
+            Dim click As Reflection.MethodInfo = GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            click.Invoke(form.Controls("ListView1"), {New ColumnClickEventArgs(0)})
+            Assert.Equal({names(1), names(0), names(2)}, Rows(form).Cast(Of ListViewItem)().Select(Function(row) row.Text))
+            click.Invoke(form.Controls("ListView1"), {New ColumnClickEventArgs(0)})
+            Assert.Equal({names(2), names(0), names(1)}, Rows(form).Cast(Of ListViewItem)().Select(Function(row) row.Text))
         End Using
     End Sub
 
