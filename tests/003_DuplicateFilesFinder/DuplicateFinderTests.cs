@@ -11,12 +11,14 @@ using Xunit;
 public class DuplicateFinderTests : IDisposable
 {
 	private string root = Path.Combine(Path.GetTempPath(), "dff-" + Guid.NewGuid().ToString("N"));
+	private string oldHome = Environment.GetEnvironmentVariable("HOME");
 
 	public DuplicateFinderTests()
 	{
 		Directory.CreateDirectory(root);
-		// The settings file is relative: keep it in this test's folder.
+		// The settings file is relative, and the recycle bin lies under HOME: keep both in this test's folder.
 		Environment.CurrentDirectory = root;
+		Environment.SetEnvironmentVariable("HOME", root);
 		AppState.Instance.DrivesToScan.Clear();
 		AppState.Instance.SkipFolders.Clear();
 		AppState.Instance.FileTypes.Clear();
@@ -30,6 +32,7 @@ public class DuplicateFinderTests : IDisposable
 			form.Close();
 		}
 		Environment.CurrentDirectory = Path.GetTempPath();
+		Environment.SetEnvironmentVariable("HOME", oldHome);
 		Directory.Delete(root, true);
 	}
 
@@ -158,9 +161,10 @@ public class DuplicateFinderTests : IDisposable
 		form.RemoveChecked();
 		Assert.Single(Directory.GetFiles(folder));
 		Assert.Equal(new[] { Path.GetFileName(Directory.GetFiles(folder)[0]) }, Listed(form));
-		if (deleteType == DupDeleteType.MoveToFolder)
+		if (deleteType != DupDeleteType.Delete)
 		{
-			Assert.Equal(2, Directory.GetFiles(AppState.Instance.ScanFolder).Length);
+			string bin = deleteType == DupDeleteType.Recycle ? Path.Combine(root, ".local/share/Trash/files") : AppState.Instance.ScanFolder;
+			Assert.Equal(2, Directory.GetFiles(bin).Length);
 		}
 	}
 

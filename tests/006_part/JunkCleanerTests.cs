@@ -18,6 +18,8 @@ public class JunkCleanerTests : IDisposable
 	private string scan;
 	private Timer answerer = new Timer { Interval = 100 };
 	private List<string> boxes = new List<string>();
+	private string oldHome = Environment.GetEnvironmentVariable("HOME");
+	private bool keyExisted;
 
 	/// <summary>
 	/// Message box captions (hidden texts, so their ids) and the answer the tests give.
@@ -37,8 +39,11 @@ public class JunkCleanerTests : IDisposable
 	{
 		scan = Path.Combine(root, "scan");
 		Directory.CreateDirectory(scan);
-		// The settings file is relative: keep it in this test's folder.
+		// The settings file is relative, and the recycle bin lies under HOME: keep both in this test's folder.
 		Environment.CurrentDirectory = root;
+		Environment.SetEnvironmentVariable("HOME", root);
+		// The trial's first-run time is kept under this key: a key the tests made is removed again.
+		keyExisted = Registry.LocalMachine.OpenSubKey(Prerequisites.KeyPath) != null;
 		Session.ml = new Session();
 		answerer.Tick += delegate
 		{
@@ -59,7 +64,12 @@ public class JunkCleanerTests : IDisposable
 			form.Close();
 		}
 		Environment.CurrentDirectory = Path.GetTempPath();
+		Environment.SetEnvironmentVariable("HOME", oldHome);
 		Directory.Delete(root, true);
+		if (!keyExisted)
+		{
+			Registry.LocalMachine.DeleteSubKeyTree(Prerequisites.KeyPath, false);
+		}
 	}
 
 	private string Write(string name, string content)
@@ -212,9 +222,10 @@ public class JunkCleanerTests : IDisposable
 		Call(form, "DeleteButton_Click");
 		Assert.Empty(Found(form));
 		Assert.Equal(new[] { "keep.txt" }, Directory.GetFiles(scan).Select(Path.GetFileName));
-		if (deleteType == JunkDeleteType.MoveToFolder)
+		if (deleteType != JunkDeleteType.Delete)
 		{
-			Assert.Equal(2, Directory.GetFiles(Session.ml.ms).Length);
+			string bin = deleteType == JunkDeleteType.Recycle ? Path.Combine(root, ".local/share/Trash/files") : Session.ml.ms;
+			Assert.Equal(2, Directory.GetFiles(bin).Length);
 		}
 	}
 
