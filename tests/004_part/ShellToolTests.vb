@@ -10,14 +10,15 @@ Public Class ShellToolTests
         root.DeleteSubKeyTree(name, False)
     End Sub
 
-    ' The trial's install time is the program's own value: each test that touches it puts it back.
+    ' The trial's install time is the program's own value: each test that touches it (a start does)
+    ' puts it back, or removes the key when there was none.
     Private Shared Function KeepInstallTime() As Object
-        Return Registry.LocalMachine.CreateSubKey(Program._lookupText1).GetValue(S(450603881))
+        Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey(Program._lookupText1)
+        Return If(key Is Nothing, Nothing, key.GetValue(S(450603881)))
     End Function
 
     Private Shared Sub SetInstallTime(ByVal value As Object)
-        Dim key As RegistryKey = Registry.LocalMachine.CreateSubKey(Program._lookupText1)
-        If value Is Nothing Then key.DeleteValue(S(450603881), False) Else key.SetValue(S(450603881), value)
+        If value Is Nothing Then DropKey(Registry.LocalMachine, Program._lookupText1) Else Registry.LocalMachine.CreateSubKey(Program._lookupText1).SetValue(S(450603881), value)
     End Sub
 
     Private Shared Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
@@ -26,6 +27,9 @@ Public Class ShellToolTests
 
     <Fact>
     Public Sub StartInsideTrialOpensThemesAndButtonsOpenEachWindowOnce()
+        Dim kept As Object = KeepInstallTime()
+        ' A first start: the program stores its install time and the trial begins.
+        SetInstallTime(Nothing)
         Dim main As New MainForm()
         Try
             main.Show()
@@ -41,6 +45,7 @@ Public Class ShellToolTests
             Assert.Equal(S(450603489), Find(Of Label)(main, S(450603767)).Text)
         Finally
             main.Dispose()
+            SetInstallTime(kept)
         End Try
     End Sub
 
@@ -156,6 +161,7 @@ Public Class ShellToolTests
             Assert.Null(Registry.CurrentUser.OpenSubKey(S(450602853) & item))
         Finally
             DropKey(Registry.CurrentUser, S(450602853) & item)
+            DropKey(Registry.CurrentUser, iconKey)
             DropKey(Registry.CurrentUser, S(450602899) & item)
         End Try
     End Sub
@@ -179,6 +185,7 @@ Public Class ShellToolTests
             Assert.Equal(New String() {S(450609088), S(450607254)}, GetDriveDescription("Q"))
         Finally
             DropKey(Registry.LocalMachine, driveKey)
+            DropKey(Registry.LocalMachine, driveKey & S(450603945))
             DropKey(Registry.LocalMachine, S(450602667))
         End Try
     End Sub
@@ -247,7 +254,7 @@ Public Class ShellToolTests
             SetLocalMachineNumber(7)
             Assert.Equal(7, GetLocalMachineNumber())
         Finally
-            Registry.CurrentUser.OpenSubKey(S(450602597), True).DeleteValue(S(450602515), False)
+            DropKey(Registry.CurrentUser, S(450602597))
             DropKey(Registry.LocalMachine, S(450602435))
         End Try
     End Sub
