@@ -72,6 +72,9 @@ Public Class PartTests
         Dim dialog As Form = CType(GetType(ProgressDialogHost).GetField("_dialog", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(host), Form)
         Assert.Equal("Title", dialog.Text)
         Assert.Contains("Line", dialog.Controls.OfType(Of Label)().Select(Function(l) l.Text))
+        dialog.Show()
+        dialog.Controls.OfType(Of Button)().Single().PerformClick()
+        Assert.Contains("Cancelled", dialog.Controls.OfType(Of Label)().Select(Function(l) l.Text))
         host.Dispose()
         Assert.False(dialog.Visible)
     End Sub
