@@ -42,8 +42,11 @@ Public NotInheritable Class XmlTableTests
             Dim form As New MainForm()
             form.Show()
             Dim list As ListView = CType(form.Controls.Find("lvWebFil", True)(0), ListView)
-            list.Items.Add("*ads*")
-            list.Items.Add("*tracker*")
+            CType(form.Controls.Find("tcMain", True)(0), TabControl).SelectTab("tpAutoCompleter")
+            For Each pattern As String In {"*ads*", "*tracker*"}
+                form.Controls.Find("cbxURLPattern", True)(0).Text = pattern
+                CType(form.Controls.Find("btnFilAdd", True)(0), Button).PerformClick()
+            Next
             CType(form.Controls.Find("btnSave", True)(0), Button).PerformClick()
             form.Dispose()
             Using again As New MainForm()

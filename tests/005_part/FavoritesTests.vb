@@ -8,7 +8,9 @@ Imports System.Threading
 Public NotInheritable Class FavoritesTests
     Implements IDisposable
 
+    Private ReadOnly favoritesMade As Boolean = Not Directory.Exists(FavoritesFolder())
     Private ReadOnly folder As String = Path.Combine(FavoritesFolder(), "005_part tests")
+    Private ReadOnly deadFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "iem_dead.url")
     Private ReadOnly server As New HttpListener()
     Private ReadOnly port As Integer
     Private ReadOnly answers As New List(Of String)
@@ -33,7 +35,9 @@ Public NotInheritable Class FavoritesTests
         answerer.Dispose()
         If window IsNot Nothing Then window.Dispose()
         server.Close()
-        Directory.Delete(folder, True)
+        ' The favorites folder goes too when the test made it (its Dead Links folder with it).
+        Directory.Delete(If(favoritesMade, FavoritesFolder(), folder), True)
+        File.Delete(deadFile)
         MaxThreads = 5
         RunMode = "Yes"
         WaitTimeoutMs = 5000
@@ -126,7 +130,6 @@ Public NotInheritable Class FavoritesTests
         AddFavorite("Missing", "http://127.0.0.1:" & port & "/missing")
         AddFavorite("Closed", "https://127.0.0.1:1/x")
         Dim list As ListView = Open()
-        Dim deadFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "iem_dead.url")
         File.Delete(deadFile)
         ClickLater(Find(Of Button)(window, "Select_Btn"), 10)
         Pump(Function() answers.Count = 2)
@@ -134,7 +137,6 @@ Public NotInheritable Class FavoritesTests
         Assert.Equal({"OK", "Dead", "Dead"}, {"Alive", "Missing", "Closed"}.Select(Function(n) Item(list, n).SubItems(3).Text))
         Assert.Equal({False, True, True}, {"Alive", "Missing", "Closed"}.Select(Function(n) Item(list, n).Checked))
         Dim lines As String() = File.ReadAllText(deadFile).Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
-        File.Delete(deadFile)
         Assert.Equal({"[InternetShortcut]", "Checked with: IE Manager", "URL=about:blank"}, lines.Take(3))
         Assert.Contains("URL=127.0.0.1:1", lines)
         Assert.Contains("URL=127.0.0.1:" & port, lines)
