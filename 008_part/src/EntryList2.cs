@@ -3,10 +3,6 @@ using System.Collections;
 public sealed class EntryList2 : IEnumerable
 {
     private ArrayList entries = new ArrayList();
-    /// <summary>
-    /// The enumerator walks the live list, so adding entries during enumeration throws
-    /// InvalidOperationException.
-    /// </summary>
     public void ac(object entry)
     {
         entries.Add(entry);
@@ -17,6 +13,10 @@ public sealed class EntryList2 : IEnumerable
         get { return entries.Count; }
     }
 
+    /// <summary>
+    /// The enumerator walks the live list, so adding entries during enumeration throws
+    /// InvalidOperationException.
+    /// </summary>
     public IEnumerator GetEnumerator()
     {
         return entries.GetEnumerator();
