@@ -15,6 +15,8 @@ public sealed class MenuForm : Form
 
 	public MenuForm()
 	{
+		// The tiles' own size, after their font scaling, so that none is cut off.
+		Size tilesSize = launcher.ClientSize;
 		launcher.TopLevel = false;
 		launcher.Dock = DockStyle.Fill;
 		launcher.Visible = true;
@@ -32,7 +34,7 @@ public sealed class MenuForm : Form
 		bottomPanel.Controls.Add(licenseLabel);
 		Controls.Add(launcher);
 		Controls.Add(bottomPanel);
-		ClientSize = new Size(547, 372);
+		ClientSize = new Size(tilesSize.Width, tilesSize.Height + bottomPanel.Height);
 		FormBorderStyle = FormBorderStyle.FixedSingle;
 		MaximizeBox = false;
 		Icon = Resources2.GetIcon11();

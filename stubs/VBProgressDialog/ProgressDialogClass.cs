@@ -9,10 +9,8 @@ namespace VBProgressDialog
     [Flags]
     public enum PROGDLG_FLAGS
     {
-        PROGDLG_NORMAL = 0,
         PROGDLG_MODAL = 1,
         PROGDLG_AUTOTIME = 2,
-        PROGDLG_NOTIME = 4,
         PROGDLG_NOMINIMIZE = 8,
         PROGDLG_NOPROGRESSBAR = 0x10
     }

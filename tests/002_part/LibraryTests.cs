@@ -12,6 +12,7 @@ public sealed class LibraryTests : IDisposable
 {
 	private readonly string root = Path.Combine(Path.GetTempPath(), "002_part-" + Guid.NewGuid().ToString("N"));
 	private readonly RegistryAccess.RegistrySettings settings = new RegistryAccess.RegistrySettings();
+	private readonly bool hadSystemKey = Registry.LocalMachine.OpenSubKey("SYSTEM") != null;
 
 	public LibraryTests()
 	{
@@ -25,7 +26,7 @@ public sealed class LibraryTests : IDisposable
 			Registry.CurrentUser.DeleteSubKeyTree(id.ToString(), false);
 		foreach (int id in new[] { -289823038, -289801129, -289814811, -289810655, -289822940, -289823691 })
 			Registry.LocalMachine.DeleteSubKeyTree(id.ToString(), false);
-		Registry.LocalMachine.DeleteSubKeyTree(@"SYSTEM\CurrentControlSet\Services\-289822841", false);
+		Registry.LocalMachine.DeleteSubKeyTree(hadSystemKey ? @"SYSTEM\CurrentControlSet\Services\-289822841" : "SYSTEM", false);
 	}
 
 	[Fact]
