@@ -168,9 +168,12 @@ public sealed class LibraryTests : IDisposable
 	[Fact]
 	public void ServiceThatIsNotDisabledCountsAsAutoStart()
 	{
-		// The disabled mode's name is hidden, so a manual start type read through ServiceControllerEx
-		// counts as auto start, as the code says.
-		Registry.LocalMachine.CreateSubKey(@"SYSTEM\CurrentControlSet\Services\-289822841").SetValue("Start", 3);
+		// Both start mode names are hidden ids: ServiceControllerEx refuses the one that is set, so the
+		// manual start type stays, and read back it counts as auto start, as the code says.
+		RegistryKey service = Registry.LocalMachine.CreateSubKey(@"SYSTEM\CurrentControlSet\Services\-289822841");
+		service.SetValue("Start", 3);
+		settings.SetServiceStartup(false);
+		Assert.Equal(3, service.GetValue("Start"));
 		Assert.True(settings.IsServiceAutoStart());
 	}
 
