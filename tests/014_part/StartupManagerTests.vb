@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The startup manager's jobs, run through MainForm as the program joins them. Each test works on
 ''' its own Run values (HKCU) and shortcuts and removes them, and the keys and folders it created.
@@ -78,11 +76,15 @@ Public Class StartupManagerTests
 
     <Fact>
     Public Sub Start_ListsRegistryAndFolderEntriesWithLocation_AndMarksRunningOnes()
-        SetRunValue(id & "Reg", """" & self & """ --flag")
+        ' Mono names a managed process by its assembly, not by mono: a program the test runs stands
+        ' for the running one.
+        Const program As String = "/bin/sleep"
+        SetRunValue(id & "Reg", """" & program & """ --flag")
         MakeShortcut(id & "Lnk", "/nonexistent/" & id & ".exe")
-        Using form As New MainForm()
+        Using running As Process = Process.Start(program, "60"), form As New MainForm()
+            running.Kill()
             Dim reg As ListViewItem = Row(form, id & "Reg")
-            Assert.Equal({id & "Reg", """" & self & """ --flag", strPresent, strRunCurrentUser, strPresent, self, strRegistry},
+            Assert.Equal({id & "Reg", """" & program & """ --flag", strPresent, strRunCurrentUser, strPresent, program, strRegistry},
                          reg.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text).ToArray())
             Assert.True(reg.Checked)
             Dim lnk As ListViewItem = Row(form, id & "Lnk")

@@ -1,5 +1,8 @@
 Imports System.Reflection
 
+' Forms made on two threads at once are not safe under Mono: the test classes run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Drives forms as a user would: clicks their (private) controls, and answers a modal dialog from a timer.
 ''' </summary>
