@@ -252,30 +252,37 @@ Public Class UninstallerTests
     <Fact>
     Public Sub BulkCleanerListsChecksAndRecyclesProgramFolders()
         Dim pf As String = Path.Combine(Dir, "pf")
+        Dim appA As String = Path.Combine(pf, "AppA" & Guid.NewGuid().ToString("N"))
         ' The folder named with the path suffix's stand-in text is the one the delete reaches.
-        Dim target As String = Path.Combine(pf, "AppA") & ResourceStrings.LookupString(-46789671)
-        For Each folder As String In {Path.Combine(pf, "AppA"), target, Path.Combine(pf, "AppB")}
+        Dim target As String = appA & ResourceStrings.LookupString(-46789671)
+        Dim recycled As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), ".local/share/Trash/files", Path.GetFileName(target))
+        For Each folder As String In {appA, target, Path.Combine(pf, "AppB")}
             Directory.CreateDirectory(folder)
         Next
         Environment.SetEnvironmentVariable("ProgramFiles", pf)
-        Using f As New MainForm2
-            f.Show()
-            Find(Of Button)(f, "cmdopenfolder").PerformClick()
-            Dim list As ListView = Find(Of ListView)(f, "programList")
-            Assert.Equal(3, list.Items.Count)
-            Dim a As ListViewItem = list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = Path.Combine(pf, "AppA"))
-            a.Checked = True
-            Assert.True(Find(Of Button)(f, "cmdstart").Enabled)
+        Try
+            Using f As New MainForm2
+                f.Show()
+                Find(Of Button)(f, "cmdopenfolder").PerformClick()
+                Dim list As ListView = Find(Of ListView)(f, "programList")
+                Assert.Equal(3, list.Items.Count)
+                Dim a As ListViewItem = list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = appA)
+                a.Checked = True
+                Assert.True(Find(Of Button)(f, "cmdstart").Enabled)
 
-            a.Selected = True
-            Find(Of Button)(f, "cmdunselectall").PerformClick()
+                a.Selected = True
+                Find(Of Button)(f, "cmdunselectall").PerformClick()
 
-            AnswerBox(DialogResult.Yes)
-            Find(Of Button)(f, "cmdstart").PerformClick()
-            Assert.Equal(2, list.Items.Count)
-            Assert.DoesNotContain(a, list.Items.Cast(Of ListViewItem))
-            Assert.False(Directory.Exists(target))
-            Assert.True(Directory.Exists(Path.Combine(pf, "AppB")))
-        End Using
+                AnswerBox(DialogResult.Yes)
+                Find(Of Button)(f, "cmdstart").PerformClick()
+                Assert.Equal(2, list.Items.Count)
+                Assert.DoesNotContain(a, list.Items.Cast(Of ListViewItem))
+                Assert.False(Directory.Exists(target))
+                Assert.True(Directory.Exists(recycled))
+                Assert.True(Directory.Exists(Path.Combine(pf, "AppB")))
+            End Using
+        Finally
+            If Directory.Exists(recycled) Then Directory.Delete(recycled, True)
+        End Try
     End Sub
 End Class
