@@ -1,5 +1,3 @@
-Imports System.Collections
-
 ''' <summary>
 ''' Sorts a ListView by the clicked column; a second click on the same column reverses the order.
 ''' SortColumn and ij are the two names the forms use for the same sort.

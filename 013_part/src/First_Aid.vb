@@ -66,7 +66,7 @@ Public NotInheritable Class ResidueScanner
                     LViewItem = New ListViewItem(sStrs)
                     ' Every file item with an icon appends one image, and its index is Count - 1.
                     ' When no icon is found, the default ImageIndex is kept.
-                    Dim Icon As Icon = IconExtractor.GetShellIcon(sStrs(0), IconExtractor.ShellIconOption.SmallIcon, String.Empty)
+                    Dim Icon As Icon = IconExtractor.GetShellIcon(sStrs(0), IconExtractor.ShellIconOptions.SmallIcon, String.Empty)
                     If Icon IsNot Nothing Then
                         MainForm.I.Images.Add(Icon)
                         LViewItem.ImageIndex = MainForm.I.Images.Count - 1

@@ -344,7 +344,7 @@ Public NotInheritable Class InstalledAppsScanner
                                         ico = IconExtractor.ExtractIconFromFile(sIndex, CInt(iIndex))
                                     End If
                                     If ico Is Nothing Then
-                                        ico = IconExtractor.GetShellIcon(iconPath, IconExtractor.ShellIconOption.LargeIcon, String.Empty)
+                                        ico = IconExtractor.GetShellIcon(iconPath, IconExtractor.ShellIconOptions.LargeIcon, String.Empty)
                                     End If
                                     ' The executable name column is filled only for .exe icons
                                     ' outside the system root whose name is not on the excluded
