@@ -1,5 +1,3 @@
-Imports System.Collections.Generic
-
 ''' <summary>One invalid registry entry found by RegistryScanner.</summary>
 Public NotInheritable Class IssueFoundEventArgs
     Inherits EventArgs

@@ -1,4 +1,3 @@
-Imports System.Linq
 Imports System.Reflection
 
 ''' <summary>
@@ -130,7 +129,9 @@ Public NotInheritable Class RegistryCleanerTests
         Dim key As RegistryKey = MakeKey(Registry.CurrentUser, "Software\t009backup", "s", "a""b\c", "d", 7, "b", New Byte() {1, 2}, "m", New String() {"x", "y"})
         key.SetValue("e", "%HOME%\x", RegistryValueKind.ExpandString)
         Dim file As String = Path.Combine(tempDir, "backup.reg")
-        DataFile.Export(file)
+        ' The backup writes each hive through this same export; the test exports only its own key,
+        ' so that the restore writes back nothing that other tests made and removed meanwhile.
+        DataFile.Export(file, key)
         Registry.CurrentUser.DeleteSubKeyTree("Software\t009backup")
         DataFile.Import(file)
         key = Registry.CurrentUser.OpenSubKey("Software\t009backup")
