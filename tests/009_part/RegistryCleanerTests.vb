@@ -22,7 +22,7 @@ Public NotInheritable Class RegistryCleanerTests
         ' IsMissingPath only judges paths that hold these two texts.
         good = MakeFile(S(1497089090) & S(1497088384) & ".exe")
         bad = Path.Combine(tempDir, S(1497089090) & "x.exe")
-        Dim saved As Object = Registry.CurrentUser.CreateSubKey(Licensing.KeyPath).GetValue("LaunchCount")
+        Dim saved As Object = MakeKey(Registry.CurrentUser, Licensing.KeyPath).GetValue("LaunchCount")
         cleanups.Add(Sub() If saved Is Nothing Then Registry.CurrentUser.OpenSubKey(Licensing.KeyPath, True).DeleteValue("LaunchCount", False) Else Registry.CurrentUser.OpenSubKey(Licensing.KeyPath, True).SetValue("LaunchCount", saved))
         Registry.CurrentUser.CreateSubKey(Licensing.KeyPath).SetValue("LaunchCount", 1)
         AddHandler closer.Tick, AddressOf CloseDialogs

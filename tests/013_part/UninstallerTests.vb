@@ -9,8 +9,8 @@ Public Class UninstallerTests
 
     Private Const Uninstall As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall"
     Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "test013_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly HadUninstall As Boolean = Registry.LocalMachine.OpenSubKey(Uninstall) IsNot Nothing
-    Private ReadOnly HadSettings As Boolean = Registry.CurrentUser.OpenSubKey(My.Resources.Reg_Settings) IsNot Nothing
+    Private ReadOnly NewUninstall As String = FirstMissing(Registry.LocalMachine, Uninstall)
+    Private ReadOnly NewSettings As String = FirstMissing(Registry.CurrentUser, My.Resources.Reg_Settings)
     Private ReadOnly Script As String = Path.Combine(Dir, "uninstall.sh")
 
     Public Sub New()
@@ -38,8 +38,8 @@ Public Class UninstallerTests
         For Each key As String In {"test013_app1", "test013_app2", "test013_app3"}
             Registry.LocalMachine.DeleteSubKeyTree(Uninstall & "\" & key, False)
         Next
-        If Not HadUninstall Then Registry.LocalMachine.DeleteSubKeyTree(Uninstall, False)
-        If Not HadSettings Then Registry.CurrentUser.DeleteSubKeyTree(My.Resources.Reg_Settings, False)
+        If NewUninstall IsNot Nothing Then Registry.LocalMachine.DeleteSubKeyTree(NewUninstall, False)
+        If NewSettings IsNot Nothing Then Registry.CurrentUser.DeleteSubKeyTree(NewSettings, False)
         Registry.ClassesRoot.DeleteSubKeyTree("test013_leftover", False)
         File.Delete(Application.StartupPath & My.Resources.Common_OptionFile)
         Environment.SetEnvironmentVariable("ProgramFiles", Nothing)
@@ -47,6 +47,16 @@ Public Class UninstallerTests
     End Sub
 
 #Region "Helpers"
+    ''' <summary>The shallowest key of path that hive lacks (removed after the test), or Nothing.</summary>
+    Private Shared Function FirstMissing(ByVal hive As RegistryKey, ByVal path As String) As String
+        Dim parts As String() = path.Split("\"c)
+        For i As Integer = 1 To parts.Length
+            Dim part As String = String.Join("\", parts, 0, i)
+            If hive.OpenSubKey(part) Is Nothing Then Return part
+        Next
+        Return Nothing
+    End Function
+
     Private Shared Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)
     End Function

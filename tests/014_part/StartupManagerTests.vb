@@ -170,13 +170,32 @@ Public Class StartupManagerTests
 
     <Fact>
     Public Sub OptionsAndAbout_OpenAndClose()
-        Using form As New MainForm()
-            Ui.ClickLater("OptionsForm", "Cancel")
-            Ui.ClickOn(form, "ToolStripMenuItem1")
-            Ui.ClickLater("AboutForm", "OK")
-            Ui.ClickOn(form, "ToolStripMenuItem2")
-        End Using
-        Assert.Empty(Application.OpenForms.Cast(Of Form)().Where(Function(f) TypeOf f Is OptionsForm OrElse TypeOf f Is AboutForm))
+        ' Options opens its policy keys in both hives, making them where they are missing.
+        Dim hives As RegistryKey() = {Registry.CurrentUser, Registry.LocalMachine}
+        Dim missing As String() = hives.Select(Function(h) FirstMissing(h, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")).ToArray()
+        Try
+            Using form As New MainForm()
+                Ui.ClickLater("OptionsForm", "Cancel")
+                Ui.ClickOn(form, "ToolStripMenuItem1")
+                Ui.ClickLater("AboutForm", "OK")
+                Ui.ClickOn(form, "ToolStripMenuItem2")
+            End Using
+            Assert.Empty(Application.OpenForms.Cast(Of Form)().Where(Function(f) TypeOf f Is OptionsForm OrElse TypeOf f Is AboutForm))
+        Finally
+            For i As Integer = 0 To hives.Length - 1
+                If missing(i) IsNot Nothing Then hives(i).DeleteSubKeyTree(missing(i), False)
+            Next
+        End Try
     End Sub
+
+    ''' <summary>The shallowest key of path that hive lacks, or Nothing.</summary>
+    Private Shared Function FirstMissing(ByVal hive As RegistryKey, ByVal path As String) As String
+        Dim parts As String() = path.Split("\"c)
+        For i As Integer = 1 To parts.Length
+            Dim part As String = String.Join("\", parts, 0, i)
+            If hive.OpenSubKey(part) Is Nothing Then Return part
+        Next
+        Return Nothing
+    End Function
 
 End Class
