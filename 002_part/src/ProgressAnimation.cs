@@ -4,5 +4,8 @@
 public enum ProgressAnimation : short
 {
     efNone = 0,
+    FileMove = 160,
+    FileDelete = 162,
+    FileNuke = 164,
     efShield = 165
 }

@@ -242,7 +242,7 @@ Public NotInheritable Class MainForm2
             Application.DoEvents()
 
             ' display progress form
-            Me.progress.SetAnimation(CType(162, ProgressAnimation)) ' the shell's delete to recycle bin animation
+            Me.progress.SetAnimation(ProgressAnimation.FileDelete)
             Me.progress.StartDialog(Me.Handle.ToInt32(), "IE Manager Favorite", "Deleted. Please Wait..", selected.Count)
             Thread.Sleep(1000)
 
@@ -275,7 +275,7 @@ Public NotInheritable Class MainForm2
             Application.DoEvents()
 
             ' display progress form
-            Me.progress.SetAnimation(CType(160, ProgressAnimation)) ' the shell's file move animation
+            Me.progress.SetAnimation(ProgressAnimation.FileMove)
             Me.progress.StartDialog(Me.Handle.ToInt32(), "IE Manager Favorite", "Moving. Please Wait..", selected.Count)
             Thread.Sleep(1000)
 

@@ -972,7 +972,7 @@ public sealed class MainForm2 : Form
             this.progressDialog = new ProgressDialog();
             if (JunkCleaner.Options.DeleteMode == JunkFilesCleaner.JunkDeleteType.Delete)
             {
-                this.progressDialog.SetAnimation(ProgressAnimation.efShield);
+                this.progressDialog.SetAnimation(ProgressAnimation.FileNuke);
                 this.progressDialog.StartWithLines(0, StringResources.ResolveString(-1199451189), StringResources.ResolveString(-1199451164));
                 Application.DoEvents();
                 this.statusLabel.Text = StringResources.ResolveString(-1199451254);
@@ -1040,7 +1040,7 @@ public sealed class MainForm2 : Form
                     DupFinder::RecycleBinEmptier.EmptyRecycleBin();
                     Thread.Sleep(3000);
                 }
-                this.progressDialog.SetAnimation(ProgressAnimation.efShield);
+                this.progressDialog.SetAnimation(ProgressAnimation.FileDelete);
                 this.progressDialog.StartDialog(0, StringResources.ResolveString(-1199451189), StringResources.ResolveString(-1199451371), items.Count);
                 Application.DoEvents();
                 this.statusLabel.Text = StringResources.ResolveString(-1199451334);
@@ -1115,7 +1115,7 @@ public sealed class MainForm2 : Form
                     }
                 }
 
-                this.progressDialog.SetAnimation(ProgressAnimation.efShield);
+                this.progressDialog.SetAnimation(ProgressAnimation.FileMove);
                 this.progressDialog.StartWithLines(0, StringResources.ResolveString(-1199451917), StringResources.ResolveString(-1199452018));
                 Application.DoEvents();
                 this.statusLabel.Text = StringResources.ResolveString(-1199451979);
