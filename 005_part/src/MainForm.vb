@@ -81,7 +81,9 @@ Partial Public NotInheritable Class MainForm
         Me.tcMain.TabPages.AddRange(New TabPage() {Me.tpGeneral, Me.tpFavorites, Me.tpRemove, Me.tpAdvanced, Me.tpIEMaxthon, Me.tpAutoCompleter})
         Me.Controls.AddRange(New Control() {Me.tcMain, Me.btnSave, Me.btnApply, Me.btnDefault, Me.btnHelp, Me.btnClose})
         AddHandler Me.btnSave.Click, AddressOf Me.btnSave_Click
+        AddHandler Me.btnClose.Click, AddressOf Me.btnClose_Click
         AddHandler Me.btnFilAdd.Click, AddressOf Me.btnFilAdd_Click
+        AddHandler Me.btnFilRemove.Click, AddressOf Me.btnFilRemove_Click
         Me.ClientSize = New Size(760, 560)
         Me.Text = "Browser settings"
         FormLayout.Arrange(Me)
@@ -109,7 +111,17 @@ Partial Public NotInheritable Class MainForm
         XmlTableHelper.SaveTableToXml(SettingsFile, Me.lvWebFil.Name, XmlTableHelper.ListViewToDataTable(Me.lvWebFil))
     End Sub
 
+    Private Sub btnClose_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Close()
+    End Sub
+
     Private Sub btnFilAdd_Click(ByVal sender As Object, ByVal e As EventArgs)
         If Me.cbxURLPattern.Text <> String.Empty Then Me.lvWebFil.Items.Add(Me.cbxURLPattern.Text)
+    End Sub
+
+    Private Sub btnFilRemove_Click(ByVal sender As Object, ByVal e As EventArgs)
+        For Each item As ListViewItem In Me.lvWebFil.SelectedItems
+            item.Remove()
+        Next
     End Sub
 End Class

@@ -19,6 +19,7 @@ Public NotInheritable Class MainWindow
         Me.StatusBar.Items.AddRange(New ToolStripItem() {Me.LabelCurProcess, Me.ProgressBarCur})
         Me.MainMenu = New MenuStrip()
         Me.MainMenu.Items.Add("Browser settings", Nothing, AddressOf Me.Settings_Click)
+        Me.MainMenu.Items.Add("About", Nothing, AddressOf Me.About_Click)
         Me.Text = "IE Manager"
         MainForm2.Status = Me
         Me.Viewer = New MainForm2()
@@ -34,5 +35,10 @@ Public NotInheritable Class MainWindow
     Private Sub Settings_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim settings As New MainForm()
         settings.Show(Me)
+    End Sub
+
+    Private Sub About_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim about As New AboutForm2()
+        about.ShowDialog(Me)
     End Sub
 End Class
