@@ -82,6 +82,7 @@ Partial Public NotInheritable Class MainForm
         Me.Controls.AddRange(New Control() {Me.tcMain, Me.btnSave, Me.btnApply, Me.btnDefault, Me.btnHelp, Me.btnClose})
         AddHandler Me.btnSave.Click, AddressOf Me.btnSave_Click
         AddHandler Me.btnClose.Click, AddressOf Me.btnClose_Click
+        AddHandler Me.btnHelp.Click, AddressOf Me.btnHelp_Click
         AddHandler Me.btnFilAdd.Click, AddressOf Me.btnFilAdd_Click
         AddHandler Me.btnFilRemove.Click, AddressOf Me.btnFilRemove_Click
         Me.ClientSize = New Size(760, 560)
@@ -109,6 +110,12 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As EventArgs)
         XmlTableHelper.SaveTableToXml(SettingsFile, Me.lvWebFil.Name, XmlTableHelper.ListViewToDataTable(Me.lvWebFil))
+    End Sub
+
+    Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Using help As New AboutForm()
+            help.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As EventArgs)
