@@ -5,10 +5,10 @@ using System.Runtime.InteropServices;
 public sealed class IniFile
 {
 	[DllImport("kernel32", EntryPoint = "GetPrivateProfileStringW", ExactSpelling = true, CharSet = CharSet.Unicode, SetLastError = true)]
-	private static extern int GetPrivateProfileString([MarshalAs(UnmanagedType.VBByRefStr)] ref string p0, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p1, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p2, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p3, int p4, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p5);
+	private static extern int GetPrivateProfileString(string p0, string p1, string p2, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p3, int p4, string p5);
 
 	[DllImport("kernel32", EntryPoint = "WritePrivateProfileStringW", ExactSpelling = true, CharSet = CharSet.Unicode, SetLastError = true)]
-	private static extern int WritePrivateProfileString([MarshalAs(UnmanagedType.VBByRefStr)] ref string p0, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p1, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p2, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p3);
+	private static extern int WritePrivateProfileString(string p0, string p1, string p2, string p3);
 
 
     /// <summary>
@@ -18,7 +18,7 @@ public sealed class IniFile
     {
         string simpleNull = null;
         string tmpNull = null;
-        int uResult = WritePrivateProfileString(ref uSec, ref simpleNull, ref tmpNull, ref uFILE);
+        int uResult = WritePrivateProfileString(uSec, simpleNull, tmpNull, uFILE);
         return;
     }
 
@@ -28,7 +28,7 @@ public sealed class IniFile
     public static void WriteIniValue(string uFILE, string uSec, string uKey)
     {
         string tmpNull = null;
-        int uResult = WritePrivateProfileString(ref uSec, ref uKey, ref tmpNull, ref uFILE);
+        int uResult = WritePrivateProfileString(uSec, uKey, tmpNull, uFILE);
         return;
     }
 
@@ -68,7 +68,7 @@ public sealed class IniFile
     public static string ReadIniValue(string uFILE, string uSec, string uKey, string uDefault)
     {
         var value = new String(' ', 2048);
-        int charRead = GetPrivateProfileString(ref uSec, ref uKey, ref uDefault, ref value, value.Length, ref uFILE);
+        int charRead = GetPrivateProfileString(uSec, uKey, uDefault, ref value, value.Length, uFILE);
 
         if (charRead > 0) return value.Substring(0, charRead);
         return string.Empty;
@@ -76,7 +76,7 @@ public sealed class IniFile
 
     public static void WriteIniEntry(string uFILE, string uSec, string uKey, string uVal)
     {
-        int uResult = WritePrivateProfileString(ref uSec, ref uKey, ref uVal, ref uFILE);
+        int uResult = WritePrivateProfileString(uSec, uKey, uVal, uFILE);
         return;
     }
 }

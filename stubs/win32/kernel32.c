@@ -1,11 +1,46 @@
 /* Stand-in for the Windows kernel32.dll functions that the parts declare (built as bin/libkernel32.so).
- * INI files are read and written for real. The parts pass their strings as VBByRefStr, which Mono hands
- * over as 8-bit (UTF-8) text even for the W entry points, so these take char*.
+ * INI files are read and written for real. Section, key, value and file name come as UTF-16 (the W entry
+ * points); the buffer is a VBByRefStr, which Mono hands over as 8-bit (UTF-8) text, so it is char*.
  * LoadLibraryA loads nothing (the libraries named are Windows resource DLLs) and returns a fake handle. */
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
 #include <strings.h>
+
+/* Converts UTF-16 text to UTF-8 in out (size 4096); returns NULL for NULL. */
+static char *utf8_of(const unsigned short *s, char *out)
+{
+    int n = 0;
+    if (!s)
+        return NULL;
+    for (; *s && n < 4091; s++) {
+        unsigned c = *s;
+        if (c >= 0xD800 && c < 0xDC00 && s[1] >= 0xDC00 && s[1] < 0xE000)
+            c = 0x10000 + ((c - 0xD800) << 10) + (*++s - 0xDC00);
+        if (c < 0x80)
+            out[n++] = (char)c;
+        else if (c < 0x800)
+            out[n++] = (char)(0xC0 | c >> 6), out[n++] = (char)(0x80 | (c & 0x3F));
+        else if (c < 0x10000)
+            out[n++] = (char)(0xE0 | c >> 12), out[n++] = (char)(0x80 | ((c >> 6) & 0x3F)),
+            out[n++] = (char)(0x80 | (c & 0x3F));
+        else
+            out[n++] = (char)(0xF0 | c >> 18), out[n++] = (char)(0x80 | ((c >> 12) & 0x3F)),
+            out[n++] = (char)(0x80 | ((c >> 6) & 0x3F)), out[n++] = (char)(0x80 | (c & 0x3F));
+    }
+    out[n] = 0;
+    return out;
+}
+
+/* Counts the UTF-16 characters of UTF-8 text s[0..len). */
+static int chars_of(const char *s, int len)
+{
+    int i, n = 0;
+    for (i = 0; i < len; i++)
+        if ((s[i] & 0xC0) != 0x80)
+            n += (s[i] & 0xF8) == 0xF0 ? 2 : 1;
+    return n;
+}
 
 /* Reads the file and splits it into lines in place (no '\r', no '\n'). The caller frees the text. */
 static char *load_lines(const char *file, char ***lines, int *count)
@@ -98,9 +133,12 @@ static void add_name(char *buf, int size, int *used, const char *name)
 /* A null section lists the section names, a null key lists the section's keys (each ending in a null,
  * the list in one more); otherwise the key's value or the default. Returns the characters copied, without
  * the final null. */
-int GetPrivateProfileStringW(const char *section, const char *key, const char *def, char *buf, int size,
-                             const char *file)
+int GetPrivateProfileStringW(const unsigned short *section16, const unsigned short *key16,
+                             const unsigned short *def16, char *buf, int size, const unsigned short *file16)
 {
+    char s8[4096], k8[4096], d8[4096], f8[4096];
+    const char *section = utf8_of(section16, s8), *key = utf8_of(key16, k8), *def = utf8_of(def16, d8);
+    const char *file = utf8_of(file16, f8);
     char **lines, name[4096], current[4096] = "";
     char *text;
     int count, i, used = 0, in = 0;
@@ -140,13 +178,17 @@ int GetPrivateProfileStringW(const char *section, const char *key, const char *d
     }
     free(lines);
     free(text);
-    return used;
+    return chars_of(buf, used);
 }
 
 /* Sets key=value in the section (adding either when missing); a null value deletes the key, a null key
  * the whole section. Returns nonzero on success. */
-int WritePrivateProfileStringW(const char *section, const char *key, const char *value, const char *file)
+int WritePrivateProfileStringW(const unsigned short *section16, const unsigned short *key16,
+                               const unsigned short *value16, const unsigned short *file16)
 {
+    char s8[4096], k8[4096], v8[4096], f8[4096];
+    const char *section = utf8_of(section16, s8), *key = utf8_of(key16, k8), *value = utf8_of(value16, v8);
+    const char *file = utf8_of(file16, f8);
     char **lines, name[4096], path[4096];
     char *text;
     int count, i, start = -1, end = -1, found = -1, rc;

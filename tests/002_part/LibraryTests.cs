@@ -33,12 +33,31 @@ public sealed class LibraryTests : IDisposable
 	public void IniFileWritesAndReadsBackAValue()
 	{
 		string file = Path.Combine(root, "settings.ini");
-		IniFile.WriteIniEntry(file, "Main", "Name", "Value 1");
+		IniFile.WriteIniEntry(file, "Main", "Name", "Иван");
 		IniFile.WriteIniEntry(file, "Main", "Other", "2");
 
-		Assert.Equal("Value 1", IniFile.ReadIniValue(file, "main", "name", string.Empty));
+		Assert.Equal("Иван", IniFile.ReadIniValue(file, "main", "name", string.Empty));
 		Assert.Equal("2", IniFile.ReadIniEntryFromSection(file, "Main", "Other"));
 		Assert.Equal("none", IniFile.ReadIniValue(file, "Main", "Missing", "none"));
+	}
+
+	[Fact]
+	public void IniFileListsAndDeletesSectionsAndKeys()
+	{
+		string file = Path.Combine(root, "list.ini");
+		IniFile.WriteIniEntry(file, "One", "A", "1");
+		IniFile.WriteIniEntry(file, "One", "B", "2");
+		IniFile.WriteIniEntry(file, "Two", "C", "3");
+
+		Assert.Equal("One\0Two\0", IniFile.ReadIniValue(file));
+		Assert.Equal("A\0B\0", IniFile.ReadIniEntry(file, "One"));
+
+		IniFile.WriteIniValue(file, "One", "A");
+		Assert.Equal("B\0", IniFile.ReadIniEntry(file, "One"));
+
+		IniFile.WriteIniValue(file, "One");
+		Assert.Equal("Two\0", IniFile.ReadIniValue(file));
+		Assert.Equal("3", IniFile.ReadIniEntryFromSection(file, "Two", "C"));
 	}
 
 	[Fact]
