@@ -46,7 +46,7 @@ Public NotInheritable Class MainForm
     ''' the window is new or not.
     ''' </summary>
     Private Sub OnThemesShow(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Me.ViewThemes Is Nothing Then
+        If Me.ViewThemes Is Nothing OrElse Me.ViewThemes.IsDisposed Then
             Me.ViewThemes = New EntryForm()
             Me.ViewThemes.MdiParent = Me
             Me.ViewThemes.Show()
@@ -57,7 +57,7 @@ Public NotInheritable Class MainForm
     End Sub
 
     Private Sub AppsShow(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Me.ViewApps Is Nothing Then
+        If Me.ViewApps Is Nothing OrElse Me.ViewApps.IsDisposed Then
             Me.ViewApps = New ListingForm()
             Me.ViewApps.MdiParent = Me
             Me.ViewApps.Show()
@@ -68,7 +68,7 @@ Public NotInheritable Class MainForm
     End Sub
 
     Private Sub OS_Updates_Show(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Me.myOS_UpdaterView Is Nothing Then
+        If Me.myOS_UpdaterView Is Nothing OrElse Me.myOS_UpdaterView.IsDisposed Then
             Me.myOS_UpdaterView = New ExplorerForm()
             Me.myOS_UpdaterView.MdiParent = Me
             Me.myOS_UpdaterView.Show()
@@ -79,7 +79,7 @@ Public NotInheritable Class MainForm
     End Sub
 
     Private Sub InstallerShow(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Me.myInstallerView Is Nothing Then
+        If Me.myInstallerView Is Nothing OrElse Me.myInstallerView.IsDisposed Then
             ' The wait cursor covers only the first construction and Show; later clicks just
             ' activate.
             Me.Cursor = Cursors.WaitCursor
@@ -94,7 +94,7 @@ Public NotInheritable Class MainForm
     End Sub
 
     Private Sub IconShortcutShow(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Me.myIconsView Is Nothing Then
+        If Me.myIconsView Is Nothing OrElse Me.myIconsView.IsDisposed Then
             Me.Cursor = Cursors.WaitCursor
             Me.myIconsView = New ViewerForm()
             Me.myIconsView.MdiParent = Me

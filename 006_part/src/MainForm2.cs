@@ -1285,7 +1285,6 @@ public sealed class MainForm2 : Form
     {
         // When the product is unlicensed and the remaining count reported by Prerequisites.rw is
         // zero, the user may open the purchase location, and then the application exits.
-        // Application.Exit only posts the shutdown, so the rest of this handler still runs once.
         if (!Prerequisites.oe() && Prerequisites.rw() == 0)
         {
             if (DialogResult.Yes == MessageBox.Show(this, StringResources.ResolveString(-1199451717), StringResources.ResolveString(-1199451861), MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk))
@@ -1301,6 +1300,7 @@ public sealed class MainForm2 : Form
                 }
             }
             Application.Exit();
+            return;
         }
         // Cross-thread checks are switched off before ConfigureDialog gets a reference to this
         // form, so other threads can write to the grid, tree and status label directly.

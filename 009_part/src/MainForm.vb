@@ -307,6 +307,7 @@ Partial Public NotInheritable Class MainForm
 
             'Exit application
             Application.Exit()
+            Return
         End If
 
         'Create menu tree

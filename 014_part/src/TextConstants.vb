@@ -18,7 +18,7 @@ Friend Module TextConstants
     ' Startup locations: each name is the text that StartupManager writes into the location column
     ' (strRegistry or strFilename followed by the location's suffix) and matches in GetStartupLocation.
     Public Const strRegistry As String = "Registry"
-    Public Const strFilename As String = "Folder"
+    Public Const strFilename As String = "Folder "
     Public Const strRunRegistry As String = " HKLM Run"
     Public Const strRunOnceRegistry As String = " HKLM RunOnce"
     Public Const strServiceRegistry As String = " HKLM RunServices"
@@ -32,7 +32,7 @@ Friend Module TextConstants
     Public Const strCurrentUserRegistry As String = " HKCU Policies"
     Public Const strShellStartUpCurrentUserRegistry As String = " HKCU Windows"
     Public Const strCommonUserName As String = "All Users"
-    Public Const strStartMenuComponent As String = " Current User"
+    Public Const strStartMenuComponent As String = "Current User"
     Public Const strRun As String = strRegistry & strRunRegistry
     Public Const strRunOnce As String = strRegistry & strRunOnceRegistry
     Public Const strServices As String = strRegistry & strServiceRegistry

@@ -26,7 +26,7 @@ Public Class ShellToolTests
     End Function
 
     <Fact>
-    Public Sub StartInsideTrialOpensThemesAndButtonsOpenEachWindowOnce()
+    Public Sub StartInsideTrialOpensThemesAndButtonsOpenEachWindowOnceAndAgainAfterAClose()
         Dim kept As Object = KeepInstallTime()
         ' A first start: the program stores its install time and the trial begins.
         SetInstallTime(Nothing)
@@ -43,6 +43,14 @@ Public Class ShellToolTests
             Assert.Equal(5, kinds.Count)
             Assert.Equal(5, kinds.Distinct().Count())
             Assert.Equal(S(450603489), Find(Of Label)(main, S(450603767)).Text)
+            ' A closed window opens again from its button.
+            For Each child As Form In main.MdiChildren
+                child.Close()
+            Next
+            For Each id As Integer In New Integer() {450603650, 450603690, 450603646, 450603532, 450603476}
+                Find(Of Button)(main, S(id)).PerformClick()
+            Next
+            Assert.Equal(kinds, main.MdiChildren.Where(Function(f) f.Visible).Select(Function(f) f.GetType()).ToList())
         Finally
             main.Dispose()
             SetInstallTime(kept)

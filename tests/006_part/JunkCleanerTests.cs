@@ -146,10 +146,16 @@ public class JunkCleanerTests : IDisposable
 		try
 		{
 			Assert.Equal(0, Prerequisites.rw());
-			form = Open();
-			Application.DoEvents();
+			// The program's Main returns once the expired box is answered (it runs on a thread of its own, so a loop that never ends fails the test).
+			System.Threading.Thread main = new System.Threading.Thread(() => typeof(MainForm2).Assembly.EntryPoint.Invoke(null, null)) { IsBackground = true };
+			main.Start();
+			for (int wait = 0; wait < 200 && main.IsAlive; wait++)
+			{
+				Application.DoEvents();
+				System.Threading.Thread.Sleep(100);
+			}
 			Assert.Contains("-1199451861", boxes);
-			Assert.False(form.Visible);
+			Assert.False(main.IsAlive);
 		}
 		finally
 		{

@@ -40,11 +40,19 @@ Public NotInheritable Class RegistryCleanerTests
     Public Sub StartShowsTheCheckedTreeAndTheFirstRunBoxOnlyOnce()
         Registry.CurrentUser.OpenSubKey(Licensing.KeyPath, True).DeleteValue("LaunchCount")
         answer = DialogResult.No
-        Using first As New MainForm()
-            first.Show()
-            ' Takes the quit message that the first run's Application.Exit posts.
-            Application.DoEvents()
-        End Using
+        ' Mono prints an exception that Load throws; the first run's Load ends at its Application.Exit.
+        Dim printed As New StringWriter(), output As TextWriter = Console.Out
+        Console.SetOut(printed)
+        Try
+            Using first As New MainForm()
+                first.Show()
+                ' Takes the quit message that the first run's Application.Exit posts.
+                Application.DoEvents()
+            End Using
+        Finally
+            Console.SetOut(output)
+        End Try
+        Assert.DoesNotContain("Exception", printed.ToString())
         Using form As MainForm = Open()
             Assert.Equal({S(1497092906)}, boxes)
             Dim root As TreeNode = form.PageTree.Nodes(0)

@@ -11,6 +11,7 @@ Public Class StartupManagerTests
     Private ReadOnly newFolders As New List(Of String)
     Private ReadOnly startupFolder As String = SpecialFolderPath(Environment.SpecialFolder.Startup)
     Private ReadOnly disabledFolder As String = SpecialFolderPath(Environment.SpecialFolder.StartMenu) & strStartMenuPath
+    Private ReadOnly commonFolder As String = startupFolder.Replace(Environment.UserName, strCommonUserName)
     Private ReadOnly savedList As String = Application.StartupPath & strText
 
     Public Sub New()
@@ -18,7 +19,8 @@ Public Class StartupManagerTests
         For Each path As String In {"Software", "Software\Microsoft", "Software\Microsoft\Windows", "Software\Microsoft\Windows\CurrentVersion", strRunPath, strRunDisabled}
             If Registry.CurrentUser.OpenSubKey(path) Is Nothing AndAlso Not newKeys.Any(Function(k) path.StartsWith(k)) Then newKeys.Add(path)
         Next
-        For Each folder As String In {IO.Path.GetDirectoryName(IO.Path.GetDirectoryName(startupFolder)), startupFolder, disabledFolder}
+        For Each folder As String In {IO.Path.GetDirectoryName(IO.Path.GetDirectoryName(startupFolder)), startupFolder, disabledFolder,
+                                      commonFolder.Substring(0, commonFolder.IndexOf(strCommonUserName) + strCommonUserName.Length)}
             If Not Directory.Exists(folder) AndAlso Not newFolders.Any(Function(f) folder.StartsWith(f)) Then newFolders.Add(folder)
         Next
     End Sub
@@ -36,7 +38,7 @@ Public Class StartupManagerTests
         For Each path As String In newKeys
             Registry.CurrentUser.DeleteSubKeyTree(path, False)
         Next
-        For Each folder As String In {startupFolder, disabledFolder}
+        For Each folder As String In {startupFolder, disabledFolder, commonFolder}
             If Directory.Exists(folder) Then
                 For Each file As String In Directory.GetFiles(folder, id & "*")
                     IO.File.Delete(file)
@@ -55,9 +57,10 @@ Public Class StartupManagerTests
         End Using
     End Sub
 
-    Private Function MakeShortcut(ByVal name As String, ByVal target As String) As String
-        Directory.CreateDirectory(startupFolder)
-        Dim file As String = IO.Path.Combine(startupFolder, name & strFileExtensionShortcut)
+    Private Function MakeShortcut(ByVal name As String, ByVal target As String, Optional ByVal folder As String = Nothing) As String
+        folder = If(folder, startupFolder)
+        Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, name & strFileExtensionShortcut)
         Dim shortcut As New clsShortcut.ShellShortcut(file)
         shortcut.Path = target
         shortcut.Save()
@@ -81,6 +84,7 @@ Public Class StartupManagerTests
         Const program As String = "/bin/sleep"
         SetRunValue(id & "Reg", """" & program & """ --flag")
         MakeShortcut(id & "Lnk", "/nonexistent/" & id & ".exe")
+        MakeShortcut(id & "All", "/nonexistent/" & id & ".exe", commonFolder)
         Using running As Process = Process.Start(program, "60"), form As New MainForm()
             running.Kill()
             Dim reg As ListViewItem = Row(form, id & "Reg")
@@ -93,6 +97,7 @@ Public Class StartupManagerTests
             Assert.Equal(strAllUsersStartup, lnk.SubItems(3).Text)
             Assert.Equal(strMissing, lnk.SubItems(4).Text)
             Assert.Equal("lnk", lnk.SubItems(6).Text)
+            Assert.Equal("Folder All Users", Row(form, id & "All").SubItems(3).Text)
         End Using
     End Sub
 
