@@ -19,6 +19,7 @@ Public NotInheritable Class MainWindow
         Me.StatusBar.Items.AddRange(New ToolStripItem() {Me.LabelCurProcess, Me.ProgressBarCur})
         Me.MainMenu = New MenuStrip()
         Me.MainMenu.Items.Add("Browser settings", Nothing, AddressOf Me.Settings_Click)
+        Me.MainMenu.Items.Add("Add-ons", Nothing, AddressOf Me.AddOns_Click)
         Me.MainMenu.Items.Add("About", Nothing, AddressOf Me.About_Click)
         Me.Text = "IE Manager"
         MainForm2.Status = Me
@@ -35,6 +36,11 @@ Public NotInheritable Class MainWindow
     Private Sub Settings_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim settings As New MainForm()
         settings.Show(Me)
+    End Sub
+
+    Private Sub AddOns_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim addOns As New AddOnManagerForm()
+        addOns.Show(Me)
     End Sub
 
     Private Sub About_Click(ByVal sender As Object, ByVal e As EventArgs)

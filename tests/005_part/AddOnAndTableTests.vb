@@ -10,27 +10,36 @@ Public NotInheritable Class AddOnTests
     End Sub
 
     <Fact>
-    Public Sub ListsTogglesAndDeletesAnEntry()
+    Public Sub AddOnWindowListsShowsDetailsTogglesAndDeletesAnEntry()
         Dim name As String = StringDecoder.zi(-474927747) & "tool" & StringDecoder.zi(-474927755)
         Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(parent)
             key.SetValue(name, "Tool button")
         End Using
-        Dim list As New ListView With {.Name = StringDecoder.zi(-474931245)}
-        Dim form As New Form()
-        form.Controls.Add(list)
-        form.Show()
-        PopulateStartupList(list)
-        Dim row As ListViewItem = list.Items(0)
-        Assert.Equal({name, "Tool button", StringDecoder.zi(-474937525), parent, name}, row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(5).Select(Function(s) s.Text))
+        Using window As New MainWindow()
+            window.Show()
+            window.Controls.OfType(Of MenuStrip).Single().Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Add-ons").PerformClick()
+            Dim addOns As AddOnManagerForm = window.OwnedForms.OfType(Of AddOnManagerForm).Single()
+            addOns.Lists.SelectedTab = addOns.Lists.TabPages.Cast(Of TabPage).Single(Function(p) p.Text = StringDecoder.zi(-474931245))
+            Dim list As ListView = addOns.Lists.SelectedTab.Controls.OfType(Of ListView).Single()
+            Dim row As ListViewItem = list.Items.Cast(Of ListViewItem).Single()
+            Assert.Equal({name, "Tool button", StringDecoder.zi(-474937525), parent, name}, row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(5).Select(Function(s) s.Text))
 
-        ToggleStartupEntry(list)
-        Dim disabled As String = StringDecoder.zi(-474928647) & name
-        Assert.Equal(StringDecoder.zi(-474921249), row.SubItems(2).Text)
-        Assert.Equal({disabled}, Registry.LocalMachine.OpenSubKey(parent).GetValueNames())
+            row.Selected = False
+            row.Selected = True
+            Assert.Equal({name, "Tool button"}, addOns.Details.Items.Cast(Of ListViewItem).Take(2).Select(Function(i) i.SubItems(1).Text))
 
-        DeleteRegistryEntry(Registry.LocalMachine, parent, disabled)
-        Assert.Empty(Registry.LocalMachine.OpenSubKey(parent).GetValueNames())
-        form.Dispose()
+            Dim disabled As String = StringDecoder.zi(-474928647) & name
+            addOns.btnToggle.PerformClick()
+            Assert.Equal(StringDecoder.zi(-474921249), row.SubItems(2).Text)
+            Assert.Equal({disabled}, Registry.LocalMachine.OpenSubKey(parent).GetValueNames())
+            addOns.btnToggle.PerformClick()
+            Assert.Equal({name}, Registry.LocalMachine.OpenSubKey(parent).GetValueNames())
+            addOns.btnToggle.PerformClick()
+
+            addOns.btnDelete.PerformClick()
+            Assert.Empty(Registry.LocalMachine.OpenSubKey(parent).GetValueNames())
+            Assert.Empty(list.Items)
+        End Using
     End Sub
 End Class
 
