@@ -32,6 +32,18 @@ static char *utf8_of(const unsigned short *s, char *out)
     return out;
 }
 
+/* Converts a UTF-16 file name to a UTF-8 path in out (size 4096), with '/' for '\\'; NULL for NULL. */
+static char *path_of(const unsigned short *file, char *out)
+{
+    char *s;
+    if (!utf8_of(file, out))
+        return NULL;
+    for (s = out; *s; s++)
+        if (*s == '\\')
+            *s = '/';
+    return out;
+}
+
 /* Counts the UTF-16 characters of UTF-8 text s[0..len). */
 static int chars_of(const char *s, int len)
 {
@@ -42,16 +54,13 @@ static int chars_of(const char *s, int len)
     return n;
 }
 
-/* Reads the file and splits it into lines in place (no '\r', no '\n'). The caller frees the text. */
-static char *load_lines(const char *file, char ***lines, int *count)
+/* Reads the file at path and splits it into lines in place (no '\r', no '\n'). The caller frees the text. */
+static char *load_lines(const char *path, char ***lines, int *count)
 {
-    char path[4096], *text, *s;
+    char *text, *s;
     long size;
     int i, n = 1;
     FILE *f;
-    for (i = 0; file[i] && i < 4095; i++)
-        path[i] = file[i] == '\\' ? '/' : file[i];
-    path[i] = 0;
     f = fopen(path, "rb");
     size = 0;
     if (f && fseek(f, 0, SEEK_END) == 0)
@@ -138,7 +147,7 @@ int GetPrivateProfileStringW(const unsigned short *section16, const unsigned sho
 {
     char s8[4096], k8[4096], d8[4096], f8[4096];
     const char *section = utf8_of(section16, s8), *key = utf8_of(key16, k8), *def = utf8_of(def16, d8);
-    const char *file = utf8_of(file16, f8);
+    const char *file = path_of(file16, f8);
     char **lines, name[4096], current[4096] = "";
     char *text;
     int count, i, used = 0, in = 0;
@@ -188,8 +197,8 @@ int WritePrivateProfileStringW(const unsigned short *section16, const unsigned s
 {
     char s8[4096], k8[4096], v8[4096], f8[4096];
     const char *section = utf8_of(section16, s8), *key = utf8_of(key16, k8), *value = utf8_of(value16, v8);
-    const char *file = utf8_of(file16, f8);
-    char **lines, name[4096], path[4096];
+    const char *file = path_of(file16, f8);
+    char **lines, name[4096];
     char *text;
     int count, i, start = -1, end = -1, found = -1, rc;
     FILE *f;
@@ -209,10 +218,7 @@ int WritePrivateProfileStringW(const unsigned short *section16, const unsigned s
         end = count;
     if (start >= 0 && end > start + 1 && !lines[end - 1][0] && key)
         end--; /* a new key goes before the blank line that ends the section */
-    for (i = 0; file[i] && i < 4095; i++)
-        path[i] = file[i] == '\\' ? '/' : file[i];
-    path[i] = 0;
-    f = fopen(path, "wb");
+    f = fopen(file, "wb");
     if (!f) {
         free(lines);
         free(text);
