@@ -14,8 +14,8 @@ Friend Module AppState
         ' The API fills all 256 bytes through the first element, and its return value is not
         ' checked.
         Dim result As Integer = GetKeyboardState(keyState(0))
-        ' Index 20 is the Caps Lock virtual key, and any nonzero state byte reads as on.
-        Return keyState(20) > 0
+        ' Index 20 is the Caps Lock virtual key; its low bit is the toggle state.
+        Return (keyState(20) And 1) <> 0
     End Function
 
     Public Sub ApplyGradientBackground(ByVal ctrl As Control, ByVal startColor As Color, ByVal endColor As Color)
@@ -23,7 +23,7 @@ Friend Module AppState
         Dim image As Bitmap
         Dim brush As LinearGradientBrush
         Dim gfx As Graphics
-        area = New Rectangle(ctrl.Location.X, ctrl.Location.Y, ctrl.Width, ctrl.Height)
+        area = New Rectangle(0, 0, ctrl.Width, ctrl.Height)
         image = New Bitmap(area.Width, area.Height, PixelFormat.Format24bppRgb)
         brush = New LinearGradientBrush(area, startColor, endColor, 0.0!, True)
         gfx = Graphics.FromImage(image)

@@ -89,8 +89,8 @@ Public NotInheritable Class MainForm
                     lstElement = ListView1.Items.GetEnumerator
                     While lstElement.MoveNext
                         LvItem = CType(lstElement.Current, ListViewItem)
-                        ' An exception on one file is swallowed and the loop moves on to the next
-                        ' file.
+                        ' An exception on one file marks it as failed and the loop moves on to the
+                        ' next file.
                         Try
 
                             statusBar1.Text = LvItem.Text
@@ -121,6 +121,7 @@ Public NotInheritable Class MainForm
 
                             LvItem.Selected = False
                         Catch ex As Exception
+                            LvItem.ImageIndex = 1
                         End Try
                     End While
                 Finally

@@ -7,7 +7,7 @@ Public NotInheritable Class PasswordForm
 
     Public Sub New()
         InitializeComponent()
-        ' The gradient is drawn while the form still stands at (0, 0), where it fills the image.
+        ' The gradient fills the form's whole background image.
         AppState.ApplyGradientBackground(Me, Color.White, Color.LightSteelBlue)
         AppState.StylePasswordBox(txtLicense)
         AppState.StylePasswordBox(txtContact)

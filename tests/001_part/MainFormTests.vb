@@ -1,5 +1,6 @@
 Imports FileSecurity.Properties
 Imports Microsoft.Win32
+Imports System.Drawing
 
 ''' <summary>
 ''' MainForm is only disposed here, never closed: its FormClosed ends the process.
@@ -131,6 +132,16 @@ Public Class MainFormTests
             ok.PerformClick()
             Assert.Equal(DialogResult.OK, dialog.DialogResult)
             Assert.Equal("secret", AppState.Password)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GradientFillsAControlAwayFromItsParentsOrigin()
+        Using panel As New Panel() With {.Location = New Point(50, 50), .Size = New Size(100, 100)}
+            AppState.ApplyGradientBackground(panel, Color.White, Color.White)
+            Dim image As Bitmap = CType(panel.BackgroundImage, Bitmap)
+            Assert.Equal(Color.White.ToArgb(), image.GetPixel(0, 0).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), image.GetPixel(99, 99).ToArgb())
         End Using
     End Sub
 
