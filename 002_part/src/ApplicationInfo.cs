@@ -40,11 +40,14 @@ public sealed class ApplicationInfo
         return returnValue;
     }
 
+    // Held for the life of the process, so the name stays taken after a garbage collection.
+    static System.Threading.Mutex m;
+
     // Detect an already running instance of our app.
     public static bool IsFirstInstance()
     {
         bool createdNew;
-        System.Threading.Mutex m = new System.Threading.Mutex(false, basSystem.DecodeString(-289823489) + GetProcessName(), out createdNew);
+        m = new System.Threading.Mutex(false, basSystem.DecodeString(-289823489) + GetProcessName(), out createdNew);
         // createdNew true means no other copy holds the name, yet this returns false; callers get
         // true only when another copy exists.
         if (createdNew) return false;

@@ -34,17 +34,12 @@ public sealed partial class ProgressDialog : IDisposable
 	}
 
 	/// <summary>
-	/// The library is freed before the dialog is stopped. ReleaseComObject runs even if
+	/// The dialog is stopped before the library is freed. ReleaseComObject runs even if
 	/// StopProgressDialog throws. A second call would free the same handle again.
 	/// </summary>
 	public void Dispose()
 	{
 		int uResult;
-		if (pLibMods != 0)
-		{
-			uResult = FreeLibrary(pLibMods);
-		}
-
 		if (pdProgDlg != null)
 		{
 			try
@@ -58,6 +53,11 @@ public sealed partial class ProgressDialog : IDisposable
 					Marshal.ReleaseComObject(pdProgDlg);
 				}
 			}
+		}
+
+		if (pLibMods != 0)
+		{
+			uResult = FreeLibrary(pLibMods);
 		}
 
 		return;

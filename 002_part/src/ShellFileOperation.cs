@@ -92,11 +92,11 @@ public sealed class ShellFileOperation
 			{
 				// These values add FOF_ALLOWUNDO (0x40), so deleted items go to the Recycle Bin
 				// when it is available.
-				shfileop.flags = 1104; // FOF_NOERRORUI Or FOF_ALLOWUNDO Or FOF_NOCONFIRMATION
+				shfileop.flags = 1108; // FOF_NOERRORUI Or FOF_ALLOWUNDO Or FOF_NOCONFIRMATION Or FOF_SILENT
 			}
 			else
 			{
-				shfileop.flags = 1108; // FOF_NOERRORUI Or FOF_ALLOWUNDO Or FOF_NOCONFIRMATION Or FOF_SILENT
+				shfileop.flags = 1104; // FOF_NOERRORUI Or FOF_ALLOWUNDO Or FOF_NOCONFIRMATION
 			}
 		int uRetVal = SHFileOperation(ref shfileop);
 		return (short)uRetVal;
@@ -114,11 +114,11 @@ public sealed class ShellFileOperation
 		shfileop.sourcePath = uSorDIR;
 			if (uSilent)
 			{
-				shfileop.flags = 1040; // FOF_NOERRORUI Or FOF_NOCONFIRMATION
+				shfileop.flags = 1044; // FOF_NOERRORUI Or FOF_NOCONFIRMATION Or FOF_SILENT
 			}
 			else
 			{
-				shfileop.flags = 1044; // FOF_NOERRORUI Or FOF_NOCONFIRMATION Or FOF_SILENT
+				shfileop.flags = 1040; // FOF_NOERRORUI Or FOF_NOCONFIRMATION
 			}
 		int uRetVal = SHFileOperation(ref shfileop);
 		return (short)uRetVal;

@@ -103,6 +103,20 @@ public sealed class LibraryTests : IDisposable
 	}
 
 	[Fact]
+	public void ShellFileOperationDeletesSilentlyOnlyWhenAsked()
+	{
+		FieldInfo op = typeof(ShellFileOperation).GetField("shfileop", BindingFlags.NonPublic | BindingFlags.Static);
+		foreach (bool silent in new[] { true, false })
+		{
+			string first = Path.Combine(root, "missing"), second = first;
+			ShellFileOperation.DeleteFiles(ref first, silent);
+			Assert.Equal(silent, ((short)op.FieldType.GetField("flags").GetValue(op.GetValue(null)) & 4) != 0); // FOF_SILENT
+			ShellFileOperation.DeleteFilesSilently(ref second, silent);
+			Assert.Equal(silent, ((short)op.FieldType.GetField("flags").GetValue(op.GetValue(null)) & 4) != 0);
+		}
+	}
+
+	[Fact]
 	public void ProgressDialogReportsAndNoticesCancel()
 	{
 		using (var dialog = new ProgressDialog())
@@ -203,5 +217,11 @@ public sealed class LibraryTests : IDisposable
 		Assert.Equal(entry.GetCustomAttribute<AssemblyProductAttribute>().Product, ApplicationInfo.GetProductName());
 		Assert.Equal(entry.GetCustomAttribute<AssemblyCompanyAttribute>().Company, ApplicationInfo.GetCompanyName());
 		Assert.Equal(new Version(entry.GetCustomAttribute<AssemblyFileVersionAttribute>().Version).Major, ApplicationInfo.GetFileMajorPart());
+
+		// The mutex taken by the first call is still held after a collection (true: the name is taken).
+		ApplicationInfo.IsFirstInstance();
+		GC.Collect();
+		GC.WaitForPendingFinalizers();
+		Assert.True(ApplicationInfo.IsFirstInstance());
 	}
 }
