@@ -2,7 +2,7 @@ using System.Drawing;
 using System.Windows.Forms;
 
 /// <summary>
-/// Asks for a path or file-name mask and a note to add to the scan list.
+/// Asks for a path or file-name mask and a note to add to the scan list, or to change one of its rows.
 /// </summary>
 public sealed class AddFileDialog : Form
 {
@@ -28,6 +28,16 @@ public sealed class AddFileDialog : Form
 		Controls.Add(cancelButton);
 		AcceptButton = okButton;
 		CancelButton = cancelButton;
+	}
+
+	/// <summary>
+	/// Opens filled with an existing row's path and note, to modify them.
+	/// </summary>
+	public AddFileDialog(string file, string note) : this()
+	{
+		Text = "修改";
+		fileDirectoryTextBox.Text = file;
+		noteTextBox.Text = note;
 	}
 
 	public string GetFileSirectoryTextBoxText()

@@ -36,21 +36,26 @@ public sealed class AppInfo
         return Process.GetCurrentProcess().ProcessName;
     }
 
+    /// <summary>
+    /// Held for the process's life, so the named mutex stays while this copy runs.
+    /// </summary>
+    static Mutex instanceMutex;
+
     public static bool IsFirstInstance()
     {
         bool createdNew;
         // The mutex name ends with the process name, so a copy of the executable under another
         // name gets its own mutex.
-        Mutex m = new Mutex(false, StringDecoder.ResolveString(-1624134054) + GetProcessName(), out createdNew);
+        instanceMutex = new Mutex(false, StringDecoder.ResolveString(-1624134054) + GetProcessName(), out createdNew);
 
-        // The result is the inverse of createdNew: true only when the named mutex already existed.
+        // The result is createdNew: true only when no copy held the named mutex yet.
         if (createdNew == true)
         {
-            return false;
+            return true;
         }
         else
         {
-            return true;
+            return false;
         }
     }
 }

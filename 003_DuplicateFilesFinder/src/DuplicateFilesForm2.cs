@@ -49,11 +49,12 @@ public sealed class DuplicateFilesForm2 : Form
 		//  Windows 小視窗 Icon
 		this.Icon = AppIcons.GetIcon02();
 
-		this.OnRowColumnStateChanged();
-
 		// 加入磁碟機列表
 		//
 		this.AddClientArea();
+
+		// After the rows are in, so the tick buttons match them.
+		this.OnRowColumnStateChanged();
 	}
 
 
@@ -254,6 +255,18 @@ public sealed class DuplicateFilesForm2 : Form
 		this.OnRowColumnStateChanged();
 	}
 
+	private void buttonSelectInvert_Click(object sender, EventArgs e)
+	{
+		foreach (DataGridViewRow row in this.dataGridView1.Rows )
+		{
+			DataGridViewCheckBoxCell checkBoxCell = (DataGridViewCheckBoxCell)row.Cells[0];
+
+			checkBoxCell.Value = !bool.Parse(checkBoxCell.Value.ToString());
+		}
+
+		this.OnRowColumnStateChanged();
+	}
+
 	private void buttonAdd_Click(object sender, EventArgs e)
 	{
 		AddFileDialog addForm = new AddFileDialog();
@@ -293,6 +306,40 @@ public sealed class DuplicateFilesForm2 : Form
 		this.OnRowColumnStateChanged();
 
 		return ;
+	}
+
+	/// <summary>
+	/// Edits the first selected row's path and note. The row gets a new entry, so the store changes
+	/// only at OK, as with added rows.
+	/// </summary>
+	private void buttonModify_Click(object sender, EventArgs e)
+	{
+		if ( this.dataGridView1.SelectedRows.Count <= 0 )
+		{
+			return ;
+		}
+
+		DataGridViewRow row = this.dataGridView1.SelectedRows[0];
+		FileTypeRule fileEntry = (FileTypeRule)row.Tag;
+		AddFileDialog modifyForm = new AddFileDialog( fileEntry.path, fileEntry.note );
+
+		if ( DialogResult.OK != modifyForm.ShowDialog( this ) )
+		{
+			return ;
+		}
+
+		string newFile = modifyForm.GetFileSirectoryTextBoxText().Trim();
+		string newNote = modifyForm.GetNoteTextBoxText().Trim();
+
+		if ( newFile == string.Empty )
+		{
+			MessageBox.Show( this, "檔案路徑不可為空白." ,"", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
+			return ;
+		}
+
+		row.Tag = new FileTypeRule( newFile, newNote, fileEntry.isScaned );
+		row.Cells[1].Value = newFile;
+		row.Cells[2].Value = newNote;
 	}
 
 	private void RemoveOneRow()
@@ -504,7 +551,7 @@ public sealed class DuplicateFilesForm2 : Form
 		this.buttonRemove.Name = "buttonRemove";
 		this.buttonRemove.Size = new System.Drawing.Size(73, 23);
 		this.buttonRemove.TabIndex = 16;
-		this.buttonRemove.Text = "反向選(&V)";
+		this.buttonRemove.Text = "移除(&R)";
 		this.buttonRemove.UseVisualStyleBackColor = true;
 		this.buttonRemove.Click += new System.EventHandler(this.buttonRemove_Click);
 		// 
@@ -520,13 +567,13 @@ public sealed class DuplicateFilesForm2 : Form
 		// 
 		// buttonSelectInvert
 		// 
-		this.buttonSelectInvert.Location = new System.Drawing.Point(345, 251);
+		this.buttonSelectInvert.Location = new System.Drawing.Point(345, 135);
 		this.buttonSelectInvert.Name = "buttonSelectInvert";
 		this.buttonSelectInvert.Size = new System.Drawing.Size(73, 23);
 		this.buttonSelectInvert.TabIndex = 16;
 		this.buttonSelectInvert.Text = "反向選(&V)";
 		this.buttonSelectInvert.UseVisualStyleBackColor = true;
-		this.buttonSelectInvert.Click += new System.EventHandler(this.buttonRemove_Click);
+		this.buttonSelectInvert.Click += new System.EventHandler(this.buttonSelectInvert_Click);
 		// 
 		// buttonModify
 		// 
@@ -536,7 +583,7 @@ public sealed class DuplicateFilesForm2 : Form
 		this.buttonModify.TabIndex = 15;
 		this.buttonModify.Text = "修改(&I)";
 		this.buttonModify.UseVisualStyleBackColor = true;
-		this.buttonModify.Click += new System.EventHandler(this.buttonAdd_Click);
+		this.buttonModify.Click += new System.EventHandler(this.buttonModify_Click);
 		// 
 		// buttonUnselectAll
 		// 
@@ -550,11 +597,11 @@ public sealed class DuplicateFilesForm2 : Form
 		// 
 		// buttonAdd
 		// 
-		this.buttonAdd.Location = new System.Drawing.Point(345, 222);
+		this.buttonAdd.Location = new System.Drawing.Point(345, 106);
 		this.buttonAdd.Name = "buttonAdd";
 		this.buttonAdd.Size = new System.Drawing.Size(73, 23);
 		this.buttonAdd.TabIndex = 15;
-		this.buttonAdd.Text = "修改(&I)";
+		this.buttonAdd.Text = "新增(&A)";
 		this.buttonAdd.UseVisualStyleBackColor = true;
 		this.buttonAdd.Click += new System.EventHandler(this.buttonAdd_Click);
 		// 

@@ -52,7 +52,7 @@ public sealed partial class ListViewItemComparer : IComparer
       {
         case ListViewItemComparer.SortDataType.Text:
           if (!this.IgnoreCase)
-            return -this.SortDirection * string.Compare(str1, str2, true, this.Culture);
+            return -this.SortDirection * string.Compare(str1, str2, false, this.Culture);
           return -this.SortDirection * (int) this.CompareStringsCulture(str1, str2, this.Culture);
         case ListViewItemComparer.SortDataType.Number:
           double num1;
@@ -262,8 +262,8 @@ public sealed partial class ListViewItemComparer : IComparer
   }
 
   /// <summary>
-  /// Compares one character at a time, case-insensitively. A strict prefix gives Less only when it
-  /// is the first argument. For example, "ab" vs "abc" gives Less, but "abc" vs "ab" gives Equal.
+  /// Compares one character at a time, case-insensitively. A strict prefix is Less than the longer
+  /// string. For example, "ab" vs "abc" gives Less, and "abc" vs "ab" gives Greater.
   /// </summary>
   protected ListViewItemComparer.StringCompareResult CompareStringsCulture(string first, string second, CultureInfo culture)
   {
@@ -281,6 +281,8 @@ public sealed partial class ListViewItemComparer : IComparer
     }
     if (second.Length > length)
       return ListViewItemComparer.StringCompareResult.Less;
+    if (first.Length > length)
+      return ListViewItemComparer.StringCompareResult.Greater;
     return ListViewItemComparer.StringCompareResult.Equal;
   }
 

@@ -9,7 +9,7 @@ public sealed class ListViewItemRemover
       return;
     // Remember where the selection started. After removal, that index holds the item that followed
     // the removed block.
-    short num = (short) listView.SelectedItems[0].Index;
+    int num = listView.SelectedItems[0].Index;
     foreach (ListViewItem listViewItem in listView.SelectedItems)
       listViewItem.Remove();
     if (listView.Items.Count > 0)

@@ -11,13 +11,13 @@ using System.ComponentModel;
 public sealed partial class NativeIcons
 {
     [DllImport("user32.dll", EntryPoint = "DestroyIcon", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-    public extern static int DestroyIcon(int hIcon);
+    public extern static int DestroyIcon(IntPtr hIcon);
 
     [DllImport("shell32.dll", EntryPoint = "ExtractIconA", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
     static extern IntPtr ExtractIcon(IntPtr hInst, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpszExeFileName, int nIconIndex);
 
     [DllImport("shell32.dll", EntryPoint = "ExtractIconExA", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-    static extern int ExtractIconEx([MarshalAs(UnmanagedType.VBByRefStr)] ref string icoFileName, int iconIndex, ref int hLargeIcon, ref int hSmallIcon, int nIcons);
+    static extern int ExtractIconEx([MarshalAs(UnmanagedType.VBByRefStr)] ref string icoFileName, int iconIndex, ref IntPtr hLargeIcon, ref IntPtr hSmallIcon, int nIcons);
 
     /// <summary>
     /// Imported by ordinal, not by name. cchIconPath must not exceed the capacity of the
@@ -33,14 +33,15 @@ public sealed partial class NativeIcons
     /// Field order and types must match the layout the native call writes into; moving a field
     /// shifts every field after it.
     /// </summary>
+    [StructLayout(LayoutKind.Sequential, CharSet = CharSet.Auto)]
     private struct ShellFileInfo
     {
         public IntPtr IconHandle;
         public int IconIndex;
         public int Attributes;
-        [MarshalAs(UnmanagedType.LPStr)]
+        [MarshalAs(UnmanagedType.ByValTStr, SizeConst = 260)]
         public string DisplayName;
-        [MarshalAs(UnmanagedType.LPStr)]
+        [MarshalAs(UnmanagedType.ByValTStr, SizeConst = 80)]
         public string TypeName;
     }
 
@@ -80,8 +81,11 @@ public sealed partial class NativeIcons
             // assembly supplies it.
             IntPtr hInst = Marshal.GetHINSTANCE(Assembly.GetExecutingAssembly().GetModules()[0]);
             IntPtr hIcon = ExtractIcon(hInst, ref fileName, index);
+            Bitmap bitmap = Bitmap.FromHicon(hIcon);
 
-            return Bitmap.FromHicon(hIcon);
+            // FromHicon copies the icon, so its handle is freed here.
+            DestroyIcon(hIcon);
+            return bitmap;
         }
         catch
         {
@@ -146,8 +150,8 @@ public sealed partial class NativeIcons
     {
         try
         {
-            int liconIcon = 0;
-            int iLargeIcon = 0;
+            IntPtr liconIcon = IntPtr.Zero;
+            IntPtr iLargeIcon = IntPtr.Zero;
 
             if (iconIndex == -1)
             {
@@ -165,22 +169,22 @@ public sealed partial class NativeIcons
 
             if (large == true)
             {
-                ptrIcon = new IntPtr(iLargeIcon);
+                ptrIcon = iLargeIcon;
             }
             else
             {
-                ptrIcon = new IntPtr(liconIcon);
+                ptrIcon = liconIcon;
             }
 
             Bitmap iconForFile = Bitmap.FromHicon(ptrIcon);
 
             // Both sizes are destroyed, including the one not turned into the bitmap, so each call
             // frees what ExtractIconEx returned.
-            if (iLargeIcon != 0)
+            if (iLargeIcon != IntPtr.Zero)
             {
                 DestroyIcon(iLargeIcon);
             }
-            if (liconIcon != 0)
+            if (liconIcon != IntPtr.Zero)
             {
                 DestroyIcon(liconIcon);
             }

@@ -12,7 +12,7 @@ public sealed class ShellFileOperation
   /// </summary>
   private static ShellFileOperation.ShellOperationInfo fileOperation;
 
-  [DllImport("shell32.dll", EntryPoint = "SHFileOperationA", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
+  [DllImport("shell32.dll", EntryPoint = "SHFileOperation", CharSet = CharSet.Auto, SetLastError = true)]
   private static extern int SHFileOperation(ref ShellFileOperation.ShellOperationInfo operationInfo);
 
   /// <summary>
@@ -110,7 +110,7 @@ public sealed class ShellFileOperation
   /// Field order and types must stay as they are, because the struct is marshalled positionally to
   /// the shell.
   /// </summary>
-  [StructLayout(LayoutKind.Sequential)]
+  [StructLayout(LayoutKind.Sequential, CharSet = CharSet.Auto)]
   private struct ShellOperationInfo
   {
     public int WindowHandle;

@@ -1,7 +1,7 @@
 using System;
 
 /// <summary>
-/// Maps Platform plus Major/Minor/Revision onto WindowsVersion. Any combination not listed below
+/// Maps Platform plus Major/Minor/Build onto WindowsVersion. Any combination not listed below
 /// falls through to Unknown.
 /// </summary>
 public sealed class WindowsVersionHelper
@@ -13,14 +13,14 @@ public sealed class WindowsVersionHelper
     string text = platformID.ToString();
     if (text == null)
       return WindowsVersion.Unknown;
-    if (text == "99")
+    if (text == "Win32Windows")
     {
       switch (osVersion.Version.Minor)
       {
         case 0:
           return WindowsVersion.Windows95;
         case 10:
-          if (osVersion.Version.Revision.ToString() == "2222")
+          if (osVersion.Version.Build.ToString() == "2222")
             return WindowsVersion.Windows98SE;
           return WindowsVersion.Windows98;
         case 90:
@@ -29,7 +29,7 @@ public sealed class WindowsVersionHelper
           return WindowsVersion.Unknown;
       }
     }
-    if (text == "22")
+    if (text == "Win32NT")
     {
       switch (osVersion.Version.Major)
       {

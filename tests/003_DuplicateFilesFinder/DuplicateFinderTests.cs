@@ -189,7 +189,7 @@ public class DuplicateFinderTests : IDisposable
 			form.Controls.OfType<TextBox>().First().Text = "*.iso";
 			form.DialogResult = DialogResult.OK;
 		});
-		Field<Button>(range, "buttonModify").PerformClick();
+		Field<Button>(range, "buttonAdd").PerformClick();
 		Field<Button>(range, "buttonOK").PerformClick();
 
 		AppState.Instance = new AppState();
@@ -202,6 +202,68 @@ public class DuplicateFinderTests : IDisposable
 		FileTypeRule[] rules = AppState.Instance.FileTypes.Cast<FileTypeRule>().ToArray();
 		Assert.Equal(new[] { "*.mp3", "*.iso" }, rules.Select(rule => rule.path));
 		Assert.Equal(new[] { false, true }, rules.Select(rule => rule.isScaned));
+	}
+
+	[Fact]
+	public void ScanRangeButtonsDoWhatTheirLabelsSay()
+	{
+		AppState.Instance.FileTypes.Add(new FileTypeRule("*.mp3", "music", true));
+		AppState.Instance.FileTypes.Add(new FileTypeRule("*.avi", "", false));
+		AppState.Instance.CurrentScanMode = ScanMode.ScanOnlyUserDefindFiles;
+		DuplicateFilesForm2 range = new DuplicateFilesForm2();
+		range.Show();
+		DataGridView grid = Field<DataGridView>(range, "dataGridView1");
+		// The button a user sees under a label is the first one in the group with that text.
+		Func<string, Button> labelled = text => Field<GroupBox>(range, "groupBox2").Controls.OfType<Button>().First(button => button.Text == text);
+		Func<int, object[]> column = index => grid.Rows.Cast<DataGridViewRow>().Select(row => row.Cells[index].Value).ToArray();
+
+		labelled("反向選(&V)").PerformClick();
+		Assert.Equal(new object[] { false, true }, column(0));
+
+		grid.ClearSelection();
+		grid.Rows[1].Selected = true;
+		string shown = null;
+		WhenOpen(form => form is AddFileDialog, form =>
+		{
+			shown = form.Controls.OfType<TextBox>().First().Text;
+			form.Controls.OfType<TextBox>().First().Text = "*.mkv";
+			form.DialogResult = DialogResult.OK;
+		});
+		labelled("修改(&I)").PerformClick();
+		Assert.Equal("*.avi", shown);
+		Assert.Equal(new object[] { "*.mp3", "*.mkv" }, column(1));
+
+		labelled("移除(&R)").PerformClick();
+		Assert.Equal(new object[] { "*.mp3" }, column(1));
+	}
+
+	[Fact]
+	public void TextComparerOrdersAPrefixAgainstTheLongerTextBothWays()
+	{
+		ListViewItemComparer comparer = new ListViewItemComparer();
+		comparer.SetSortColumn(0);
+		ListViewItem shorter = new ListViewItem("ab"), longer = new ListViewItem("abc");
+		Assert.NotEqual(0, comparer.Compare(longer, shorter));
+		Assert.Equal(-comparer.Compare(shorter, longer), comparer.Compare(longer, shorter));
+	}
+
+	[Fact]
+	public void RemovingAnItemPastIndex32767SelectsTheOneAfterIt()
+	{
+		ListView list = new ListView();
+		list.Items.AddRange(Enumerable.Range(0, 32770).Select(i => new ListViewItem(i.ToString())).ToArray());
+		new Form { Controls = { list } }.Show();
+		list.Items[32768].Selected = true;
+		ListViewItemRemover.RemoveSelectedItems(list);
+		Assert.Equal("32769", list.Items[32768].Text);
+		Assert.True(list.Items[32768].Selected);
+	}
+
+	[Fact]
+	public void OnlyTheFirstInstanceIsFirst()
+	{
+		Assert.True(AppInfo.IsFirstInstance());
+		Assert.False(AppInfo.IsFirstInstance());
 	}
 
 	private static T Field<T>(object owner, string name)
