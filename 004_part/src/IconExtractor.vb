@@ -43,7 +43,9 @@ Partial Public NotInheritable Class IconExtractor
 
             SHGetFileInfo(file, 256, fi, fiSize, fa Or attr)
 
-            Dim ret As Icon = Icon.FromHandle(fi.IconHandle)
+            ' The shell's handle is the caller's to destroy, so the icon keeps a copy of its own.
+            Dim ret As Icon = CType(Icon.FromHandle(fi.IconHandle).Clone(), Icon)
+            DestroyIcon(fi.IconHandle)
 
             If tofile <> String.Empty Then
                 Dim fs As FileStream = New FileStream(tofile, FileMode.Create)
@@ -61,13 +63,13 @@ Partial Public NotInheritable Class IconExtractor
     ' Extracts the a bitmap of the nth icon (optionally) 
     ' specifying whether you want large(32x32) or small(16x16)
     ' icon from the given file
-    Public Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As Int32) As Integer
+    Public Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Integer
 
     Private Declare Function ExtractIconEx Lib "shell32.dll" Alias "ExtractIconExA" ( _
                                           ByVal lpszFile As String, _
                                           ByVal nIconIndex As Integer, _
-                                          ByRef phiconLarge As Integer, _
-                                          ByRef phIconSmall As Integer, _
+                                          ByRef phiconLarge As IntPtr, _
+                                          ByRef phIconSmall As IntPtr, _
                                           ByVal nIcons As Integer) As Integer
 
     Public Declare Unicode Function PickIconDlg Lib "shell32.dll" Alias "#62" ( _
@@ -90,8 +92,8 @@ Partial Public NotInheritable Class IconExtractor
         Dim hIcon As IntPtr
 
         Try
-            Dim phIcon As Integer = 0
-            Dim nIcon As Integer = 0
+            Dim phIcon As IntPtr = IntPtr.Zero
+            Dim nIcon As IntPtr = IntPtr.Zero
 
             If n = -1 Then
                 n = 0
@@ -104,19 +106,19 @@ Partial Public NotInheritable Class IconExtractor
                 Return Nothing
             End If
             If largeIcon Then 'check whether we want the icon large or small
-                hIcon = New IntPtr(phIcon)
+                hIcon = phIcon
             Else
                 ' grab the small icon instead
-                hIcon = New IntPtr(nIcon)
+                hIcon = nIcon
             End If
             Dim objicon As Bitmap = Bitmap.FromHicon(hIcon)
 
             ' destroy the icon handles that were created
-            If phIcon <> 0 Then
+            If phIcon <> IntPtr.Zero Then
                 DestroyIcon(phIcon)
             End If
 
-            If nIcon <> 0 Then
+            If nIcon <> IntPtr.Zero Then
                 DestroyIcon(nIcon)
             End If
 
@@ -138,12 +140,13 @@ Partial Public NotInheritable Class IconExtractor
     End Function
 #End Region
 
+    <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Auto)> _
     Private Structure ShellFileInfo
         Public IconHandle As IntPtr
         Public IconIndex As Integer
         Public IconAttributes As Integer
-        <MarshalAs(UnmanagedType.LPStr)> Public DisplayName As String
-        <MarshalAs(UnmanagedType.LPStr)> Public TypeName As String
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Public DisplayName As String
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=80)> Public TypeName As String
     End Structure
 
     Public Shared Function ParseIconLocation(ByVal sIN As String) As String()

@@ -45,12 +45,13 @@ Module ShellSettings
     Public Function GetLocalMachineNumber() As Integer
         Dim temp As Microsoft.Win32.RegistryKey
         temp = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602435))
+        If temp Is Nothing Then Return 0
         Return temp.GetValue(ResourceStrings.GetString(450602506), 0)
     End Function
 
     Public Sub SetLocalMachineNumber(ByVal state As Integer)
         Dim temp As Microsoft.Win32.RegistryKey
-        temp = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602435), True)
+        temp = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602435))
         temp.SetValue(ResourceStrings.GetString(450602506), state)
     End Sub
 

@@ -114,8 +114,9 @@ Module ShellIntegration
             Next
         Catch
         End Try
-        ' These extensions are always listed, unchecked, even when the per-user key has no value
-        ' for them; dic holds the names already read.
+        ' These extensions are always listed, even when the per-user key has no value for them;
+        ' dic holds the names already read. The first two come unchecked; the last takes the state
+        ' that SaveFileTypeChecks keeps under its own per-user key (unchecked when none is kept).
         If Not dic.Contains(ResourceStrings.GetString(450609013)) Then
             AddExtensionsInDB(ResourceStrings.GetString(450609013), list, ilist)
         End If
@@ -124,6 +125,8 @@ Module ShellIntegration
         End If
         If Not dic.Contains(ResourceStrings.GetString(450607155)) Then
             AddExtensionsInDB(ResourceStrings.GetString(450607155), list, ilist)
+            Dim reskey As RegistryKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602214))
+            list.Items(list.Items.Count - 1).Checked = reskey IsNot Nothing AndAlso reskey.GetValue(ResourceStrings.GetString(450607155), 1) = 0
         End If
     End Sub
     Public Sub SaveFileTypeChecks(ByVal lis As ListView)
@@ -236,11 +239,11 @@ Module RegistrySettings
                     End If
                 End If
             Else
-                openIras = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & extension & ResourceStrings.GetString(450603945))
+                openIras = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension & ResourceStrings.GetString(450603945), True)
                 ' When the default value matches the entry being removed, it is first reset to one
-                ' of two fixed strings so it no longer holds the removed command. DeleteValue
-                ' throws on a missing name, and that is ignored.
-                If openIras.GetValue(String.Empty) = openIras.GetValue(type) Then
+                ' of two fixed strings so it no longer holds the removed command. A missing key
+                ' or name throws, and that is ignored.
+                If openIras.GetValue(type) IsNot Nothing AndAlso openIras.GetValue(String.Empty) = openIras.GetValue(type) Then
                     If type = ResourceStrings.GetString(450607205) Then
                         openIras.SetValue(String.Empty, ResourceStrings.GetString(450602917))
                     Else
@@ -354,6 +357,7 @@ Module RegistrySettings
             ' type, separator, command.
             openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & nameofkay(0) & ResourceStrings.GetString(450603945), True)
         Catch ex As Exception
+            openIras = Nothing
         End Try
         If openIras Is Nothing Then
             openIras = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602735) & nameofkay(0) & ResourceStrings.GetString(450603945))

@@ -101,6 +101,7 @@ Public Class ShellToolTests
     Public Sub DesktopItemsListTheirVisibilityAndSaveTheChecks()
         Dim listKey As String = S(450602078), extraKey As String = S(450602214)
         DropKey(Registry.CurrentUser, listKey)
+        DropKey(Registry.CurrentUser, extraKey)
         Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey(listKey)
         key.SetValue("{shown-item}", 0)
         key.SetValue("{hidden-item}", 1)
@@ -127,6 +128,13 @@ Public Class ShellToolTests
             ' This one entry is kept under its own key, not in the list.
             Assert.Null(key.GetValue(S(450607155)))
             Assert.Equal(0, Registry.CurrentUser.OpenSubKey(extraKey).GetValue(S(450607155)))
+            ' Listed again, it keeps its check.
+            form.Dispose()
+            form = New EntryForm()
+            form.Show()
+            Application.DoEvents()
+            list = Find(Of ListView)(form, "ListView1")
+            Assert.True(item(S(450607155)).Checked)
         Finally
             form.Dispose()
             DropKey(Registry.CurrentUser, listKey)
@@ -180,6 +188,9 @@ Public Class ShellToolTests
         Try
             WriteMachineAssociation("Q", "q.ico", "0")
             Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey(driveKey & S(450603945), True)
+            Assert.Equal("q.ico" & S(450603914) & "0", key.GetValue(""))
+            ' A drive key that cannot be opened is an error, and the last key written stays as it was.
+            Assert.ThrowsAny(Of Exception)(Sub() WriteMachineAssociation("", "x.ico", "1"))
             Assert.Equal("q.ico" & S(450603914) & "0", key.GetValue(""))
             key.SetValue("", "q.ico,4")
             Assert.Equal(New String() {"q.ico", "4"}, GetMachineAssociation("Q:\"))
@@ -256,11 +267,13 @@ Public Class ShellToolTests
             Assert.Equal("", GetUserKey())
             Assert.Equal("Firm", GetUserCompany())
 
-            ' The machine number lives in an existing machine key; a missing value reads as 0.
-            Registry.LocalMachine.CreateSubKey(S(450602435))
+            ' The machine number lives in a machine key, made when set; a missing key or value reads as 0.
+            DropKey(Registry.LocalMachine, S(450602435))
             Assert.Equal(0, GetLocalMachineNumber())
             SetLocalMachineNumber(7)
             Assert.Equal(7, GetLocalMachineNumber())
+            Registry.LocalMachine.OpenSubKey(S(450602435), True).DeleteValue(S(450602506))
+            Assert.Equal(0, GetLocalMachineNumber())
         Finally
             DropKey(Registry.CurrentUser, S(450602597))
             DropKey(Registry.LocalMachine, S(450602435))
