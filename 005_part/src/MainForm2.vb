@@ -3,7 +3,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' Lists favorites and checks each link on its own background thread. Workers report back through
-''' UpdateItem, which sets control properties from those threads.
+''' UpdateItem, which hands each report to the UI thread, one at a time.
 ''' </summary>
 Public NotInheritable Class MainForm2
 
@@ -47,6 +47,9 @@ Public NotInheritable Class MainForm2
         Me.url_count = Me.FavoritesList.Items.Count
         ' With an empty list nothing is checked, and the caller does not start CheckLinks.
         If (Me.url_count = 0) Then
+            Status.ProgressBarCur.Visible = False
+            Me.Check_Btn.Enabled = True
+            Me.DeleteField.Enabled = True
             Return False
         End If
         Status.ProgressBarCur.Maximum = Me.url_count
@@ -127,8 +130,9 @@ Public NotInheritable Class MainForm2
         If itemlength <> Me.FavoritesList.CheckedItems.Count Then
             If MessageBox.Show("Write dead favorites to file?", "Write file", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 Dim writer As StreamWriter
-                ' Mono answers "" for the system directory, so the user's home stands in.
-                Dim deadFile As String = If(Environment.SystemDirectory = String.Empty, Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), Environment.SystemDirectory) & "\iem_dead.url"
+                ' The user's own folder, which a user without administrator rights can write (the
+                ' system directory is not).
+                Dim deadFile As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\iem_dead.url"
                 ' The file is truncated first with errors ignored, then reopened in append mode
                 ' for the content.
                 Try
@@ -152,13 +156,13 @@ Public NotInheritable Class MainForm2
                 Next item
                 writer.Flush()
                 writer.Close()
-                MessageBox.Show(Me, "Dead favorites written to" & vbCrLf & "iem_dead.url in your Windows system directory.", "wrote iem_dead.url", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                MessageBox.Show(Me, "Dead favorites written to" & vbCrLf & "iem_dead.url in your user folder.", "wrote iem_dead.url", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
         End If
     End Sub
 
     Private Function remove_http(ByVal favoriten_url As String) As String
-        Dim url_without_http As String = favoriten_url.Remove(0, favoriten_url.IndexOf("://") + 3)
+        Dim url_without_http As String = favoriten_url.Remove(0, If(favoriten_url.Contains("://"), favoriten_url.IndexOf("://") + 3, 0))
         Dim i As Integer = 0
         Dim slash As Integer = url_without_http.IndexOf("/")
         If slash < 0 Then
@@ -168,8 +172,20 @@ Public NotInheritable Class MainForm2
     End Function
 
     Public Sub UpdateItem(ByVal listviewPosition As Short, ByVal url As String, ByVal isdead As Boolean, ByVal statustext As String)
-        ' writing_file serialises updates: a call that arrives while another is mid-update waits
-        ' here, pumping messages.
+        ' A worker's report runs on the UI thread, and the lock lets one report at a time wait for
+        ' it. A report that arrives after the window is gone is dropped.
+        If Me.InvokeRequired Then
+            SyncLock Me
+                Try
+                    Me.Invoke(New Action(Of Short, String, Boolean, String)(AddressOf UpdateItem), listviewPosition, url, isdead, statustext)
+                Catch ex As InvalidOperationException
+                End Try
+            End SyncLock
+            Return
+        End If
+
+        ' writing_file marks an update in progress; with reports coming one at a time this does
+        ' not wait.
         Do While Me.writing_file
             Application.DoEvents()
         Loop
@@ -205,8 +221,8 @@ Public NotInheritable Class MainForm2
     End Sub
 
     Private Sub MainForm2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' Lets worker threads call UpdateItem, which sets control properties, without a
-        ' cross-thread exception.
+        ' UpdateItem runs its reports on the UI thread. This stays from when workers set control
+        ' properties themselves.
         CheckForIllegalCrossThreadCalls = False
 
         ' Loading is deferred to the timer so the form is shown first.

@@ -497,6 +497,7 @@ Module StartupManager
                                 If Items(1) <> String.Empty Then
                                     Items(3) = StringDecoder.zi(-474929038)
                                     Items(4) = lea
+                                    Items(5) = String.Empty
                                     Dim _HealthyChecker As String = lu.GetValue(StringDecoder.zi(-474937111), String.Empty)
                                     ' An entry without a kind value is marked missing without
                                     ' resolving any path.
@@ -555,6 +556,7 @@ Module StartupManager
                                 If Items(1) <> String.Empty Then
                                     Items(3) = StringDecoder.zi(-474929038)
                                     Items(4) = lea
+                                    Items(5) = String.Empty
                                     Dim _HealthyChecker As String = lu.GetValue(StringDecoder.zi(-474937111), String.Empty)
                                     If _HealthyChecker = String.Empty Then
                                         Items(6) = StringDecoder.zi(-474927763)
@@ -863,6 +865,7 @@ Module StartupManager
             ' as 0. False avoids an exception when the value is already absent.
             RegKey.DeleteValue(StringDecoder.zi(-474929477), False)
         End If
+        RegKey.Close()
 
     End Sub
 

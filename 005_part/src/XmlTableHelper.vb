@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports System.Xml
 
 ''' <summary>
@@ -206,7 +207,7 @@ Public NotInheritable Class XmlTableHelper
 
             ' Existing sections with this name are removed in any letter case, so the section is
             ' rewritten instead of appended to. The new one keeps the casing of node.
-            For Each xmlNode0 As XmlNode In nodeList
+            For Each xmlNode0 As XmlNode In nodeList.Cast(Of XmlNode).ToList()
                 If xmlNode0.Name.ToLower = node.ToLower Then
                     xmlRoot.RemoveChild(xmlNode0)
                 End If
@@ -252,7 +253,7 @@ Public NotInheritable Class XmlTableHelper
             Dim nodeList As XmlNodeList = xmlRoot.ChildNodes
 
             ' The whole section is replaced, so it ends up holding only this one pair.
-            For Each xmlNode0 As XmlNode In nodeList
+            For Each xmlNode0 As XmlNode In nodeList.Cast(Of XmlNode).ToList()
                 If xmlNode0.Name.ToLower = node.ToLower Then
                     xmlRoot.RemoveChild(xmlNode0)
                 End If

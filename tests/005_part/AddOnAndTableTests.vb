@@ -41,6 +41,36 @@ Public NotInheritable Class AddOnTests
             Assert.Empty(list.Items)
         End Using
     End Sub
+
+    ' In the two lists read by kind, a row without a kind value takes no file path from the row before.
+    <Fact>
+    Public Sub EntryWithoutKindShowsNoPathOfTheRowBefore()
+        Dim listed As String = StringDecoder.zi(-474929038)
+        For Each n As String In {"a", "b"}
+            Registry.LocalMachine.CreateSubKey(listed & "\" & StringDecoder.zi(-474927747) & n & StringDecoder.zi(-474927755)).Close()
+        Next
+        Dim names As String() = Registry.LocalMachine.OpenSubKey(listed).GetSubKeyNames()
+        Try
+            For Each n As String In names
+                Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(StringDecoder.zi(-474929084) & n)
+                    key.SetValue(StringDecoder.zi(-474924426), "Item")
+                    key.SetValue(StringDecoder.zi(-474928882), "Item")
+                    If n = names(0) Then key.SetValue(StringDecoder.zi(-474937111), StringDecoder.zi(-474929011))
+                    If n = names(0) Then key.SetValue(StringDecoder.zi(-474924400), "/bin/sh")
+                End Using
+            Next
+            For Each id As Integer In {-474932174, -474932191}
+                Dim list As New ListView With {.Name = StringDecoder.zi(id)}
+                PopulateStartupList(list)
+                Assert.Equal({"/bin/sh", ""}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(5).Text))
+            Next
+        Finally
+            Registry.LocalMachine.DeleteSubKeyTree(listed, False)
+            For Each n As String In names
+                Registry.LocalMachine.DeleteSubKeyTree(StringDecoder.zi(-474929084) & n, False)
+            Next
+        End Try
+    End Sub
 End Class
 
 Public NotInheritable Class XmlTableTests

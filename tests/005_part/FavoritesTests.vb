@@ -129,6 +129,7 @@ Public NotInheritable Class FavoritesTests
         AddFavorite("Alive", "http://127.0.0.1:" & port & "/ok")
         AddFavorite("Missing", "http://127.0.0.1:" & port & "/missing")
         AddFavorite("Closed", "https://127.0.0.1:1/x")
+        AddFavorite("Mail", "mailto:me")
         Dim list As ListView = Open()
         File.Delete(deadFile)
         ClickLater(Find(Of Button)(window, "Select_Btn"), 10)
@@ -140,7 +141,25 @@ Public NotInheritable Class FavoritesTests
         Assert.Equal({"[InternetShortcut]", "Checked with: IE Manager", "URL=about:blank"}, lines.Take(3))
         Assert.Contains("URL=127.0.0.1:1", lines)
         Assert.Contains("URL=127.0.0.1:" & port, lines)
-        Assert.Equal(7, lines.Length)
+        Assert.Contains("URL=mailto:me", lines)
+        Assert.Equal(9, lines.Length)
+    End Sub
+
+    ' Many workers report at once: every report lands, on the window's thread.
+    <Fact>
+    Public Sub ManyWorkersReportingAtOnceAreAllCounted()
+        For i As Integer = 1 To 40
+            AddFavorite("Dead" & i, "http://127.0.0.1:" & port & "/missing")
+        Next
+        MaxThreads = 40
+        answer = DialogResult.No
+        Dim list As ListView = Open()
+        Dim threads As New List(Of Integer)
+        AddHandler list.ItemChecked, Sub() threads.Add(Thread.CurrentThread.ManagedThreadId)
+        ClickLater(Find(Of Button)(window, "Select_Btn"), 10)
+        Pump(Function() Status() = "Complete")
+        Assert.Equal(40, list.CheckedItems.Count)
+        Assert.Equal({Thread.CurrentThread.ManagedThreadId}, threads.Distinct())
     End Sub
 
     <Fact>
