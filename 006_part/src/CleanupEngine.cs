@@ -454,10 +454,18 @@ public sealed partial class CleanupEngine
 		{
 			// Builds the set of package paths still registered under the installer keys,
 			// lower-cased for the comparisons below.
-			string[] userIds = Registry.LocalMachine.OpenSubKey(StringResources.ResolveString(-1199445408)).GetSubKeyNames();
+			string[] userIds;
+			using (RegistryKey usersKey = Registry.LocalMachine.OpenSubKey(StringResources.ResolveString(-1199445408)))
+			{
+				userIds = usersKey.GetSubKeyNames();
+			}
 			foreach (string userId in userIds)
 			{
-				string[] products = Registry.LocalMachine.OpenSubKey(StringResources.ResolveString(-1199445457) + userId + StringResources.ResolveString(-1199445013)).GetSubKeyNames();
+				string[] products;
+				using (RegistryKey productsKey = Registry.LocalMachine.OpenSubKey(StringResources.ResolveString(-1199445457) + userId + StringResources.ResolveString(-1199445013)))
+				{
+					products = productsKey.GetSubKeyNames();
+				}
 				foreach (string product in products)
 				{
 					OnPathReported(product);
@@ -472,12 +480,16 @@ public sealed partial class CleanupEngine
 							product,
 							StringResources.ResolveString(-1199445112)
 						});
-						// localPackage is not reset for each product, so when a read fails the
-						// previous product's value is added again.
-						localPackage = Registry.LocalMachine.OpenSubKey(keyPath).GetValue(StringResources.ResolveString(-1199445087), string.Empty).ToString();
+						using (RegistryKey productKey = Registry.LocalMachine.OpenSubKey(keyPath))
+						{
+							localPackage = productKey.GetValue(StringResources.ResolveString(-1199445087), string.Empty).ToString();
+						}
 					}
 					catch
 					{
+						// A product whose package path cannot be read leaves the registered set
+						// unknown, so no package is offered as an orphan.
+						return;
 					}
 					if (localPackage != string.Empty)
 					{

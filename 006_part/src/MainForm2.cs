@@ -1012,20 +1012,19 @@ public sealed class MainForm2 : Form
                             break;
                         }
                         var fName = item;
-                        // Only a return value of zero counts as cleared. The row is removed
-                        // afterwards either way, so an item that failed or threw still leaves the
-                        // grid and is not offered again until the next scan.
+                        // Only a return value of zero counts as cleared, and only a cleared item
+                        // leaves the grid; an item that failed or threw stays listed.
                         if (DupFinder::ShellFileOperation.DeleteFiles(ref fName, false) == 0)
                         {
                             this.clearedCount++;
+                            // Rows are matched by their full path text, and only the first match is
+                            // removed. If a path appears twice, one row stays behind.
+                            RemoveRow(item);
                         }
                     }
                     catch
                     {
                     }
-                    // Rows are matched by their full path text, and only the first match is
-                    // removed. If a path appears twice, one row stays behind.
-                    RemoveRow(item);
                     this.statusLabel.Text = this.clearedCount + StringResources.ResolveString(-1199451203);
                     i++;
                     Application.DoEvents();
@@ -1078,12 +1077,12 @@ public sealed class MainForm2 : Form
                         if (DupFinder::ShellFileOperation.RecycleFiles(ref fName, false) == 0)
                         {
                             this.clearedCount++;
+                            RemoveRow(item);
                         }
                     }
                     catch
                     {
                     }
-                    RemoveRow(item);
                     this.statusLabel.Text = this.clearedCount + StringResources.ResolveString(-1199451203);
                     i++;
                     Application.DoEvents();
@@ -1096,8 +1095,7 @@ public sealed class MainForm2 : Form
                 {
                     // An empty target folder falls back to a folder under the application's
                     // startup path. If the configured folder cannot be created, the fallback
-                    // folder is created instead, but nv still points to the configured folder, so
-                    // MoveFolder receives that path.
+                    // folder is created and used instead for this clean.
                     if (JunkCleaner.Options.ReportPath == string.Empty)
                     {
                         JunkCleaner.Options.ReportPath = Application.StartupPath + StringResources.ResolveString(-1199452728);
@@ -1110,7 +1108,8 @@ public sealed class MainForm2 : Form
                         }
                         catch
                         {
-                            Directory.CreateDirectory(Application.StartupPath + StringResources.ResolveString(-1199452728));
+                            JunkCleaner.Options.ReportPath = Application.StartupPath + StringResources.ResolveString(-1199452728);
+                            Directory.CreateDirectory(JunkCleaner.Options.ReportPath);
                         }
                     }
                 }
@@ -1154,12 +1153,12 @@ public sealed class MainForm2 : Form
                         if (DupFinder::ShellFileOperation.MoveDirectory(item, JunkCleaner.Options.ReportPath, false, true) == 0)
                         {
                             this.clearedCount++;
+                            RemoveRow(item);
                         }
                     }
                     catch
                     {
                     }
-                    RemoveRow(item);
                     Application.DoEvents();
                     this.statusLabel.Text = this.clearedCount + StringResources.ResolveString(-1199451203);
                     i++;

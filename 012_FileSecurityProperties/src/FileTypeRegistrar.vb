@@ -57,7 +57,9 @@ Public NotInheritable Class FileTypeRegistrar 'Shell Utility
             End If
             Dim index As Integer
             For index = 0 To registration.Shell.Verbs.Count - 1
-                key = Registry.ClassesRoot.CreateSubKey(GetProgId() + ResourceStrings.GetString(998329510) + CStr(registration.Shell.Verbs(index))).CreateSubKey(ResourceStrings.GetString(998329524))
+                Dim verbKey As RegistryKey = Registry.ClassesRoot.CreateSubKey(GetProgId() + ResourceStrings.GetString(998329510) + CStr(registration.Shell.Verbs(index)))
+                key = verbKey.CreateSubKey(ResourceStrings.GetString(998329524))
+                verbKey.Close()
                 key.SetValue(String.Empty, registration.Shell.CommandLines(index))
                 key.Close()
             Next

@@ -193,6 +193,38 @@ public class JunkCleanerTests : IDisposable
 	}
 
 	[Fact]
+	public void InstallerPassOffersNoPackageWhileAProductsPathCannotBeRead()
+	{
+		// The installer keys, values and package folder are hidden texts, so named by their ids.
+		string products = "-1199445457S-1-5-jfc-1199445013", product = "-1199445457S-1-5-jfc-1199444997";
+		foreach (string folder in new[] { "a", "b" })
+		{
+			Directory.CreateDirectory(Path.Combine(root, "-1199450865", folder));
+			File.WriteAllText(Path.Combine(root, "-1199450865", folder, "-1199445060"), "msi");
+		}
+		Registry.LocalMachine.CreateSubKey(@"-1199445408\S-1-5-jfc").Close();
+		Registry.LocalMachine.CreateSubKey(products + @"\p1").Close();
+		Registry.LocalMachine.CreateSubKey(products + @"\p2").Close();
+		Registry.SetValue(@"HKEY_LOCAL_MACHINE\" + product + "p1-1199445112", "-1199445087", Path.Combine("-1199450865", "a", "-1199445060"));
+		try
+		{
+			// p2's package path cannot be read, and b may be its package: nothing is offered.
+			MainForm2 form = Scan(Open(), CleanupSearchKind.search_invalid_msi_files);
+			Assert.Empty(Found(form));
+			// p2 read with no package: b is an orphan.
+			Registry.LocalMachine.CreateSubKey(product + "p2-1199445112").Close();
+			Assert.Equal(new[] { "-1199445060" }, Found(Scan(form, CleanupSearchKind.search_invalid_msi_files)));
+		}
+		finally
+		{
+			foreach (string key in new[] { "-1199445408", products, product + "p1-1199445112", product + "p2-1199445112" })
+			{
+				Registry.LocalMachine.DeleteSubKeyTree(key, false);
+			}
+		}
+	}
+
+	[Fact]
 	public void SelectAndUnselectAllAndOne()
 	{
 		Session.ml.Masks.Add("*.tmp");
