@@ -68,5 +68,5 @@ public sealed class NativeMethods
     /// This binds the ANSI export, with the URL passed by reference as an ANSI string.
     /// </summary>
     [DllImport("wininet", EntryPoint = "DeleteUrlCacheEntryA", CharSet = CharSet.Ansi, SetLastError = true, ExactSpelling = true)]
-    public static extern long DeleteUrlCacheEntry([MarshalAs(UnmanagedType.VBByRefStr)] ref string urlName);
+    public static extern bool DeleteUrlCacheEntry([MarshalAs(UnmanagedType.VBByRefStr)] ref string urlName);
 }

@@ -158,8 +158,8 @@ int FindCloseUrlCache(FindHandle *h)
     return 1;
 }
 
-/* Declared by 008 with a 64-bit result. */
-long DeleteUrlCacheEntryA(const char *url)
+/* Returns a BOOL: 1 when the entry was found and deleted. */
+int DeleteUrlCacheEntryA(const char *url)
 {
     char path[4096], line[8192], *text = read_index();
     const char *cursor = text;
