@@ -346,6 +346,7 @@ Partial Public NotInheritable Class MainForm
 
             ' Retrieve number of invalid entries
             Dim numItemsFound As Integer = searchDialog.GetResultCount()
+            searchDialog.Dispose()
 
             ' Report search summary
             If (numItemsFound = 0) Then
@@ -598,7 +599,8 @@ Partial Public NotInheritable Class MainForm
     ''' <param name="keyPath">Key path</param>
     ''' <param name="valueName">Value name</param>
     ''' <param name="fixString">Fix string</param>
-    Private Sub DeleteEntry(ByVal rootKey As String, ByVal keyPath As String, ByVal valueName As String, ByVal fixString As String)
+    ''' <returns>False when nothing could be deleted, for example when the key is gone or access is denied</returns>
+    Private Function DeleteEntry(ByVal rootKey As String, ByVal keyPath As String, ByVal valueName As String, ByVal fixString As String) As Boolean
         ' Determine the base key
         Dim regBaseKey As RegistryKey = Nothing
         ' rootKey must equal one of these four resource strings for regBaseKey to be set.
@@ -627,8 +629,10 @@ Partial Public NotInheritable Class MainForm
                 regBaseKey.OpenSubKey(keyPath, True).DeleteValue(valueName, False)
             End If
         Catch
+            Return False
         End Try
-    End Sub
+        Return True
+    End Function
 
     ''' <summary>Deletes the checked registry items</summary>
     Private Sub FixCheckedItems()
@@ -717,11 +721,11 @@ Partial Public NotInheritable Class MainForm
                 ' Nothing, and this ToString call would throw.
                 Dim fixString As String = currentItem.Tag.ToString()
 
-                ' Delete the current item
-                DeleteEntry(rootKey, keyPath, valueName, fixString)
-
-                ' Add item to removal list
-                removeMe.Add(currentItem)
+                ' Delete the current item; one that could not be deleted stays listed
+                If DeleteEntry(rootKey, keyPath, valueName, fixString) Then
+                    ' Add item to removal list
+                    removeMe.Add(currentItem)
+                End If
 
                 ' Increment fix counter
                 Me.fixCount += 1
@@ -743,7 +747,7 @@ Partial Public NotInheritable Class MainForm
 
         ' Report fixed entries in status strip
         Me.statusLabel.Text = removeMe.Count & ResourceStrings.GetString(1497092036)
-        ' removeMe.Count counts the items processed in this call, not the session total kept in
+        ' removeMe.Count counts the items deleted in this call, not the session total kept in
         ' fixCount.
         MessageBox.Show(Me, removeMe.Count & ResourceStrings.GetString(1497092036), ResourceStrings.GetString(1497094590), MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
@@ -858,20 +862,20 @@ Partial Public NotInheritable Class MainForm
         Dim fixString As String = currentItem.Tag.ToString()
 
         ' Delete current item
-        DeleteEntry(rootKey, keyPath, valueName, fixString)
+        Dim isDeleted As Boolean = DeleteEntry(rootKey, keyPath, valueName, fixString)
 
         ' Increment fix counter
         Me.fixCount += 1
 
-        ' Remove item from registry results listview
-        Me.EntryList.Items.Remove(currentItem)
+        ' Remove item from registry results listview; one that could not be deleted stays listed
+        If isDeleted Then Me.EntryList.Items.Remove(currentItem)
 
         'Update menu commands
         UpdateButtonStates()
 
-        ' Report fixed entry in status strip
-        Me.statusLabel.Text = ResourceStrings.GetString(1497091874)
-        MessageBox.Show(Me, ResourceStrings.GetString(1497091874), ResourceStrings.GetString(1497094590), MessageBoxButtons.OK, MessageBoxIcon.Information)
+        ' Report fixed entry in status strip, or that none was fixed
+        Me.statusLabel.Text = If(isDeleted, ResourceStrings.GetString(1497091874), 0 & ResourceStrings.GetString(1497092036))
+        MessageBox.Show(Me, Me.statusLabel.Text, ResourceStrings.GetString(1497094590), MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     ' Checks the selected entry

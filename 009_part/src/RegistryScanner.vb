@@ -1296,14 +1296,14 @@ Partial Public NotInheritable Class RegistryScanner
     End Function
 
     ''' <summary>
-    ''' Characters for which IsAlpha is True are kept as they are. All others go through
+    ''' Characters for which IsAlpha is False are kept as they are. Letters go through
     ''' SubstituteChar. A failure returns an empty string, which IsMissingPath never reports.
     ''' </summary>
     Private Function ReconstructString(ByVal InputString As String) As String
         Try
             Dim stringBuilder As New StringBuilder()
             For Each c As Char In InputString
-                If (IsAlpha(c)) Then
+                If (Not IsAlpha(c)) Then
                     stringBuilder.Append(c)
                 Else
                     stringBuilder.Append(SubstituteChar(CStr(c)))
@@ -1369,7 +1369,7 @@ Partial Public NotInheritable Class RegistryScanner
         Try
             Dim result As String = String.Empty
             For i As Integer = 0 To input.Length - 1
-                Dim charCode As Integer = Asc(Convert.ToChar(input.Substring(i, 1)))
+                Dim charCode As Integer = AscW(Convert.ToChar(input.Substring(i, 1)))
                 If charCode >= 97 And charCode <= 109 Then
                     charCode += 13
                 ElseIf charCode >= 110 And charCode <= 122 Then

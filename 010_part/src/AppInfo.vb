@@ -5,6 +5,9 @@ Public NotInheritable Class AppInfo
 	''' </summary>
 	Private Shared VerInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetEntryAssembly.Location)
 
+	' Held for the whole run, so the lock is not freed when the garbage collector runs.
+	Private Shared Mutex As Threading.Mutex
+
 	Public Shared Function GetCompanyName() As String
 		Return VerInfo.CompanyName
 	End Function
@@ -30,7 +33,7 @@ Public NotInheritable Class AppInfo
 		Dim CreatedNew As Boolean
 		' The lock name comes from the process name, so a copy started from a renamed executable
 		' gets its own lock.
-		Dim Mutex As Threading.Mutex = New Threading.Mutex(False, Chr(35) + GetProcessName(), CreatedNew)
+		Mutex = New Threading.Mutex(False, Chr(35) + GetProcessName(), CreatedNew)
 
 		If CreatedNew Then
 			Return True

@@ -5,7 +5,7 @@ Imports System.Text
 Partial Public NotInheritable Class IconExtractor
 
 #Region " ExtractAssociatedIcon "
-    Public Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As Integer) As Integer
+    Public Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Integer
     Private Declare Function ExtractIcon Lib "shell32.dll" Alias "ExtractIconA" (ByVal hInst As IntPtr, ByVal lpszExeFileName As String, ByVal nIconIndex As Integer) As IntPtr
     Public Declare Unicode Function PickIconDlg Lib "shell32.dll" Alias "#62" (ByVal hIcon As IntPtr, ByVal lpszFile As StringBuilder, ByVal nMaxFile As Integer, ByRef lpdwIconIndex As Integer) As Integer
     Public Shared Function ExtractBitmap(ByVal Fichero As String, ByVal index As Integer) As Bitmap
@@ -41,12 +41,13 @@ Partial Public NotInheritable Class IconExtractor
 
 #Region " ExtractIconOfAnyFile "
     Private Declare Auto Function SHGetFileInfo Lib "shell32" (ByVal pszPath As String, ByVal fileAttributes As Integer, ByRef psfi As ShellFileInfo, ByVal cbFileInfo As Integer, ByVal uFlags As ShellInfoFlags) As Integer
+    <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Auto)>
     Partial Private Structure ShellFileInfo
         Public _iconHandle As IntPtr
         Public _iconIndex As Integer
         Public _attributes As Integer
-        <MarshalAs(UnmanagedType.LPStr)> Public _displayName As String
-        <MarshalAs(UnmanagedType.LPStr)> Public _typeName As String
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Public _displayName As String
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=80)> Public _typeName As String
     End Structure
     <Flags()> Private Enum ShellInfoFlags As Integer
         SHGFI_ATTRIBUTES = &H800
@@ -74,9 +75,9 @@ Partial Public NotInheritable Class IconExtractor
             SHGetFileInfo(file, 256, info, cbFileInfo, ff)
             Dim shellIcon As Icon = Icon.FromHandle(info._iconHandle)
             If SaveIconPath <> String.Empty Then
-                Dim myFile As New FileStream(SaveIconPath, FileMode.Create)
-                shellIcon.Save(myFile)
-                myFile.Close()
+                Using myFile As New FileStream(SaveIconPath, FileMode.Create)
+                    shellIcon.Save(myFile)
+                End Using
             End If
             Return shellIcon
         Catch ex As Exception
@@ -87,21 +88,21 @@ Partial Public NotInheritable Class IconExtractor
 #End Region
 
 #Region " ExtractIcon from EXE or DLL "
-    Private Declare Function ExtractIconEx Lib "shell32.dll" Alias "ExtractIconExA" (ByVal lpszFile As String, ByVal nIconIndex As Integer, ByRef phiconLarge As Integer, ByRef phiconSmall As Integer, ByVal nIcons As Integer) As Integer
+    Private Declare Function ExtractIconEx Lib "shell32.dll" Alias "ExtractIconExA" (ByVal lpszFile As String, ByVal nIconIndex As Integer, ByRef phiconLarge As IntPtr, ByRef phiconSmall As IntPtr, ByVal nIcons As Integer) As Integer
     Public Shared Function ExtractBitmapFromIconEx(ByVal file As String, ByVal index As Short, ByVal isIconLarge As Boolean) As Bitmap
-        Dim large, small As Integer
+        Dim large, small As IntPtr
         Try
             Dim hIcon As IntPtr = IntPtr.Zero
             If index = -1 Then index = 0
             If ExtractIconEx(file, index, large, small, 1) > 0 Then
                 If isIconLarge = True Then
-                    hIcon = New IntPtr(large)
+                    hIcon = large
                 Else
-                    hIcon = New IntPtr(small)
+                    hIcon = small
                 End If
                 Dim myIcon As Bitmap = Bitmap.FromHicon(hIcon)
-                If large <> 0 Then DestroyIcon(large)
-                If small <> 0 Then DestroyIcon(small)
+                If large <> IntPtr.Zero Then DestroyIcon(large)
+                If small <> IntPtr.Zero Then DestroyIcon(small)
                 Return myIcon
             End If
         Catch ex As Exception

@@ -111,6 +111,21 @@ Public NotInheritable Class RegistryCleanerTests
     End Sub
 
     <Fact>
+    Public Sub FixThatDeletesNothingKeepsTheEntryAndReportsNoneFixed()
+        MakeKey(Registry.LocalMachine, S(1497089017), "t009bad", bad)
+        Using form As MainForm = Open()
+            Assert.Equal(1, Search(form, 2).Count)
+            Registry.LocalMachine.DeleteSubKeyTree(S(1497089017))
+            Click(form, "fixCheckedButton")
+            form.EntryList.Items(0).Selected = True
+            Click(form, "fixSelectedMenuItem")
+            Assert.Equal(1, form.EntryList.Items.Count)
+            Assert.Equal(2, boxes.Where(Function(b) b = "0" & S(1497092036)).Count())
+            Assert.DoesNotContain(S(1497091874), boxes)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CheckCommandsFollowTheResultsAndDetailsShowTheEntry()
         Seed(0)
         Using form As MainForm = Open()

@@ -18,8 +18,18 @@ Public Class PartTests
     End Sub
 
     <Fact>
-    Public Sub IsOnlyInstance_IsTrueForTheOnlyCopy()
-        Assert.True(AppInfo.IsOnlyInstance())
+    Public Sub IsOnlyInstance_IsTrueForTheOnlyCopy_WhichKeepsItsLock()
+        ' The first check runs on a thread of its own, so no running stack still holds what it
+        ' made when the garbage collector runs.
+        Dim onlyCopy As Boolean
+        Dim first As New Threading.Thread(Sub() onlyCopy = AppInfo.IsOnlyInstance())
+        first.Start()
+        first.Join()
+        Assert.True(onlyCopy)
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        ' The lock is still held, so a later copy is not the only one.
+        Assert.False(AppInfo.IsOnlyInstance())
     End Sub
 
     <Fact>
