@@ -210,8 +210,8 @@ Public NotInheritable Class ResidueScanner
 
 #Region "Sub CheckDisplayName"
     ''' <summary>
-    ''' Non-recursive. The comparison is case-sensitive on sFile, but ExeFileName has already been
-    ''' lowercased by CheckFile when this runs from ScanUserLocations.
+    ''' Non-recursive. sFile is lowercased here, and ExeFileName has already been lowercased by
+    ''' CheckFile when this runs from ScanUserLocations.
     ''' </summary>
     Private Sub CheckDisplayName(ByVal sFolder As String)
         Try
@@ -225,10 +225,10 @@ Public NotInheritable Class ResidueScanner
                 Dim sFile As String
 
                 For Each File In files
-                    sFile = Path.GetFileNameWithoutExtension(File)
-                    If Not ExeFileName.ToLower.Contains(ResourceStrings.LookupString(-46779198)) Then
-                        ' An empty ExeFileName matches every file, since Contains("") is always
-                        ' True.
+                    sFile = Path.GetFileNameWithoutExtension(File).ToLower
+                    ' An empty ExeFileName would match every file, since Contains("") is always
+                    ' True, so it matches none.
+                    If ExeFileName <> String.Empty AndAlso Not ExeFileName.ToLower.Contains(ResourceStrings.LookupString(-46779198)) Then
                         If sFile = ExeFileName OrElse sFile.Contains(ExeFileName) OrElse ExeFileName.Contains(sFile) Then
                             AddItem(File, String.Empty, ResourceStrings.LookupString(-46783829))
                         End If
@@ -372,7 +372,7 @@ Public NotInheritable Class ResidueScanner
 
                     Dim fName As String = Path.GetFileNameWithoutExtension(sFile).ToLower
 
-                    If Not ExeFileName.Contains(ResourceStrings.LookupString(-46779198)) Then
+                    If ExeFileName <> String.Empty AndAlso Not ExeFileName.Contains(ResourceStrings.LookupString(-46779198)) Then
                         If fName = ExeFileName OrElse fName.Contains(ExeFileName) OrElse ExeFileName.Contains(fName) Then
                             AddItem(sFile, String.Empty, ResourceStrings.LookupString(-46783845))
                         End If
@@ -514,10 +514,10 @@ Public NotInheritable Class FileOperation
         If Not Directory.Exists(ToFolder) Then Dim dir As DirectoryInfo = Directory.CreateDirectory(ToFolder)
         Application.DoEvents()
         If FromFolder.EndsWith(ResourceStrings.LookupString(-46780592)) Then
-            FromFolder.Remove(FromFolder.Length - 1, 1)
+            FromFolder = FromFolder.Remove(FromFolder.Length - 1, 1)
         End If
         If ToFolder.EndsWith(ResourceStrings.LookupString(-46780592)) Then
-            ToFolder.Remove(ToFolder.Length - 1, 1)
+            ToFolder = ToFolder.Remove(ToFolder.Length - 1, 1)
         End If
         'copy all of the files to the other folder
         With FileOp
@@ -596,10 +596,10 @@ Public NotInheritable Class FileOperation
         Application.DoEvents()
 
         If FromFolder.EndsWith(ResourceStrings.LookupString(-46780592)) Then
-            FromFolder.Remove(FromFolder.Length - 1, 1)
+            FromFolder = FromFolder.Remove(FromFolder.Length - 1, 1)
         End If
         If ToFolder.EndsWith(ResourceStrings.LookupString(-46780592)) Then
-            ToFolder.Remove(ToFolder.Length - 1, 1)
+            ToFolder = ToFolder.Remove(ToFolder.Length - 1, 1)
         End If
 
         With FileOp

@@ -384,7 +384,7 @@ Public NotInheritable Class InstalledAppsScanner
                                 listview.Items.Add(lvi)
                             End If
                         End If
-
+                        .Close()
                     End With
                 End If
             Catch exc As Exception

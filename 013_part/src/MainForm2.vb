@@ -105,13 +105,13 @@ Public NotInheritable Class MainForm2
 				Exit Sub
 			End If
 
-			' A failed delete is swallowed, so the entry still leaves the list.
+			' Only a deleted folder leaves the list; a failed one stays listed and checked. The text
+			' goes by value, so the suffix the delete appends does not reach the item.
 			Try
-				FileOperation.DeleteFolderQuietly(aUninstaller.Text, False)
+				If FileOperation.DeleteFolderQuietly((aUninstaller.Text), False) = 0 Then aUninstaller.Remove()
 			Catch
 			End Try
 
-			aUninstaller.Remove()
 			k1 += 1
 
 			Application.DoEvents()
@@ -122,7 +122,8 @@ Public NotInheritable Class MainForm2
 
 		Application.DoEvents()
 
-		StatusLabel.Text = ResourceStrings.LookupString(-46782600)
+		' The done text shows only when every checked folder was deleted.
+		If programList.CheckedItems.Count = 0 Then StatusLabel.Text = ResourceStrings.LookupString(-46782600)
 
 		validateForm(Nothing, Nothing)
 

@@ -239,8 +239,8 @@ Public NotInheritable Class MainForm3
     End Sub
 
     ''' <summary>
-    ''' Index turns True here when an item is selected. It turns False only in
-    ''' UpdateContextMenuePreviews, so the buttons follow the last selection seen.
+    ''' Index turns True here when an item is selected and False when the selection is empty, so
+    ''' the buttons follow the current selection.
     ''' </summary>
     Private Sub UpdateToolStripMenuItemPreview()
         If _itemList.SelectedItems.Count > 0 Then
@@ -251,6 +251,7 @@ Public NotInheritable Class MainForm3
             _itemList.Focus()
             lblPreviews.Enabled = True
         Else
+            Index = False
             lblPreviews.Enabled = False
         End If
         tsbUninstall.Enabled = Index
@@ -440,7 +441,8 @@ Public NotInheritable Class MainForm3
     End Sub
 
     ''' <summary>
-    ''' Found is Static, so each click resumes one past the last match and wraps to 0 at the end.
+    ''' Found is Static, so each click resumes one past the last match and wraps to 0 at the end,
+    ''' or when the list has shrunk below it.
     ''' The loop runs Count + 1 times, so after a full lap the starting item is tested again. InStr
     ''' returns 0 when there is no match, so any position counts as True. An empty search text
     ''' matches the next item, because InStr with an empty pattern returns 1.
@@ -450,7 +452,7 @@ Public NotInheritable Class MainForm3
         ' Short bounds the list to 32767 items; CShort throws on a larger count.
         For x As Short = 0 To CShort(Me._itemList.Items.Count)
             Found += 1S
-            If Found = _itemList.Items.Count Then
+            If Found >= _itemList.Items.Count Then
                 Found = 0
             End If
             If Found < _itemList.Items.Count AndAlso InStr(Me._itemList.Items.Item(Found).Text.ToLower, Me.txtSearch.Text.ToLower) Then

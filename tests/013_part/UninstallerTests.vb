@@ -43,6 +43,7 @@ Public Class UninstallerTests
         Registry.ClassesRoot.DeleteSubKeyTree("test013_leftover", False)
         File.Delete(Application.StartupPath & My.Resources.Common_OptionFile)
         Environment.SetEnvironmentVariable("ProgramFiles", Nothing)
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
         Directory.Delete(Dir, True)
     End Sub
 
@@ -118,9 +119,16 @@ Public Class UninstallerTests
 
     <Fact>
     Public Sub ListsSelectsAndShowsDetails()
+        ' Without an install folder, the folder comes from the uninstall command.
+        With AddEntry("test013_app3", "Test013 App Three", "App2")
+            .DeleteValue("InstallLocation")
+            .SetValue("UninstallString", Path.Combine(Dir, "App2", "remove.exe"))
+            .Close()
+        End With
         Using f As MainForm3 = ShowMain()
             Dim one As ListViewItem = Row(f, "Test013 App One"), two As ListViewItem = Row(f, "Test013 App Two")
             Assert.Equal({"2020-01-02", Script, "test013_app1"}, {one.SubItems(2).Text, one.SubItems(3).Text, one.SubItems(4).Text})
+            Assert.Equal(Path.Combine(Dir, "App2").ToLower(), Row(f, "Test013 App Three").SubItems(5).Text)
             ' EstimatedSize is in KB; without it the install folder is measured.
             Pump(Function() two.SubItems(1).Text <> String.Empty)
             Assert.Equal({"2.00", "1.00"}, {one.SubItems(1).Text, two.SubItems(1).Text})
@@ -145,6 +153,12 @@ Public Class UninstallerTests
     <Fact>
     Public Sub UninstallRunsTheCommandThenCleansLeftovers()
         Registry.ClassesRoot.CreateSubKey("test013_leftover").SetValue("App", "Test013 App One")
+        ' A desktop shortcut (named as the stand-in pattern) is no leftover of a program whose
+        ' executable name is unknown.
+        Dim shortcut As String = Path.Combine(Dir, "Desktop", ResourceStrings.LookupString(-46779221))
+        Directory.CreateDirectory(Path.GetDirectoryName(shortcut))
+        File.WriteAllText(shortcut, "")
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Path.GetDirectoryName(shortcut))
         Using f As MainForm3 = ShowMain()
             Row(f, "Test013 App One").Selected = True
             Dim found As String() = Nothing, left As String() = Nothing
@@ -162,6 +176,7 @@ Public Class UninstallerTests
             Assert.Contains(Path.Combine(Dir, "App1", "data"), found)
             Assert.Contains(Path.Combine(Dir, "App1", "app.cfg"), found)
             Assert.Contains("HKEY_CLASSES_ROOT\test013_leftover", found)
+            Assert.DoesNotContain(shortcut, found)
             Assert.DoesNotContain("HKEY_CLASSES_ROOT\test013_leftover", left)
             Assert.Null(Registry.ClassesRoot.OpenSubKey("test013_leftover"))
             Assert.Null(Row(f, "Test013 App One"))
@@ -237,10 +252,23 @@ Public Class UninstallerTests
             Find(Of TextBox)(f, "txtSearch").Text = "app two"
             Raise(f, "llLoad_Click")
             Assert.Equal("Test013 App Two", f._itemList.SelectedItems(0).Text)
-            Find(Of TextBox)(f, "txtSearch").Text = "no such program"
+            ' Once the list shrinks below the last match, the next search starts from the top.
+            Dim last As ListViewItem = f._itemList.Items(f._itemList.Items.Count - 1)
+            Find(Of TextBox)(f, "txtSearch").Text = last.Text
+            Raise(f, "llLoad_Click")
+            last.Remove()
+            f._itemList.SelectedItems.Clear()
+            Find(Of TextBox)(f, "txtSearch").Text = f._itemList.Items(0).Text
             Dim message As Func(Of String) = AnswerBox(DialogResult.OK)
             Raise(f, "llLoad_Click")
+            Assert.Null(message())
+            Assert.True(f._itemList.Items(0).Selected)
+            ' The box for this search takes the answer above.
+            Find(Of TextBox)(f, "txtSearch").Text = "no such program"
+            Raise(f, "llLoad_Click")
             Assert.Equal("Search App", message())
+            ' The search cleared the selection, so the actions on a selected program are off.
+            Assert.False(Tool(f, "tsbUninstall").Enabled)
             f._itemList.Items.Clear()
             message = AnswerBox(DialogResult.OK)
             Raise(f, "llLoad_Click")
@@ -278,6 +306,9 @@ Public Class UninstallerTests
                 Assert.Equal(3, list.Items.Count)
                 Dim a As ListViewItem = list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = appA)
                 a.Checked = True
+                ' AppB's delete fails (its suffixed path is missing), so it stays listed, checked and unchanged.
+                Dim b As ListViewItem = list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = Path.Combine(pf, "AppB"))
+                b.Checked = True
                 Assert.True(Find(Of Button)(f, "cmdstart").Enabled)
 
                 a.Selected = True
@@ -290,6 +321,11 @@ Public Class UninstallerTests
                 Assert.False(Directory.Exists(target))
                 Assert.True(Directory.Exists(recycled))
                 Assert.True(Directory.Exists(Path.Combine(pf, "AppB")))
+                Assert.Equal({Path.Combine(pf, "AppB")}, list.CheckedItems.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                Assert.NotEqual(ResourceStrings.LookupString(-46782600), Find(Of StatusStrip)(f, "MainStatusStrip").Items("StatusLabel").Text)
+                ' The progress bar moved on past the first folder.
+                Dim bar As ProgressBar = Application.OpenForms.Cast(Of Form).Last(Function(x) x.GetType().Name = "ProgressDialogClass").Controls.OfType(Of ProgressBar).Single()
+                Assert.True(bar.Value > 0)
             End Using
         Finally
             If Directory.Exists(recycled) Then Directory.Delete(recycled, True)
