@@ -253,19 +253,20 @@ Public NotInheritable Class StartupManager
             'Should We Just Delete
             If Item.SubItems.Item(6).Text = strRegistry Then
                 ' bolStatus names the location the entry is in now, and Not bolStatus is where it
-                ' goes. Registry entries are removed from the source first. They are then written
-                ' to the destination by SaveShortcut, using the name in column 0 and the raw value
-                ' in column 1. An error in either step is swallowed by the outer Catch.
+                ' goes. Registry entries are first written to the destination by SaveShortcut,
+                ' using the name in column 0 and the raw value in column 1, and only then removed
+                ' from the source. An error in either step is swallowed by the outer Catch; a
+                ' failed write leaves the entry where it was.
+                'Write Entry To Opposite Location
+                SaveShortcut(GetStartupLocation(Item.SubItems(3).Text, Not bolStatus), Item.SubItems(0).Text, Item.SubItems(1).Text)
+                'Allow System To Process
+                Application.DoEvents()
                 Dim StrArgument(1) As Object
                 StrArgument(0) = Item.SubItems(0).Text
                 StrArgument(1) = False
                 CallByName(GetStartupLocation(Item.SubItems(3).Text, bolStatus), _
                     strDebugModuleDelete, CallType.Method, StrArgument)
                 Item.SubItems(0).Text = StrArgument(0)
-                'Allow System To Process
-                Application.DoEvents()
-                'Write Entry To Opposite Location
-                SaveShortcut(GetStartupLocation(Item.SubItems(3).Text, Not bolStatus), Item.SubItems(0).Text, Item.SubItems(1).Text)
             Else
                 'Assume Just File - Change SubItems(6).Text | Disabled Status
                 'Get Current Startup Path
@@ -903,7 +904,7 @@ Public NotInheritable Class StartupManager
         ' indexes are LocalMachine and odd indexes are CurrentUser.
         Try
             'Build Registry List To Loop Thru
-            Dim prKeys(19) As Microsoft.Win32.RegistryKey
+            Dim prKeys(23) As Microsoft.Win32.RegistryKey
             'Run
             prKeys(0) = Registry.LocalMachine.OpenSubKey(strRunPath)
             prKeys(1) = Registry.CurrentUser.OpenSubKey(strRunPath)
@@ -928,15 +929,21 @@ Public NotInheritable Class StartupManager
             'Disabled User Startup
             prKeys(14) = Registry.LocalMachine.OpenSubKey(strCurrentVersionDisable)
             prKeys(15) = Registry.CurrentUser.OpenSubKey(strCurrentVersionDisable)
+            'Quick Launch
+            prKeys(16) = Registry.LocalMachine.OpenSubKey(strQuickLaunchPath)
+            prKeys(17) = Registry.CurrentUser.OpenSubKey(strQuickLaunchPath)
+            'Disabled Quick Launch
+            prKeys(18) = Registry.LocalMachine.OpenSubKey(strQuickLaunchDisable)
+            prKeys(19) = Registry.CurrentUser.OpenSubKey(strQuickLaunchDisable)
             'StartShellLaunch
-            prKeys(16) = Registry.LocalMachine.OpenSubKey(strKeyShellStartUp)
-            prKeys(17) = Registry.CurrentUser.OpenSubKey(strKeyShellStartUp)
+            prKeys(20) = Registry.LocalMachine.OpenSubKey(strKeyShellStartUp)
+            prKeys(21) = Registry.CurrentUser.OpenSubKey(strKeyShellStartUp)
             'Disabled StartShellLaunch
-            prKeys(18) = Registry.LocalMachine.OpenSubKey(strKeyShellStartUpDisabled)
-            prKeys(19) = Registry.CurrentUser.OpenSubKey(strKeyShellStartUpDisabled)
+            prKeys(22) = Registry.LocalMachine.OpenSubKey(strKeyShellStartUpDisabled)
+            prKeys(23) = Registry.CurrentUser.OpenSubKey(strKeyShellStartUpDisabled)
 
             'Loop Thru Registries- Write All Values
-            For intCount = 0 To 15
+            For intCount = 0 To 19
                 'Read Entries One By One
                 If Not prKeys(intCount) Is Nothing Then
                     'Get Keys And Write Values To File
@@ -949,7 +956,7 @@ Public NotInheritable Class StartupManager
             Next
 
             'Loop Shell Startup Keys - Selected Names Only
-            For intCount = 16 To 19
+            For intCount = 20 To 23
                 'Read Entries One By One
                 If Not prKeys(intCount) Is Nothing Then
                     'Get Keys And Write Values To File

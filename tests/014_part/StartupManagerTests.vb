@@ -16,7 +16,7 @@ Public Class StartupManagerTests
 
     Public Sub New()
         ' The shallowest key and folder that do not exist yet are removed at the end, with all below them.
-        For Each path As String In {"Software", "Software\Microsoft", "Software\Microsoft\Windows", "Software\Microsoft\Windows\CurrentVersion", strRunPath, strRunDisabled}
+        For Each path As String In {"Software", "Software\Microsoft", "Software\Microsoft\Windows", "Software\Microsoft\Windows\CurrentVersion", strRunPath, strRunDisabled, strQuickLaunchPath}
             If Registry.CurrentUser.OpenSubKey(path) Is Nothing AndAlso Not newKeys.Any(Function(k) path.StartsWith(k)) Then newKeys.Add(path)
         Next
         For Each folder As String In {IO.Path.GetDirectoryName(IO.Path.GetDirectoryName(startupFolder)), startupFolder, disabledFolder,
@@ -26,7 +26,7 @@ Public Class StartupManagerTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each path As String In {strRunPath, strRunDisabled}
+        For Each path As String In {strRunPath, strRunDisabled, strQuickLaunchPath}
             Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(path, True)
                 If key IsNot Nothing Then
                     For Each name As String In key.GetValueNames().Where(Function(n) n.StartsWith(id))
@@ -51,8 +51,8 @@ Public Class StartupManagerTests
         IO.File.Delete(savedList)
     End Sub
 
-    Private Sub SetRunValue(ByVal name As String, ByVal command As String)
-        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(strRunPath)
+    Private Sub SetRunValue(ByVal name As String, ByVal command As String, Optional ByVal path As String = strRunPath)
+        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(path)
             key.SetValue(name, command)
         End Using
     End Sub
@@ -126,6 +126,24 @@ Public Class StartupManagerTests
     End Sub
 
     <Fact>
+    Public Sub Disable_KeepsTheRegistryValueWhenItsTwinCannotBeWritten()
+        ' Mono keeps a key as a folder under ~/.mono/registry: a file in the twin's place makes writing there fail.
+        Assert.Null(Registry.CurrentUser.OpenSubKey(strQuickLaunchDisable))
+        SetRunValue(id & "Reg", self, strQuickLaunchPath)
+        Dim blocker As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), ".mono", "registry", "CurrentUser", strQuickLaunchDisable.ToLower().Replace("\"c, "/"c))
+        IO.File.WriteAllText(blocker, String.Empty)
+        Try
+            Using form As New MainForm()
+                form.Show()
+                Row(form, id & "Reg").Checked = False
+                Assert.Equal(self, ValueIn(strQuickLaunchPath, id & "Reg"))
+            End Using
+        Finally
+            IO.File.Delete(blocker)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AddToRegistryAndFolder_ThenDelete()
         Dim program As String = IO.Path.Combine(IO.Path.GetTempPath(), id & "Add.exe")
         IO.File.WriteAllText(program, String.Empty)
@@ -156,6 +174,7 @@ Public Class StartupManagerTests
     <Fact>
     Public Sub Export_WritesEachEntryOnce_AndLaterEntriesAreHighlightedAndCounted()
         SetRunValue(id & "Old", self)
+        SetRunValue(id & "Quick", "/nonexistent/" & id & "Quick.exe", strQuickLaunchPath)
         Dim target As String = "/nonexistent/" & id & ".exe"
         MakeShortcut(id & "Lnk", target)
         Using form As New MainForm()
@@ -168,6 +187,7 @@ Public Class StartupManagerTests
             Ui.ClickOn(form, "TSB_Refresh")
             Assert.Equal(Color.Red, Row(form, id & "New").BackColor)
             Assert.NotEqual(Color.Red, Row(form, id & "Old").BackColor)
+            Assert.NotEqual(Color.Red, Row(form, id & "Quick").BackColor)
             Dim red As Integer = form.TaskList.Items.Cast(Of ListViewItem)().Count(Function(i) i.BackColor = Color.Red)
             Assert.EndsWith(" " & red, CType(Ui.Field(form, "StatusLabel"), ToolStripStatusLabel).Text)
         End Using
