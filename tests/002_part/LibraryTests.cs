@@ -106,13 +106,14 @@ public sealed class LibraryTests : IDisposable
 	public void ShellFileOperationDeletesSilentlyOnlyWhenAsked()
 	{
 		FieldInfo op = typeof(ShellFileOperation).GetField("shfileop", BindingFlags.NonPublic | BindingFlags.Static);
+		Func<bool> passedSilent = () => ((short)op.FieldType.GetField("flags").GetValue(op.GetValue(null)) & 4) != 0; // FOF_SILENT
 		foreach (bool silent in new[] { true, false })
 		{
 			string first = Path.Combine(root, "missing"), second = first;
 			ShellFileOperation.DeleteFiles(ref first, silent);
-			Assert.Equal(silent, ((short)op.FieldType.GetField("flags").GetValue(op.GetValue(null)) & 4) != 0); // FOF_SILENT
+			Assert.Equal(silent, passedSilent());
 			ShellFileOperation.DeleteFilesSilently(ref second, silent);
-			Assert.Equal(silent, ((short)op.FieldType.GetField("flags").GetValue(op.GetValue(null)) & 4) != 0);
+			Assert.Equal(silent, passedSilent());
 		}
 	}
 
