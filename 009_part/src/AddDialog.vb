@@ -32,8 +32,8 @@ Public NotInheritable Class AddDialog
     Protected Overrides Sub OnShown(ByVal e As EventArgs)
         MyBase.OnShown(e)
         Dim scanner As New RegistryScanner()
-        scanner.AddErrorRaisedHandler(New EventHandler(Of IssueFoundEventArgs)(AddressOf Scanner_IssueFound))
-        scanner.AddErrorRaisedHandler(New EventHandler(Of StatusEventArgs)(AddressOf Scanner_StatusChanged))
+        scanner.AddFoundErrorValueHandler(New EventHandler(Of IssueFoundEventArgs)(AddressOf Scanner_IssueFound))
+        scanner.AddRegistryProgressChangedHandler(New EventHandler(Of StatusEventArgs)(AddressOf Scanner_StatusChanged))
         mainWindow.EntryList.Items.Clear()
 
         ' Nothing in the code ties a scan to a category: each category runs the scan that matches

@@ -45,38 +45,38 @@ Partial Public NotInheritable Class RegistryScanner
 
 #Region "Events"
     ''' <summary>
-    ''' The overloads share one name and differ only by the EventArgs type of the handler.
+    ''' Each Add/Remove pair keeps the handler list of one raise method below.
     ''' Synchronized locks on the instance so that concurrent add and remove calls don't lose a
     ''' delegate. Combine with a Nothing list returns the handler itself. Removing the last handler
     ''' leaves Nothing, and the raise methods check for that.
     ''' </summary>
     <MethodImpl(MethodImplOptions.Synchronized)>
-    Public Sub AddErrorRaisedHandler(ByVal handler As EventHandler(Of IssueFoundEventArgs))
+    Public Sub AddFoundErrorValueHandler(ByVal handler As EventHandler(Of IssueFoundEventArgs))
         _FoundErrorValueHandlers = CType([Delegate].Combine(_FoundErrorValueHandlers, handler), EventHandler(Of IssueFoundEventArgs))
     End Sub
 
     <MethodImpl(MethodImplOptions.Synchronized)>
-    Public Sub RemoveErrorRaisedHandler(ByVal handler As EventHandler(Of IssueFoundEventArgs))
+    Public Sub RemoveFoundErrorValueHandler(ByVal handler As EventHandler(Of IssueFoundEventArgs))
         _FoundErrorValueHandlers = CType([Delegate].Remove(_FoundErrorValueHandlers, handler), EventHandler(Of IssueFoundEventArgs))
     End Sub
 
     <MethodImpl(MethodImplOptions.Synchronized)>
-    Public Sub AddErrorRaisedHandler(ByVal handler As EventHandler(Of StatusEventArgs))
+    Public Sub AddRegistryProgressChangedHandler(ByVal handler As EventHandler(Of StatusEventArgs))
         _RegistryProgressChangedHandlers = CType([Delegate].Combine(_RegistryProgressChangedHandlers, handler), EventHandler(Of StatusEventArgs))
     End Sub
 
     <MethodImpl(MethodImplOptions.Synchronized)>
-    Public Sub RemoveErrorRaisedHandler(ByVal handler As EventHandler(Of StatusEventArgs))
+    Public Sub RemoveRegistryProgressChangedHandler(ByVal handler As EventHandler(Of StatusEventArgs))
         _RegistryProgressChangedHandlers = CType([Delegate].Remove(_RegistryProgressChangedHandlers, handler), EventHandler(Of StatusEventArgs))
     End Sub
 
     <MethodImpl(MethodImplOptions.Synchronized)>
-    Public Sub AddErrorRaisedHandler(ByVal handler As EventHandler(Of ErrorEventArgs))
+    Public Sub AddFileErrorHandler(ByVal handler As EventHandler(Of ErrorEventArgs))
         _FileErrorHandlers = CType([Delegate].Combine(_FileErrorHandlers, handler), EventHandler(Of ErrorEventArgs))
     End Sub
 
     <MethodImpl(MethodImplOptions.Synchronized)>
-    Public Sub RemoveErrorRaisedHandler(ByVal handler As EventHandler(Of ErrorEventArgs))
+    Public Sub RemoveFileErrorHandler(ByVal handler As EventHandler(Of ErrorEventArgs))
         _FileErrorHandlers = CType([Delegate].Remove(_FileErrorHandlers, handler), EventHandler(Of ErrorEventArgs))
     End Sub
 #End Region
