@@ -461,7 +461,7 @@ Partial Public NotInheritable Class RegistryScanner
                 _RegSubKey = regSubValue(n)
                 RegistryProgressChanged(ResourceStrings.GetString(1497103604), ResourceStrings.GetString(1497104298) & _RegSubKey)
                 Application.DoEvents()
-                EmptyKey(Registry.LocalMachine, ResourceStrings.GetString(1497104298) & _RegSubKey)
+                ReportEmptySubKeys(Registry.LocalMachine, ResourceStrings.GetString(1497104298) & _RegSubKey)
             Next
         Catch ex As Exception
             FileError(ex)
@@ -771,14 +771,14 @@ Partial Public NotInheritable Class RegistryScanner
     ''' Each child is tested before the walk descends into it. Recursion depth follows key depth,
     ''' and the key passed in is never tested itself.
     ''' </summary>
-    Private Sub EmptyKey(ByVal RegKey As RegistryKey, ByVal RegSubKeyPath As String)
+    Private Sub ReportEmptySubKeys(ByVal RegKey As RegistryKey, ByVal RegSubKeyPath As String)
         Try
             Dim regSubKeysNames() As String = RegKey.OpenSubKey(RegSubKeyPath, True).GetSubKeyNames
             For i As Integer = 0 To regSubKeysNames.Length - 1
                 Dim subKeyName As String = regSubKeysNames(i)
                 Try
                     ReportEmptyKey(RegKey, RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
-                    EmptyKey(RegKey, RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
+                    ReportEmptySubKeys(RegKey, RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                 Catch ex As Exception
                     FileError(ex)
                 End Try
