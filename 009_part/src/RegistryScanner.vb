@@ -420,7 +420,7 @@ Partial Public NotInheritable Class RegistryScanner
 
     ''' <summary>
     ''' A subkey is reported only if it and every descendant hold no data: no named value and an
-    ''' empty default. An unreadable descendant makes CheckEmptyKeysCU return False, which keeps the
+    ''' empty default. An unreadable descendant makes CheckEmptyValues return False, which keeps the
     ''' subkey from being reported.
     ''' </summary>
     Public Sub ScanMachineKeys()
@@ -549,7 +549,7 @@ Partial Public NotInheritable Class RegistryScanner
 
                     If regKeyCU Is Nothing Then
                         flagDonotremove = False
-                    ElseIf CheckEmptyKeysCU(Registry.CurrentUser, ResourceStrings.GetString(1497088098) & _RegSubKey & ResourceStrings.GetString(1497104116)) Then
+                    ElseIf CheckEmptyValues(Registry.CurrentUser, ResourceStrings.GetString(1497088098) & _RegSubKey & ResourceStrings.GetString(1497104116)) Then
                         flagDonotremove = False
                     Else
                         flagDonotremove = True
@@ -584,7 +584,7 @@ Partial Public NotInheritable Class RegistryScanner
                     regKeyCU = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(1497088098) & _RegSubKey & ResourceStrings.GetString(1497103910), True)
                     If regKeyCU Is Nothing Then
                         flagDonotremoveSub = False
-                    ElseIf CheckEmptyKeysCU(Registry.CurrentUser, ResourceStrings.GetString(1497088098) & _RegSubKey & ResourceStrings.GetString(1497103910)) Then
+                    ElseIf CheckEmptyValues(Registry.CurrentUser, ResourceStrings.GetString(1497088098) & _RegSubKey & ResourceStrings.GetString(1497103910)) Then
                         flagDonotremoveSub = False
                     Else
                         flagDonotremoveSub = True
@@ -789,13 +789,13 @@ Partial Public NotInheritable Class RegistryScanner
     End Sub
 
     ''' <summary>
-    ''' And, not AndAlso, so CheckEmptyKeysCU still runs and reports errors after the flag is False.
+    ''' And, not AndAlso, so CheckEmptyValues still runs and reports errors after the flag is False.
     ''' True And False gives False, and the flag stays False for the rest of the subtree. A thrown
     ''' check leaves the flag unchanged.
     ''' </summary>
     Private Sub DeepKeyPathFinder(ByVal RegKey As RegistryKey, ByVal RegSubKeyPath As String)
         Try
-            _complete = _complete And CheckEmptyKeysCU(RegKey, RegSubKeyPath)
+            _complete = _complete And CheckEmptyValues(RegKey, RegSubKeyPath)
         Catch ex As Exception
             FileError(ex)
         End Try
@@ -1089,7 +1089,7 @@ Partial Public NotInheritable Class RegistryScanner
     End Sub
 
     Private Sub CheckUserKeyEmpty(ByVal RegSubKeyPath As String)
-        _KeyIsEmpty = CheckEmptyKeysCU(Registry.CurrentUser, RegSubKeyPath)
+        _KeyIsEmpty = CheckEmptyValues(Registry.CurrentUser, RegSubKeyPath)
     End Sub
 
     ''' <summary>
@@ -1142,7 +1142,7 @@ Partial Public NotInheritable Class RegistryScanner
     End Sub
 
     Private Sub CheckClassesRootKeyEmpty(ByVal RegSubKeyPath As String)
-        _KeyIsEmpty = CheckEmptyKeysCU(Registry.ClassesRoot, RegSubKeyPath)
+        _KeyIsEmpty = CheckEmptyValues(Registry.ClassesRoot, RegSubKeyPath)
     End Sub
 
     Private Sub WalkClassesRootEmptyKeys(ByVal RegSubKeyPath As String)
@@ -1392,7 +1392,7 @@ Partial Public NotInheritable Class RegistryScanner
     ''' This is the same data test as CheckEmptyKeys without the subkey count, so a key with subkeys
     ''' but no data counts as empty. The walkers apply it to every descendant for that reason.
     ''' </summary>
-    Private Function CheckEmptyKeysCU(ByVal RegKey As RegistryKey, ByVal RegSubKeyPath As String) As Boolean
+    Private Function CheckEmptyValues(ByVal RegKey As RegistryKey, ByVal RegSubKeyPath As String) As Boolean
         Dim regSubKey As RegistryKey = Nothing
         Try
             regSubKey = RegKey.OpenSubKey(RegSubKeyPath, True)
