@@ -28,10 +28,10 @@ Partial Public NotInheritable Class RegistryScanner
     ''' </summary>
     Private _FilePattern As String = ResourceStrings.GetString(1497089090)
     ''' <summary>
-    ''' ScanMachineKeys ANDs results into this flag through DeepKeyPathFinder. It must be True when
+    ''' ScanMachineKeys ANDs results into this flag through CheckSubtreeKeyEmpty. It must be True when
     ''' each top-level subkey starts, which is why it starts True and is reset after every subkey.
     ''' </summary>
-    Private _complete As Boolean = True
+    Private _SubtreeIsEmpty As Boolean = True
     Private _RegSubKey As String
     Private _KeyValue As String
     Private _KeyName As String
@@ -437,14 +437,14 @@ Partial Public NotInheritable Class RegistryScanner
                 RegistryProgressChanged(ResourceStrings.GetString(1497103604), ResourceStrings.GetString(1497103383) & _RegSubKey)
                 Application.DoEvents()
 
-                DeepKeyPathFinder(Registry.LocalMachine, ResourceStrings.GetString(1497103383) & _RegSubKey)
+                CheckSubtreeKeyEmpty(Registry.LocalMachine, ResourceStrings.GetString(1497103383) & _RegSubKey)
                 WalkThroughKey(Registry.LocalMachine, ResourceStrings.GetString(1497103383) & _RegSubKey)
 
-                If _complete Then
+                If _SubtreeIsEmpty Then
                     FoundErrorValue(ResourceStrings.GetString(1497095125), ResourceStrings.GetString(1497103383) & _RegSubKey, String.Empty, String.Empty, ResourceStrings.GetString(1497103440), ResourceStrings.GetString(1497091161))
                 End If
 
-                _complete = True
+                _SubtreeIsEmpty = True
             Next
         Catch ex As Exception
             FileError(ex)
@@ -793,9 +793,9 @@ Partial Public NotInheritable Class RegistryScanner
     ''' True And False gives False, and the flag stays False for the rest of the subtree. A thrown
     ''' check leaves the flag unchanged.
     ''' </summary>
-    Private Sub DeepKeyPathFinder(ByVal RegKey As RegistryKey, ByVal RegSubKeyPath As String)
+    Private Sub CheckSubtreeKeyEmpty(ByVal RegKey As RegistryKey, ByVal RegSubKeyPath As String)
         Try
-            _complete = _complete And CheckEmptyValues(RegKey, RegSubKeyPath)
+            _SubtreeIsEmpty = _SubtreeIsEmpty And CheckEmptyValues(RegKey, RegSubKeyPath)
         Catch ex As Exception
             FileError(ex)
         End Try
@@ -808,7 +808,7 @@ Partial Public NotInheritable Class RegistryScanner
             For i As Integer = 0 To regSubKeysNames.Length - 1
                 Dim subKeyName As String = regSubKeysNames(i)
                 Try
-                    DeepKeyPathFinder(RegKey, RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
+                    CheckSubtreeKeyEmpty(RegKey, RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                     WalkThroughKey(RegKey, RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                 Catch ex As Exception
                     FileError(ex)
