@@ -166,7 +166,7 @@ Partial Public NotInheritable Class RegistryScanner
     ''' The key's own values are checked first, then every non-protected descendant.
     ''' </summary>
     Public Sub ScanKey(ByVal RegKey As RegistryKey, ByVal RegSubKeyPath As String)
-        FindShellOrphanKeys(RegKey, RegSubKeyPath)
+        FindMissingPathValues(RegKey, RegSubKeyPath)
         ScanSubKeys(RegKey, RegSubKeyPath)
     End Sub
 
@@ -1008,7 +1008,7 @@ Partial Public NotInheritable Class RegistryScanner
     ''' Only String and ExpandString data is tested. Other kinds count as empty, so only their value
     ''' name is tested. GetValue expands environment variables in ExpandString data by default.
     ''' </summary>
-    Private Sub FindShellOrphanKeys(ByVal regKey As RegistryKey, ByVal RegSubKey As String)
+    Private Sub FindMissingPathValues(ByVal regKey As RegistryKey, ByVal RegSubKey As String)
         RegistryProgressChanged(ResourceStrings.GetString(1497104192), RegSubKey)
         Application.DoEvents()
         Try
@@ -1184,11 +1184,11 @@ Partial Public NotInheritable Class RegistryScanner
                             If (RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName).ToLower.EndsWith(ResourceStrings.GetString(1497102153)) Then
                                 ScanKeyValues(RegKey, RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                             Else
-                                FindShellOrphanKeys(RegKey, RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
+                                FindMissingPathValues(RegKey, RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                             End If
                             ScanSubKeys(RegKey, RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                         Else
-                            FindShellOrphanKeys(RegKey, subKeyName)
+                            FindMissingPathValues(RegKey, subKeyName)
                             ScanSubKeys(RegKey, subKeyName)
                         End If
                     End If
