@@ -337,24 +337,24 @@ Partial Public NotInheritable Class RegistryScanner
                 RegistryProgressChanged(ResourceStrings.GetString(1497088542), _RegSubKey)
                 Application.DoEvents()
 
-                Dim removeMe As String
+                Dim defaultValue As String
                 Try
                     ' A missing child key makes OpenSubKey return Nothing and this line throw.
                     ' Each child has its own Try, so the second child is still checked.
-                    removeMe = CStr(Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(1497088579) & _RegSubKey & ResourceStrings.GetString(1497103784), True).GetValue(String.Empty, String.Empty))
+                    defaultValue = CStr(Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(1497088579) & _RegSubKey & ResourceStrings.GetString(1497103784), True).GetValue(String.Empty, String.Empty))
 
-                    If (removeMe <> String.Empty) AndAlso IsMissingPath(removeMe) Then
-                        FoundErrorValue(ResourceStrings.GetString(1497095165), ResourceStrings.GetString(1497088579) & _RegSubKey & ResourceStrings.GetString(1497103784), String.Empty, removeMe, ResourceStrings.GetString(1497103768), ResourceStrings.GetString(1497091161))
+                    If (defaultValue <> String.Empty) AndAlso IsMissingPath(defaultValue) Then
+                        FoundErrorValue(ResourceStrings.GetString(1497095165), ResourceStrings.GetString(1497088579) & _RegSubKey & ResourceStrings.GetString(1497103784), String.Empty, defaultValue, ResourceStrings.GetString(1497103768), ResourceStrings.GetString(1497091161))
                     End If
                 Catch except As System.Exception
                     FileError(except)
                 End Try
 
                 Try
-                    removeMe = CStr(Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(1497088579) & _RegSubKey & ResourceStrings.GetString(1497103756), True).GetValue(String.Empty, String.Empty))
+                    defaultValue = CStr(Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(1497088579) & _RegSubKey & ResourceStrings.GetString(1497103756), True).GetValue(String.Empty, String.Empty))
 
-                    If (removeMe <> String.Empty) AndAlso IsMissingPath(removeMe) Then
-                        FoundErrorValue(ResourceStrings.GetString(1497095165), ResourceStrings.GetString(1497088579) & _RegSubKey & ResourceStrings.GetString(1497103756), String.Empty, removeMe, ResourceStrings.GetString(1497103768), ResourceStrings.GetString(1497091161))
+                    If (defaultValue <> String.Empty) AndAlso IsMissingPath(defaultValue) Then
+                        FoundErrorValue(ResourceStrings.GetString(1497095165), ResourceStrings.GetString(1497088579) & _RegSubKey & ResourceStrings.GetString(1497103756), String.Empty, defaultValue, ResourceStrings.GetString(1497103768), ResourceStrings.GetString(1497091161))
                     End If
                 Catch except As System.Exception
                     FileError(except)
@@ -370,7 +370,7 @@ Partial Public NotInheritable Class RegistryScanner
     ''' folder or in the matching generic folder. Names are compared in lowercase on both sides.
     ''' </summary>
     Public Sub ScanStaleUserFolders()
-        Dim removeMe As ArrayList = New ArrayList
+        Dim folderNames As ArrayList = New ArrayList
 
         RegistryProgressChanged(ResourceStrings.GetString(1497103868), ResourceStrings.GetString(1497103832))
         Application.DoEvents()
@@ -383,12 +383,12 @@ Partial Public NotInheritable Class RegistryScanner
             ' swapped wherever it appears in the path, not only in the profile segment.
             Dim genericPath As String = folderPath.Replace(WinUserName, ResourceStrings.GetString(1497103728))
             For Each strDirectory As String In Directory.GetDirectories(folderPath)
-                removeMe.Add(Path.GetFileName(strDirectory).ToLower)
+                folderNames.Add(Path.GetFileName(strDirectory).ToLower)
             Next
             ' If either folder can't be listed, the outer catch ends the scan before any registry
             ' key is compared, so nothing is reported on a partial list.
             For Each strDirectory As String In Directory.GetDirectories(genericPath)
-                removeMe.Add(Path.GetFileName(strDirectory).ToLower)
+                folderNames.Add(Path.GetFileName(strDirectory).ToLower)
             Next
 
             Dim aryKey() As String
@@ -402,7 +402,7 @@ Partial Public NotInheritable Class RegistryScanner
                     RegistryProgressChanged(ResourceStrings.GetString(1497103868), ResourceStrings.GetString(1497103712) & _RegSubKey)
                     Application.DoEvents()
                     Try
-                        If removeMe.Contains(_RegSubKey.ToLower) = False Then
+                        If folderNames.Contains(_RegSubKey.ToLower) = False Then
                             FoundErrorValue(ResourceStrings.GetString(1497095165), ResourceStrings.GetString(1497103712) & _RegSubKey, String.Empty, String.Empty, ResourceStrings.GetString(1497103515), ResourceStrings.GetString(1497091161))
                             Application.DoEvents()
                         End If
