@@ -1048,11 +1048,11 @@ Partial Public NotInheritable Class RegistryScanner
     End Sub
 
     'Checks if a key has been orphaned from this program's associations.
-    Private Sub FindRealPathForValues(ByVal file As String)
-        RegistryProgressChanged(ResourceStrings.GetString(1497088317), file)
+    Private Sub FindRealPathForValues(ByVal RegSubKeyPath As String)
+        RegistryProgressChanged(ResourceStrings.GetString(1497088317), RegSubKeyPath)
         Application.DoEvents()
         Try
-            _RegKey = Registry.ClassesRoot.OpenSubKey(file, True)
+            _RegKey = Registry.ClassesRoot.OpenSubKey(RegSubKeyPath, True)
 
             'Read all values within key
             For Each valueName As String In _RegKey.GetValueNames
@@ -1062,7 +1062,7 @@ Partial Public NotInheritable Class RegistryScanner
                         _KeyValue = CStr(_RegKey.GetValue(valueName, String.Empty))
 
                         If _KeyValue <> String.Empty AndAlso IsMissingPath(_KeyValue) Then
-                            FoundErrorValue(ResourceStrings.GetString(1497095045), file, valueName, _KeyValue, ResourceStrings.GetString(1497101458), ResourceStrings.GetString(1497089661))
+                            FoundErrorValue(ResourceStrings.GetString(1497095045), RegSubKeyPath, valueName, _KeyValue, ResourceStrings.GetString(1497101458), ResourceStrings.GetString(1497089661))
                         End If
                     End If
                 Catch except As System.Exception
@@ -1074,13 +1074,13 @@ Partial Public NotInheritable Class RegistryScanner
         End Try
     End Sub
 
-    Private Sub WalkRealPathForValues(ByVal file As String)
+    Private Sub WalkRealPathForValues(ByVal RegSubKeyPath As String)
         Try
-            Dim subKeys() As String = Registry.ClassesRoot.OpenSubKey(file, True).GetSubKeyNames
+            Dim subKeys() As String = Registry.ClassesRoot.OpenSubKey(RegSubKeyPath, True).GetSubKeyNames
             For i As Integer = 0 To subKeys.Length - 1
                 Dim subKeyName As String = subKeys(i)
-                FindRealPathForValues(file & ResourceStrings.GetString(1497095391) & subKeyName)
-                WalkRealPathForValues(file & ResourceStrings.GetString(1497095391) & subKeyName)
+                FindRealPathForValues(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
+                WalkRealPathForValues(RegSubKeyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                 Application.DoEvents()
             Next
         Catch ex As Exception
