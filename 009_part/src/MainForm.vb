@@ -524,7 +524,7 @@ Partial Public NotInheritable Class MainForm
     ''' <summary>Displays the help dialog</summary>
     Private Sub AboutMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim aboutDialog As New HelpDialog()
-        Dim theAbout As DialogResult = aboutDialog.ShowDialog(Me)
+        aboutDialog.ShowDialog(Me)
     End Sub
 
     ''' <summary>Updates menu commands depending on the result status</summary>
