@@ -1306,7 +1306,7 @@ Partial Public NotInheritable Class RegistryScanner
                 If (Not IsAlpha(c)) Then
                     stringBuilder.Append(c)
                 Else
-                    stringBuilder.Append(SubstituteChar(CStr(c)))
+                    stringBuilder.Append(SubstituteChar(c))
                 End If
             Next
             Return stringBuilder.ToString()
@@ -1319,7 +1319,7 @@ Partial Public NotInheritable Class RegistryScanner
     Private Function IsProtectedKey(ByVal inputKey As String) As Boolean
         inputKey = inputKey.ToLower
         ' The exclusion list is searched with the lowercased path.
-        If inputKey.ToLower <> ResourceStrings.GetString(1497101841) AndAlso inputKey <> ResourceStrings.GetString(1497101830) AndAlso inputKey <> ResourceStrings.GetString(1497101896) AndAlso inputKey <> ResourceStrings.GetString(1497100768) AndAlso inputKey <> ResourceStrings.GetString(1497100607) AndAlso inputKey <> ResourceStrings.GetString(1497100662) AndAlso inputKey <> ResourceStrings.GetString(1497100636) AndAlso inputKey <> ResourceStrings.GetString(1497100457) AndAlso inputKey <> ResourceStrings.GetString(1497100514) AndAlso inputKey <> ResourceStrings.GetString(1497100331) AndAlso inputKey <> ResourceStrings.GetString(1497100393) AndAlso inputKey <> ResourceStrings.GetString(1497101207) AndAlso inputKey <> ResourceStrings.GetString(1497101291) AndAlso inputKey <> ResourceStrings.GetString(1497101117) AndAlso Not _Exclusions.Contains(inputKey) Then
+        If inputKey <> ResourceStrings.GetString(1497101841) AndAlso inputKey <> ResourceStrings.GetString(1497101830) AndAlso inputKey <> ResourceStrings.GetString(1497101896) AndAlso inputKey <> ResourceStrings.GetString(1497100768) AndAlso inputKey <> ResourceStrings.GetString(1497100607) AndAlso inputKey <> ResourceStrings.GetString(1497100662) AndAlso inputKey <> ResourceStrings.GetString(1497100636) AndAlso inputKey <> ResourceStrings.GetString(1497100457) AndAlso inputKey <> ResourceStrings.GetString(1497100514) AndAlso inputKey <> ResourceStrings.GetString(1497100331) AndAlso inputKey <> ResourceStrings.GetString(1497100393) AndAlso inputKey <> ResourceStrings.GetString(1497101207) AndAlso inputKey <> ResourceStrings.GetString(1497101291) AndAlso inputKey <> ResourceStrings.GetString(1497101117) AndAlso Not _Exclusions.Contains(inputKey) Then
             Return False
         End If
         Return True
@@ -1369,7 +1369,7 @@ Partial Public NotInheritable Class RegistryScanner
         Try
             Dim result As String = String.Empty
             For i As Integer = 0 To input.Length - 1
-                Dim charCode As Integer = AscW(Convert.ToChar(input.Substring(i, 1)))
+                Dim charCode As Integer = AscW(input(i))
                 If charCode >= 97 And charCode <= 109 Then
                     charCode += 13
                 ElseIf charCode >= 110 And charCode <= 122 Then
@@ -1642,7 +1642,7 @@ Partial Public NotInheritable Class RegistryScanner
     ''' C:\Windows\System32 gives C:\Windows and then C:\.
     ''' </summary>
     Private Function GetSystemDrive() As String
-        Return Directory.GetParent(Directory.GetParent(Environment.SystemDirectory.ToString()).ToString()).ToString()
+        Return Directory.GetParent(Directory.GetParent(Environment.SystemDirectory).ToString()).ToString()
     End Function
 
 #End Region
