@@ -824,7 +824,7 @@ Partial Public NotInheritable Class RegistryScanner
     ''' If, so a path matching more than one suffix is checked by each block. Each block reopens the
     ''' key, and a key that vanished throws only inside that block.
     ''' </summary>
-    Private Sub CheckShellKey(ByVal fileName As String, ByVal keyPath As String)
+    Private Sub CheckShellKey(ByVal keyName As String, ByVal keyPath As String)
         Try
             Dim value As String
             If keyPath.ToLower.EndsWith(ResourceStrings.GetString(1497103146)) Then
@@ -841,10 +841,10 @@ Partial Public NotInheritable Class RegistryScanner
                             If Not IsNotAppUninstalled(value) Then
                                 ' This block reports against the prefixed bare name rather than
                                 ' keyPath.
-                                FoundErrorValue(ResourceStrings.GetString(1497095045), ResourceStrings.GetString(1497089833) & fileName, String.Empty, value, ResourceStrings.GetString(1497103210), ResourceStrings.GetString(1497091161))
+                                FoundErrorValue(ResourceStrings.GetString(1497095045), ResourceStrings.GetString(1497089833) & keyName, String.Empty, value, ResourceStrings.GetString(1497103210), ResourceStrings.GetString(1497091161))
                             End If
                         ElseIf IsMissingPath(value) Then
-                            FoundErrorValue(ResourceStrings.GetString(1497095045), ResourceStrings.GetString(1497089833) & fileName, String.Empty, value, ResourceStrings.GetString(1497103210), ResourceStrings.GetString(1497091161))
+                            FoundErrorValue(ResourceStrings.GetString(1497095045), ResourceStrings.GetString(1497089833) & keyName, String.Empty, value, ResourceStrings.GetString(1497103210), ResourceStrings.GetString(1497091161))
                         End If
                     End If
                 Catch ex As Exception
@@ -990,13 +990,13 @@ Partial Public NotInheritable Class RegistryScanner
     ''' Every descendant of keyPath is checked before its own children. keyPath itself is not
     ''' checked.
     ''' </summary>
-    Private Sub CheckShellKeys(ByVal fileName As String, ByVal keyPath As String)
+    Private Sub CheckShellKeys(ByVal keyName As String, ByVal keyPath As String)
         Try
             Dim subKeys() As String = Registry.ClassesRoot.OpenSubKey(keyPath, True).GetSubKeyNames
             For i As Integer = 0 To subKeys.Length - 1
                 Dim subKeyName As String = subKeys(i)
-                CheckShellKey(fileName, keyPath & ResourceStrings.GetString(1497095391) & subKeyName)
-                CheckShellKeys(fileName, keyPath & ResourceStrings.GetString(1497095391) & subKeyName)
+                CheckShellKey(keyName, keyPath & ResourceStrings.GetString(1497095391) & subKeyName)
+                CheckShellKeys(keyName, keyPath & ResourceStrings.GetString(1497095391) & subKeyName)
                 Application.DoEvents()
             Next
         Catch ex As Exception
@@ -1245,22 +1245,22 @@ Partial Public NotInheritable Class RegistryScanner
     ''' This returns False only when none of the three HKEY_CLASSES_ROOT keys exists. Any error
     ''' while opening returns True, so uncertainty counts as installed and suppresses the report.
     ''' </summary>
-    Private Function IsNotAppUninstalled(ByVal fileName As String) As Boolean
+    Private Function IsNotAppUninstalled(ByVal keyName As String) As Boolean
         Dim regKey, regKey64, regKey86 As RegistryKey
         Try
-            regKey = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(1497089833) & fileName)
+            regKey = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(1497089833) & keyName)
         Catch ex As Exception
             FileError(ex)
             Return True
         End Try
         Try
-            regKey64 = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(1497089715) & fileName)
+            regKey64 = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(1497089715) & keyName)
         Catch ex As Exception
             FileError(ex)
             Return True
         End Try
         Try
-            regKey86 = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(1497089915) & fileName)
+            regKey86 = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(1497089915) & keyName)
         Catch ex As Exception
             FileError(ex)
             Return True
@@ -1280,10 +1280,10 @@ Partial Public NotInheritable Class RegistryScanner
     ''' <summary>
     ''' Only the first of the three locations is checked here.
     ''' </summary>
-    Private Function IsNotAppUninstalled2(ByVal fileName As String) As Boolean
+    Private Function IsNotAppUninstalled2(ByVal keyName As String) As Boolean
         Dim regKey As RegistryKey = Nothing
         Try
-            regKey = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(1497089833) & fileName)
+            regKey = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(1497089833) & keyName)
         Catch ex As Exception
             FileError(ex)
             Return True
