@@ -1280,7 +1280,7 @@ Partial Public NotInheritable Class RegistryScanner
     ''' <summary>
     ''' Only the first of the three locations is checked here.
     ''' </summary>
-    Private Function IsNotAppUninstalled2(ByVal keyName As String) As Boolean
+    Private Function IsNotAppUninstalledFirstLocation(ByVal keyName As String) As Boolean
         Dim regKey As RegistryKey = Nothing
         Try
             regKey = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(1497089833) & keyName)
