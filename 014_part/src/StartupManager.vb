@@ -36,7 +36,7 @@ Public NotInheritable Class StartupManager
     ''' <summary>
     ''' Counts only when bolDestTarg is False. Nothing in this class resets it, so repeated scans on
     ''' one instance add up. As a Short it stops at 32767: the next increment overflows and the
-    ''' Catch in IsGroupOrderPoliciesEnabled drops it.
+    ''' Catch in HighlightIfNotSaved drops it.
     ''' </summary>
     Private _updatecount As Short = 0 'Used For Counting Number Of Entries Updated
     Private _MyshStartupShortCut As clsShortcut.ShellShortcut 'ShortCut Object For Reading ShortCut Info.
@@ -51,7 +51,7 @@ Public NotInheritable Class StartupManager
     ''' <remarks></remarks>
     Public Sub New()
         'Store Saved StartUp List
-        _orgstartuplist = GroupOrderPolicies
+        _orgstartuplist = SavedStartupList
     End Sub
 
 
@@ -63,7 +63,7 @@ Public NotInheritable Class StartupManager
     ''' <remarks></remarks>
     Public Sub New(ByVal listview As ListView, ByVal imagelist As ImageList)
         'Store Saved StartUp List
-        _orgstartuplist = GroupOrderPolicies
+        _orgstartuplist = SavedStartupList
         ' Only this constructor sets the list view and image list that every scan method adds rows
         ' and icons to.
         _listView = listview
@@ -509,7 +509,7 @@ Public NotInheritable Class StartupManager
         ' enabled key, False for its disabled twin) and becomes each item's check state.
         ' bolAllModules does not choose which key is read: the public Set methods always list both
         ' the enabled and the disabled key, and the flag only travels on to
-        ' IsGroupOrderPoliciesEnabled, where False lets mismatches add to GetMismatchCount. A
+        ' HighlightIfNotSaved, where False lets mismatches add to GetMismatchCount. A
         ' missing key gives Nothing and lists nothing. A key that cannot be opened ends the call
         ' without a message.
         Dim SubKey As Microsoft.Win32.RegistryKey
@@ -681,7 +681,7 @@ Public NotInheritable Class StartupManager
                         ' Only entries in enabled locations are checked against the saved list, so
                         ' disabled entries are never highlighted or counted. The check uses the
                         ' raw value, not the normalized target.
-                        IsGroupOrderPoliciesEnabled(Me._row(1), myProgItem, bolAllModules)
+                        HighlightIfNotSaved(Me._row(1), myProgItem, bolAllModules)
                     End If
                     'Add To Listview
                     Me._listView.Items.Add(myProgItem)
@@ -815,7 +815,7 @@ Public NotInheritable Class StartupManager
                         If bolEnableDisable Then
                             ' Same rule as for registry entries: only enabled entries are compared
                             ' with the saved list.
-                            IsGroupOrderPoliciesEnabled(Me._row(1), myProgItem, bolDestTarg)
+                            HighlightIfNotSaved(Me._row(1), myProgItem, bolDestTarg)
                         End If
                         'Add To Listview
                         Me._listView.Items.Add(myProgItem)
@@ -833,7 +833,7 @@ Public NotInheritable Class StartupManager
 
 #End Region
 
-#Region "IsGroupOrderPoliciesEnabled()"
+#Region "HighlightIfNotSaved()"
 
 
     ''' <summary>
@@ -843,7 +843,7 @@ Public NotInheritable Class StartupManager
     ''' <param name="Item">Holds Listview Item</param>
     ''' <param name="bolDestTarg">Holds Targets(True)|Destinations(False)</param>
     ''' <remarks></remarks>
-    Private Sub IsGroupOrderPoliciesEnabled(ByVal strAppPath As String, ByVal Item As ListViewItem, ByVal bolDestTarg As Boolean)
+    Private Sub HighlightIfNotSaved(ByVal strAppPath As String, ByVal Item As ListViewItem, ByVal bolDestTarg As Boolean)
         'Ensure We Have Entries In The Saved List
         Try
             ' Marks the item red with white text when column 1 is not in the saved list.
@@ -899,7 +899,7 @@ Public NotInheritable Class StartupManager
         Dim intCount As Byte
         'Saves StartupList To File
         Dim fsWriter As New StreamWriter(Me._path & strText, False)
-        ' The writer is opened before the Try and overwrites the file that GroupOrderPolicies
+        ' The writer is opened before the Try and overwrites the file that SavedStartupList
         ' reads. If it cannot be opened, the exception reaches the caller. In the key array, even
         ' indexes are LocalMachine and odd indexes are CurrentUser.
         Try
@@ -1006,7 +1006,7 @@ Public NotInheritable Class StartupManager
 
 #End Region
 
-#Region "Startup List - Property - GroupOrderPolicies"
+#Region "Startup List - Property - SavedStartupList"
 
     ''' <summary>
     ''' Extracts StartUp List From Backup Startup List
@@ -1014,7 +1014,7 @@ Public NotInheritable Class StartupManager
     ''' <value>String Array</value>
     ''' <returns>Lines Of The Saved List Or Nothing If No File</returns>
     ''' <remarks></remarks>
-    Private ReadOnly Property GroupOrderPolicies() As String()
+    Private ReadOnly Property SavedStartupList() As String()
         Get
             'Reads The Saved Startup List
             Dim strLines() As String
@@ -1023,18 +1023,18 @@ Public NotInheritable Class StartupManager
                 Return Nothing
             Else
                 'Create Object
-                Dim sCortanaReader As New StreamReader(Me._path & strText)
+                Dim reader As New StreamReader(Me._path & strText)
                 ' An empty file also returns Nothing, because the loop never runs.
                 strLines = Nothing
                 Dim intCount As Short = 0
                 Try
                     ' Peek returns -1 only at the end of the stream, so every line is read, blank
                     ' ones included.
-                    While sCortanaReader.Peek >= 0           'Read In Lines Of Text
+                    While reader.Peek >= 0           'Read In Lines Of Text
                         'Reset Bound To Accomadate New Entry
                         ReDim Preserve strLines(intCount)
                         'Write Out To List
-                        strLines(intCount) = sCortanaReader.ReadLine
+                        strLines(intCount) = reader.ReadLine
                         ' The counter is a Short. A file longer than 32767 lines overflows here,
                         ' the error is shown, and the lines read so far are returned.
                         intCount += 1S
@@ -1044,7 +1044,7 @@ Public NotInheritable Class StartupManager
                     MessageBox.Show(ex.Message, String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Finally
                     'Close The Stream Readers
-                    sCortanaReader.Close()
+                    reader.Close()
                 End Try
                 'Return Array List
                 Return strLines
