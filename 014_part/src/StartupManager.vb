@@ -305,7 +305,7 @@ Public NotInheritable Class StartupManager
     ''' <remarks>Extracts Running Modules Into An Array</remarks>
     Public Sub CollectRunningModules()
         ' Call this before any scan. Until it runs, _startupcommand is Nothing, so
-        ' HasAllowedModules fails inside its Try, returns False, and every entry shows as not
+        ' IsModuleLoaded fails inside its Try, returns False, and every entry shows as not
         ' running.
         Dim intCount As Integer = 0
         Try
@@ -318,7 +318,7 @@ Public NotInheritable Class StartupManager
                     ReDim Preserve _startupcommand(intCount)
                     ' MainModule throws for processes that cannot be inspected. The fallback
                     ' ProcessName has no extension ("App" instead of "App.exe"), which is why
-                    ' HasAllowedModules also compares names without their extension.
+                    ' IsModuleLoaded also compares names without their extension.
                     Try
                         'Get Module Name - If Possible
                         _startupcommand(intCount) = stMyProcess.MainModule.ModuleName
@@ -574,7 +574,7 @@ Public NotInheritable Class StartupManager
     ''' <param name="strModulePathValue">ModulePath</param>
     ''' <returns>True If Found</returns>
     ''' <remarks></remarks>
-    Private Function HasAllowedModules(ByVal strModulePathValue As String) As Boolean
+    Private Function IsModuleLoaded(ByVal strModulePathValue As String) As Boolean
         ' An empty or Nothing name never counts as running.
         If Not String.IsNullOrEmpty(strModulePathValue) Then
             Try
@@ -646,7 +646,7 @@ Public NotInheritable Class StartupManager
                     'Get RegEdit
                     Me._row(3) = strRegistry & strIndex
                     'Determine If Exists
-                    If HasAllowedModules(System.IO.Path.GetFileName(Me._row(5))) Then
+                    If IsModuleLoaded(System.IO.Path.GetFileName(Me._row(5))) Then
                         Me._row(4) = strPresent
                     Else
                         'Assume Not Found
@@ -698,7 +698,7 @@ Public NotInheritable Class StartupManager
 
 #End Region
 
-#Region "Folder StartUps Enable/Disable Methods - Supporting Methods -- OpenFileReadAndWriteWithDestTarg()"
+#Region "Folder StartUps Enable/Disable Methods - Supporting Methods -- ListFolderFiles()"
 
     ''' <summary>
     ''' Enables/Disables Folder StartUps
@@ -710,11 +710,11 @@ Public NotInheritable Class StartupManager
         Try
             ' Lists the enabled folder first, then the disabled one. A missing folder makes
             ' GetFiles throw, and that half is skipped.
-            OpenFileReadAndWriteWithDestTarg(Directory.GetFiles(GetStartupLocation(strCurrentUserStartup, True), strWildCard), True, strCommonUserName, bolEnableDisable)
+            ListFolderFiles(Directory.GetFiles(GetStartupLocation(strCurrentUserStartup, True), strWildCard), True, strCommonUserName, bolEnableDisable)
         Catch  'Enabled Will Die On ROM Drive Ignore
         End Try
         Try
-            OpenFileReadAndWriteWithDestTarg(Directory.GetFiles(GetStartupLocation(strCurrentUserStartup, False), strWildCard), False, strCommonUserName, bolEnableDisable)
+            ListFolderFiles(Directory.GetFiles(GetStartupLocation(strCurrentUserStartup, False), strWildCard), False, strCommonUserName, bolEnableDisable)
         Catch 'No Files Found - Ignore
         End Try
 
@@ -730,11 +730,11 @@ Public NotInheritable Class StartupManager
         Try
             ' Same as ScanStartupFolders, but for strAllUsersStartup, with column 3 built from
             ' strStartMenuComponent.
-            OpenFileReadAndWriteWithDestTarg(Directory.GetFiles(GetStartupLocation(strAllUsersStartup, True), strWildCard), True, strStartMenuComponent, bolEnableDisable)
+            ListFolderFiles(Directory.GetFiles(GetStartupLocation(strAllUsersStartup, True), strWildCard), True, strStartMenuComponent, bolEnableDisable)
         Catch 'Ignore No Files Found
         End Try
         Try
-            OpenFileReadAndWriteWithDestTarg(Directory.GetFiles(GetStartupLocation(strAllUsersStartup, False), strWildCard), False, strStartMenuComponent, bolEnableDisable)
+            ListFolderFiles(Directory.GetFiles(GetStartupLocation(strAllUsersStartup, False), strWildCard), False, strStartMenuComponent, bolEnableDisable)
         Catch
         End Try
 
@@ -748,7 +748,7 @@ Public NotInheritable Class StartupManager
     ''' <param name="strObjectComponent">Object Belongs To Desktop|Start</param>
     ''' <param name="bolDestTarg">Targets(True)|Destinations(False)</param>
     ''' <remarks></remarks>
-    Private Sub OpenFileReadAndWriteWithDestTarg(ByVal mystrNames() As String, ByVal bolEnableDisable As Boolean, ByVal strObjectComponent As String, ByVal bolDestTarg As Boolean)
+    Private Sub ListFolderFiles(ByVal mystrNames() As String, ByVal bolEnableDisable As Boolean, ByVal strObjectComponent As String, ByVal bolDestTarg As Boolean)
         'Declare Progress As Our Shortcut Name - (.LNK) Extension
         Dim strShortcutNamePath As String
         ' mystrNames are full paths from Directory.GetFiles. Files named strExcludedStartupFile
@@ -788,7 +788,7 @@ Public NotInheritable Class StartupManager
                         'Populate 3rd SubItem
                         Me._row(3) = strFilename + strObjectComponent
                         'Determine If File Is Loaded
-                        If HasAllowedModules(Path.GetFileName(Me._row(5))) Then
+                        If IsModuleLoaded(Path.GetFileName(Me._row(5))) Then
                             Me._row(4) = strPresent
                         Else
                             'Assume Not Found
