@@ -9,7 +9,7 @@ Imports System.Security.Permissions
 
 Public NotInheritable Class MainForm
 
-    Private stateFlag As Boolean
+    Private refreshing As Boolean
     Private versionInfo As FileVersionInfo
     Private manager As StartupManager
 
@@ -31,7 +31,7 @@ Public NotInheritable Class MainForm
     ''' mismatches from zero; image 0 is the icon of entries that have none.
     ''' </summary>
     Friend Sub RefreshList()
-        stateFlag = True
+        refreshing = True
         TaskList.Items.Clear()
         ImageList2.Images.Clear()
         ImageList2.Images.Add(Resources2.GetLogoBitmap())
@@ -47,7 +47,7 @@ Public NotInheritable Class MainForm
         manager.ScanStartupFolders(False)
         manager.ScanStartMenuFolders(False)
         StatusLabel.Text = "Not in the saved list: " & manager.GetMismatchCount().ToString()
-        stateFlag = False
+        refreshing = False
     End Sub
 
     Private Sub TSB_Refresh_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -56,7 +56,7 @@ Public NotInheritable Class MainForm
 
     ' Checking an entry enables it, unchecking disables it: it moves from where it is now to its twin.
     Private Sub TaskList_ItemCheck(ByVal sender As Object, ByVal e As ItemCheckEventArgs)
-        If Not stateFlag Then manager.MoveItemFile(TaskList.Items(e.Index), e.CurrentValue = CheckState.Checked)
+        If Not refreshing Then manager.MoveItemFile(TaskList.Items(e.Index), e.CurrentValue = CheckState.Checked)
     End Sub
 
     Private Sub TSB_RegEnable_Click(ByVal sender As Object, ByVal e As EventArgs)

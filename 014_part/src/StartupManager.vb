@@ -38,7 +38,7 @@ Public NotInheritable Class StartupManager
     ''' one instance add up. As a Short it stops at 32767: the next increment overflows and the
     ''' Catch in HighlightIfNotSaved drops it.
     ''' </summary>
-    Private _updatecount As Short = 0 'Used For Counting Number Of Entries Updated
+    Private _mismatchCount As Short = 0 'Counts Entries Missing From The Saved List
     Private _MyshStartupShortCut As clsShortcut.ShellShortcut 'ShortCut Object For Reading ShortCut Info.
 
 #End Region
@@ -862,7 +862,7 @@ Public NotInheritable Class StartupManager
                         'FontColor
                         Item.ForeColor = Color.White
                         'Count Mismatch
-                        If Not bolDestTarg Then _updatecount += 1S
+                        If Not bolDestTarg Then _mismatchCount += 1S
                     End If
                 End If
             End With
@@ -1063,8 +1063,8 @@ Public NotInheritable Class StartupManager
     ''' <remarks></remarks>
     ''' <history>10.1</history>
     Public Function GetMismatchCount() As Short
-        ' Total since construction. See _updatecount for when it grows.
-        Return Me._updatecount
+        ' Total since construction. See _mismatchCount for when it grows.
+        Return Me._mismatchCount
     End Function
 
 #End Region
