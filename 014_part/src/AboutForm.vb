@@ -10,8 +10,8 @@ Public NotInheritable Class AboutForm
     Private Sub InitializeForm()
         Dim info As FileVersionInfo = FileVersionInfo.GetVersionInfo(Application.ExecutablePath)
         Me.Text = info.ProductName
-        Me.Icon = Resources2.GetAppIcon()
-        Pic.Image = Resources2.GetLogoBitmap()
+        Me.Icon = Resources.GetAppIcon()
+        Pic.Image = Resources.GetLogoBitmap()
         Lbl_Version.Text = info.ProductName & " " & info.ProductVersion
         Lbl_RevisionInfo.Text = info.FileVersion
         Lbl_Developer.Text = info.CompanyName

@@ -22,7 +22,7 @@ Public NotInheritable Class MainForm
     Private Sub InitializeForm()
         versionInfo = FileVersionInfo.GetVersionInfo(Application.ExecutablePath)
         Me.Text = versionInfo.ProductName & " " & versionInfo.FileVersion
-        Me.Icon = Resources2.GetAppIcon()
+        Me.Icon = Resources.GetAppIcon()
         RefreshList()
     End Sub
 
@@ -34,7 +34,7 @@ Public NotInheritable Class MainForm
         refreshing = True
         TaskList.Items.Clear()
         ImageList2.Images.Clear()
-        ImageList2.Images.Add(Resources2.GetLogoBitmap())
+        ImageList2.Images.Add(Resources.GetLogoBitmap())
         manager = New StartupManager(TaskList, ImageList2)
         manager.CollectRunningModules()
         ' Every location is listed with its disabled twin; False lets mismatches count.

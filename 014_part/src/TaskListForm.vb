@@ -16,9 +16,9 @@ Public NotInheritable Class TaskListForm
     Private Sub InitializeTasks()
         myTasks = New ScheduledTasks()
         Me.Text = StringLookup.GetString(604371075)
-        Me.Icon = Resources2.GetAppIcon()
+        Me.Icon = Resources.GetAppIcon()
         ' Image 0 is the fallback for tasks whose program yields no icon.
-        ImageList1.Images.Add(Resources2.GetLogoBitmap())
+        ImageList1.Images.Add(Resources.GetLogoBitmap())
     End Sub
 
     Private Sub TaskListForm_Load(sender As Object, e As EventArgs)
