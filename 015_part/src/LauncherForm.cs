@@ -181,7 +181,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel1.Controls.Add(panel8);
 		panel1.Controls.Add(panel7);
 		panel1.Location = new System.Drawing.Point(1, 2);
-		panel1.Name = StringLookup.ajz(1272059806);
+		panel1.Name = StringLookup.GetString(1272059806);
 		panel1.Size = new System.Drawing.Size(536, 332);
 		panel1.TabIndex = 4;
 		// 
@@ -191,7 +191,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel24.Controls.Add(label32);
 		panel24.Controls.Add(pictureBox24);
 		panel24.Location = new System.Drawing.Point(270, 403);
-		panel24.Name = StringLookup.ajz(1272054820);
+		panel24.Name = StringLookup.GetString(1272054820);
 		panel24.Size = new System.Drawing.Size(236, 72);
 		panel24.TabIndex = 9;
 		panel24.MouseLeave += new System.EventHandler(this.panel24_MouseLeave);
@@ -201,12 +201,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label31
 		// 
 		label31.AutoSize = true;
-		label31.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label31.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label31.Location = new System.Drawing.Point(59, 11);
-		label31.Name = StringLookup.ajz(1272054870);
+		label31.Name = StringLookup.GetString(1272054870);
 		label31.Size = new System.Drawing.Size(165, 15);
 		label31.TabIndex = 2;
-		label31.Text = StringLookup.ajz(1272066049);
+		label31.Text = StringLookup.GetString(1272066049);
 		label31.MouseLeave += new System.EventHandler(this.label31_MouseLeave);
 		label31.Click += new System.EventHandler(this.label31_Click);
 		label31.MouseEnter += new System.EventHandler(this.label31_MouseEnter);
@@ -214,19 +214,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label32
 		// 
 		label32.Location = new System.Drawing.Point(59, 34);
-		label32.Name = StringLookup.ajz(1272054890);
+		label32.Name = StringLookup.GetString(1272054890);
 		label32.Size = new System.Drawing.Size(165, 27);
 		label32.TabIndex = 1;
-		label32.Text = StringLookup.ajz(1272066083);
+		label32.Text = StringLookup.GetString(1272066083);
 		label32.MouseLeave += new System.EventHandler(this.label32_MouseLeave);
 		label32.Click += new System.EventHandler(this.label32_Click);
 		label32.MouseEnter += new System.EventHandler(this.label32_MouseEnter);
 		// 
 		// pictureBox24
 		// 
-		pictureBox24.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272066168))));
+		pictureBox24.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272066168))));
 		pictureBox24.Location = new System.Drawing.Point(17, 18);
-		pictureBox24.Name = StringLookup.ajz(1272066144);
+		pictureBox24.Name = StringLookup.GetString(1272066144);
 		pictureBox24.Size = new System.Drawing.Size(32, 32);
 		pictureBox24.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox24.TabIndex = 0;
@@ -241,7 +241,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel3.Controls.Add(label6);
 		panel3.Controls.Add(pictureBox3);
 		panel3.Location = new System.Drawing.Point(15, 91);
-		panel3.Name = StringLookup.ajz(1272059787);
+		panel3.Name = StringLookup.GetString(1272059787);
 		panel3.Size = new System.Drawing.Size(236, 72);
 		panel3.TabIndex = 5;
 		panel3.MouseLeave += new System.EventHandler(this.panel3_MouseLeave);
@@ -251,12 +251,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label5
 		// 
 		label5.AutoSize = true;
-		label5.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label5.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label5.Location = new System.Drawing.Point(59, 11);
-		label5.Name = StringLookup.ajz(1272059811);
+		label5.Name = StringLookup.GetString(1272059811);
 		label5.Size = new System.Drawing.Size(116, 15);
 		label5.TabIndex = 2;
-		label5.Text = StringLookup.ajz(1272070038);
+		label5.Text = StringLookup.GetString(1272070038);
 		label5.MouseLeave += new System.EventHandler(this.label5_MouseLeave);
 		label5.Click += new System.EventHandler(this.label5_Click);
 		label5.MouseEnter += new System.EventHandler(this.label5_MouseEnter);
@@ -264,19 +264,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label6
 		// 
 		label6.Location = new System.Drawing.Point(59, 34);
-		label6.Name = StringLookup.ajz(1272059899);
+		label6.Name = StringLookup.GetString(1272059899);
 		label6.Size = new System.Drawing.Size(165, 27);
 		label6.TabIndex = 1;
-		label6.Text = StringLookup.ajz(1272070073);
+		label6.Text = StringLookup.GetString(1272070073);
 		label6.MouseLeave += new System.EventHandler(this.label6_MouseLeave);
 		label6.Click += new System.EventHandler(this.label6_Click);
 		label6.MouseEnter += new System.EventHandler(this.label6_MouseEnter);
 		// 
 		// pictureBox3
 		// 
-		pictureBox3.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272059650))));
+		pictureBox3.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272059650))));
 		pictureBox3.Location = new System.Drawing.Point(17, 18);
-		pictureBox3.Name = StringLookup.ajz(1272059690);
+		pictureBox3.Name = StringLookup.GetString(1272059690);
 		pictureBox3.Size = new System.Drawing.Size(32, 32);
 		pictureBox3.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox3.TabIndex = 0;
@@ -291,7 +291,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel16.Controls.Add(label20);
 		panel16.Controls.Add(pictureBox16);
 		panel16.Location = new System.Drawing.Point(15, 403);
-		panel16.Name = StringLookup.ajz(1272054606);
+		panel16.Name = StringLookup.GetString(1272054606);
 		panel16.Size = new System.Drawing.Size(236, 72);
 		panel16.TabIndex = 10;
 		panel16.MouseLeave += new System.EventHandler(this.panel16_MouseLeave);
@@ -301,12 +301,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label19
 		// 
 		label19.AutoSize = true;
-		label19.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label19.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label19.Location = new System.Drawing.Point(59, 11);
-		label19.Name = StringLookup.ajz(1272054648);
+		label19.Name = StringLookup.GetString(1272054648);
 		label19.Size = new System.Drawing.Size(99, 15);
 		label19.TabIndex = 2;
-		label19.Text = StringLookup.ajz(1272070102);
+		label19.Text = StringLookup.GetString(1272070102);
 		label19.MouseLeave += new System.EventHandler(this.label19_MouseLeave);
 		label19.Click += new System.EventHandler(this.label19_Click);
 		label19.MouseEnter += new System.EventHandler(this.label19_MouseEnter);
@@ -314,19 +314,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label20
 		// 
 		label20.Location = new System.Drawing.Point(59, 34);
-		label20.Name = StringLookup.ajz(1272054418);
+		label20.Name = StringLookup.GetString(1272054418);
 		label20.Size = new System.Drawing.Size(165, 27);
 		label20.TabIndex = 1;
-		label20.Text = StringLookup.ajz(1272070085);
+		label20.Text = StringLookup.GetString(1272070085);
 		label20.MouseLeave += new System.EventHandler(this.label20_MouseLeave);
 		label20.Click += new System.EventHandler(this.label20_Click);
 		label20.MouseEnter += new System.EventHandler(this.label20_MouseEnter);
 		// 
 		// pictureBox16
 		// 
-		pictureBox16.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272069891))));
+		pictureBox16.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272069891))));
 		pictureBox16.Location = new System.Drawing.Point(17, 18);
-		pictureBox16.Name = StringLookup.ajz(1272069928);
+		pictureBox16.Name = StringLookup.GetString(1272069928);
 		pictureBox16.Size = new System.Drawing.Size(32, 32);
 		pictureBox16.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox16.TabIndex = 0;
@@ -341,7 +341,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel9.Controls.Add(label16);
 		panel9.Controls.Add(pictureBox9);
 		panel9.Location = new System.Drawing.Point(270, 247);
-		panel9.Name = StringLookup.ajz(1272059126);
+		panel9.Name = StringLookup.GetString(1272059126);
 		panel9.Size = new System.Drawing.Size(236, 72);
 		panel9.TabIndex = 5;
 		panel9.MouseLeave += new System.EventHandler(this.panel9_MouseLeave);
@@ -351,12 +351,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label15
 		// 
 		label15.AutoSize = true;
-		label15.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label15.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label15.Location = new System.Drawing.Point(59, 11);
-		label15.Name = StringLookup.ajz(1272059107);
+		label15.Name = StringLookup.GetString(1272059107);
 		label15.Size = new System.Drawing.Size(150, 15);
 		label15.TabIndex = 2;
-		label15.Text = StringLookup.ajz(1272069983);
+		label15.Text = StringLookup.GetString(1272069983);
 		label15.MouseLeave += new System.EventHandler(this.label15_MouseLeave);
 		label15.Click += new System.EventHandler(this.label15_Click);
 		label15.MouseEnter += new System.EventHandler(this.label15_MouseEnter);
@@ -364,19 +364,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label16
 		// 
 		label16.Location = new System.Drawing.Point(59, 34);
-		label16.Name = StringLookup.ajz(1272058942);
+		label16.Name = StringLookup.GetString(1272058942);
 		label16.Size = new System.Drawing.Size(165, 27);
 		label16.TabIndex = 1;
-		label16.Text = StringLookup.ajz(1272070010);
+		label16.Text = StringLookup.GetString(1272070010);
 		label16.MouseLeave += new System.EventHandler(this.label16_MouseLeave);
 		label16.Click += new System.EventHandler(this.label16_Click);
 		label16.MouseEnter += new System.EventHandler(this.label16_MouseEnter);
 		// 
 		// pictureBox9
 		// 
-		pictureBox9.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272058978))));
+		pictureBox9.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272058978))));
 		pictureBox9.Location = new System.Drawing.Point(17, 18);
-		pictureBox9.Name = StringLookup.ajz(1272058762);
+		pictureBox9.Name = StringLookup.GetString(1272058762);
 		pictureBox9.Size = new System.Drawing.Size(32, 32);
 		pictureBox9.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox9.TabIndex = 0;
@@ -391,7 +391,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel6.Controls.Add(label10);
 		panel6.Controls.Add(pictureBox6);
 		panel6.Location = new System.Drawing.Point(15, 325);
-		panel6.Name = StringLookup.ajz(1272059323);
+		panel6.Name = StringLookup.GetString(1272059323);
 		panel6.Size = new System.Drawing.Size(236, 72);
 		panel6.TabIndex = 5;
 		panel6.MouseLeave += new System.EventHandler(this.panel6_MouseLeave);
@@ -401,12 +401,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label9
 		// 
 		label9.AutoSize = true;
-		label9.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label9.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label9.Location = new System.Drawing.Point(59, 11);
-		label9.Name = StringLookup.ajz(1272059316);
+		label9.Name = StringLookup.GetString(1272059316);
 		label9.Size = new System.Drawing.Size(142, 15);
 		label9.TabIndex = 2;
-		label9.Text = StringLookup.ajz(1272069770);
+		label9.Text = StringLookup.GetString(1272069770);
 		label9.MouseLeave += new System.EventHandler(this.label9_MouseLeave);
 		label9.Click += new System.EventHandler(this.label9_Click);
 		label9.MouseEnter += new System.EventHandler(this.label9_MouseEnter);
@@ -414,19 +414,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label10
 		// 
 		label10.Location = new System.Drawing.Point(59, 34);
-		label10.Name = StringLookup.ajz(1272059329);
+		label10.Name = StringLookup.GetString(1272059329);
 		label10.Size = new System.Drawing.Size(165, 27);
 		label10.TabIndex = 1;
-		label10.Text = StringLookup.ajz(1272069808);
+		label10.Text = StringLookup.GetString(1272069808);
 		label10.MouseLeave += new System.EventHandler(this.label10_MouseLeave);
 		label10.Click += new System.EventHandler(this.label10_Click);
 		label10.MouseEnter += new System.EventHandler(this.label10_MouseEnter);
 		// 
 		// pictureBox6
 		// 
-		pictureBox6.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272059147))));
+		pictureBox6.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272059147))));
 		pictureBox6.Location = new System.Drawing.Point(17, 18);
-		pictureBox6.Name = StringLookup.ajz(1272059187);
+		pictureBox6.Name = StringLookup.GetString(1272059187);
 		pictureBox6.Size = new System.Drawing.Size(32, 32);
 		pictureBox6.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox6.TabIndex = 0;
@@ -441,7 +441,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel14.Controls.Add(label18);
 		panel14.Controls.Add(pictureBox14);
 		panel14.Location = new System.Drawing.Point(270, 325);
-		panel14.Name = StringLookup.ajz(1272059736);
+		panel14.Name = StringLookup.GetString(1272059736);
 		panel14.Size = new System.Drawing.Size(236, 72);
 		panel14.TabIndex = 6;
 		panel14.MouseLeave += new System.EventHandler(this.panel14_MouseLeave);
@@ -451,12 +451,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label17
 		// 
 		label17.AutoSize = true;
-		label17.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label17.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label17.Location = new System.Drawing.Point(59, 11);
-		label17.Name = StringLookup.ajz(1272059733);
+		label17.Name = StringLookup.GetString(1272059733);
 		label17.Size = new System.Drawing.Size(119, 15);
 		label17.TabIndex = 2;
-		label17.Text = StringLookup.ajz(1272069841);
+		label17.Text = StringLookup.GetString(1272069841);
 		label17.MouseLeave += new System.EventHandler(this.label17_MouseLeave);
 		label17.Click += new System.EventHandler(this.label17_Click);
 		label17.MouseEnter += new System.EventHandler(this.label17_MouseEnter);
@@ -464,19 +464,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label18
 		// 
 		label18.Location = new System.Drawing.Point(59, 34);
-		label18.Name = StringLookup.ajz(1272059747);
+		label18.Name = StringLookup.GetString(1272059747);
 		label18.Size = new System.Drawing.Size(165, 27);
 		label18.TabIndex = 1;
-		label18.Text = StringLookup.ajz(1272069881);
+		label18.Text = StringLookup.GetString(1272069881);
 		label18.MouseLeave += new System.EventHandler(this.label18_MouseLeave);
 		label18.Click += new System.EventHandler(this.label18_Click);
 		label18.MouseEnter += new System.EventHandler(this.label18_MouseEnter);
 		// 
 		// pictureBox14
 		// 
-		pictureBox14.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272059612))));
+		pictureBox14.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272059612))));
 		pictureBox14.Location = new System.Drawing.Point(17, 18);
-		pictureBox14.Name = StringLookup.ajz(1272059588);
+		pictureBox14.Name = StringLookup.GetString(1272059588);
 		pictureBox14.Size = new System.Drawing.Size(32, 32);
 		pictureBox14.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox14.TabIndex = 0;
@@ -491,7 +491,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel2.Controls.Add(label2);
 		panel2.Controls.Add(pictureBox1);
 		panel2.Location = new System.Drawing.Point(15, 169);
-		panel2.Name = StringLookup.ajz(1272055287);
+		panel2.Name = StringLookup.GetString(1272055287);
 		panel2.Size = new System.Drawing.Size(236, 72);
 		panel2.TabIndex = 7;
 		panel2.MouseLeave += new System.EventHandler(this.panel2_MouseLeave);
@@ -501,12 +501,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label1
 		// 
 		label1.AutoSize = true;
-		label1.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label1.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label1.Location = new System.Drawing.Point(59, 11);
-		label1.Name = StringLookup.ajz(1272069638);
+		label1.Name = StringLookup.GetString(1272069638);
 		label1.Size = new System.Drawing.Size(177, 15);
 		label1.TabIndex = 2;
-		label1.Text = StringLookup.ajz(1272069680);
+		label1.Text = StringLookup.GetString(1272069680);
 		label1.MouseLeave += new System.EventHandler(this.label1_MouseLeave);
 		label1.Click += new System.EventHandler(this.label1_Click);
 		label1.MouseEnter += new System.EventHandler(this.label1_MouseEnter);
@@ -514,19 +514,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label2
 		// 
 		label2.Location = new System.Drawing.Point(59, 34);
-		label2.Name = StringLookup.ajz(1272055098);
+		label2.Name = StringLookup.GetString(1272055098);
 		label2.Size = new System.Drawing.Size(165, 27);
 		label2.TabIndex = 1;
-		label2.Text = StringLookup.ajz(1272069715);
+		label2.Text = StringLookup.GetString(1272069715);
 		label2.MouseLeave += new System.EventHandler(this.label2_MouseLeave);
 		label2.Click += new System.EventHandler(this.label2_Click);
 		label2.MouseEnter += new System.EventHandler(this.label2_MouseEnter);
 		// 
 		// pictureBox1
 		// 
-		pictureBox1.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272069520))));
+		pictureBox1.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272069520))));
 		pictureBox1.Location = new System.Drawing.Point(17, 18);
-		pictureBox1.Name = StringLookup.ajz(1272069561);
+		pictureBox1.Name = StringLookup.GetString(1272069561);
 		pictureBox1.Size = new System.Drawing.Size(32, 32);
 		pictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox1.TabIndex = 0;
@@ -541,7 +541,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel12.Controls.Add(label14);
 		panel12.Controls.Add(pictureBox12);
 		panel12.Location = new System.Drawing.Point(270, 169);
-		panel12.Name = StringLookup.ajz(1272059626);
+		panel12.Name = StringLookup.GetString(1272059626);
 		panel12.Size = new System.Drawing.Size(236, 72);
 		panel12.TabIndex = 5;
 		panel12.MouseLeave += new System.EventHandler(this.panel12_MouseLeave);
@@ -551,12 +551,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label13
 		// 
 		label13.AutoSize = true;
-		label13.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label13.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label13.Location = new System.Drawing.Point(59, 11);
-		label13.Name = StringLookup.ajz(1272059623);
+		label13.Name = StringLookup.GetString(1272059623);
 		label13.Size = new System.Drawing.Size(134, 15);
 		label13.TabIndex = 2;
-		label13.Text = StringLookup.ajz(1272069548);
+		label13.Text = StringLookup.GetString(1272069548);
 		label13.MouseLeave += new System.EventHandler(this.label13_MouseLeave);
 		label13.Click += new System.EventHandler(this.label13_Click);
 		label13.MouseEnter += new System.EventHandler(this.label13_MouseEnter);
@@ -564,19 +564,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label14
 		// 
 		label14.Location = new System.Drawing.Point(59, 34);
-		label14.Name = StringLookup.ajz(1272059442);
+		label14.Name = StringLookup.GetString(1272059442);
 		label14.Size = new System.Drawing.Size(165, 27);
 		label14.TabIndex = 1;
-		label14.Text = StringLookup.ajz(1272069579);
+		label14.Text = StringLookup.GetString(1272069579);
 		label14.MouseLeave += new System.EventHandler(this.label14_MouseLeave);
 		label14.Click += new System.EventHandler(this.label14_Click);
 		label14.MouseEnter += new System.EventHandler(this.label14_MouseEnter);
 		// 
 		// pictureBox12
 		// 
-		pictureBox12.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272059501))));
+		pictureBox12.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272059501))));
 		pictureBox12.Location = new System.Drawing.Point(17, 18);
-		pictureBox12.Name = StringLookup.ajz(1272059285);
+		pictureBox12.Name = StringLookup.GetString(1272059285);
 		pictureBox12.Size = new System.Drawing.Size(32, 32);
 		pictureBox12.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox12.TabIndex = 0;
@@ -591,7 +591,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel11.Controls.Add(label12);
 		panel11.Controls.Add(pictureBox11);
 		panel11.Location = new System.Drawing.Point(270, 91);
-		panel11.Name = StringLookup.ajz(1272054918);
+		panel11.Name = StringLookup.GetString(1272054918);
 		panel11.Size = new System.Drawing.Size(236, 72);
 		panel11.TabIndex = 8;
 		panel11.MouseLeave += new System.EventHandler(this.panel11_MouseLeave);
@@ -601,12 +601,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label11
 		// 
 		label11.AutoSize = true;
-		label11.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label11.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label11.Location = new System.Drawing.Point(59, 11);
-		label11.Name = StringLookup.ajz(1272054960);
+		label11.Name = StringLookup.GetString(1272054960);
 		label11.Size = new System.Drawing.Size(149, 15);
 		label11.TabIndex = 2;
-		label11.Text = StringLookup.ajz(1272069605);
+		label11.Text = StringLookup.GetString(1272069605);
 		label11.MouseLeave += new System.EventHandler(this.label11_MouseLeave);
 		label11.Click += new System.EventHandler(this.label11_Click);
 		label11.MouseEnter += new System.EventHandler(this.label11_MouseEnter);
@@ -614,19 +614,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label12
 		// 
 		label12.Location = new System.Drawing.Point(59, 34);
-		label12.Name = StringLookup.ajz(1272054999);
+		label12.Name = StringLookup.GetString(1272054999);
 		label12.Size = new System.Drawing.Size(165, 27);
 		label12.TabIndex = 1;
-		label12.Text = StringLookup.ajz(1272069377);
+		label12.Text = StringLookup.GetString(1272069377);
 		label12.MouseLeave += new System.EventHandler(this.label12_MouseLeave);
 		label12.Click += new System.EventHandler(this.label12_Click);
 		label12.MouseEnter += new System.EventHandler(this.label12_MouseEnter);
 		// 
 		// pictureBox11
 		// 
-		pictureBox11.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272069495))));
+		pictureBox11.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272069495))));
 		pictureBox11.Location = new System.Drawing.Point(17, 18);
-		pictureBox11.Name = StringLookup.ajz(1272069276);
+		pictureBox11.Name = StringLookup.GetString(1272069276);
 		pictureBox11.Size = new System.Drawing.Size(32, 32);
 		pictureBox11.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox11.TabIndex = 0;
@@ -641,7 +641,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel17.Controls.Add(label22);
 		panel17.Controls.Add(pictureBox17);
 		panel17.Location = new System.Drawing.Point(270, 13);
-		panel17.Name = StringLookup.ajz(1272058808);
+		panel17.Name = StringLookup.GetString(1272058808);
 		panel17.Size = new System.Drawing.Size(236, 72);
 		panel17.TabIndex = 5;
 		panel17.MouseLeave += new System.EventHandler(this.panel17_MouseLeave);
@@ -651,12 +651,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label21
 		// 
 		label21.AutoSize = true;
-		label21.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label21.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label21.Location = new System.Drawing.Point(59, 11);
-		label21.Name = StringLookup.ajz(1272058805);
+		label21.Name = StringLookup.GetString(1272058805);
 		label21.Size = new System.Drawing.Size(171, 15);
 		label21.TabIndex = 2;
-		label21.Text = StringLookup.ajz(1272069251);
+		label21.Text = StringLookup.GetString(1272069251);
 		label21.MouseLeave += new System.EventHandler(this.label21_MouseLeave);
 		label21.Click += new System.EventHandler(this.label21_Click);
 		label21.MouseEnter += new System.EventHandler(this.label21_MouseEnter);
@@ -664,19 +664,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label22
 		// 
 		label22.Location = new System.Drawing.Point(59, 34);
-		label22.Name = StringLookup.ajz(1272058819);
+		label22.Name = StringLookup.GetString(1272058819);
 		label22.Size = new System.Drawing.Size(165, 27);
 		label22.TabIndex = 1;
-		label22.Text = StringLookup.ajz(1272069282);
+		label22.Text = StringLookup.GetString(1272069282);
 		label22.MouseLeave += new System.EventHandler(this.label22_MouseLeave);
 		label22.Click += new System.EventHandler(this.label22_Click);
 		label22.MouseEnter += new System.EventHandler(this.label22_MouseEnter);
 		// 
 		// pictureBox17
 		// 
-		pictureBox17.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272058641))));
+		pictureBox17.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272058641))));
 		pictureBox17.Location = new System.Drawing.Point(17, 18);
-		pictureBox17.Name = StringLookup.ajz(1272058681);
+		pictureBox17.Name = StringLookup.GetString(1272058681);
 		pictureBox17.Size = new System.Drawing.Size(32, 32);
 		pictureBox17.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox17.TabIndex = 0;
@@ -691,7 +691,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel8.Controls.Add(label8);
 		panel8.Controls.Add(pictureBox8);
 		panel8.Location = new System.Drawing.Point(15, 247);
-		panel8.Name = StringLookup.ajz(1272059169);
+		panel8.Name = StringLookup.GetString(1272059169);
 		panel8.Size = new System.Drawing.Size(236, 72);
 		panel8.TabIndex = 5;
 		panel8.MouseLeave += new System.EventHandler(this.panel8_MouseLeave);
@@ -701,12 +701,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label7
 		// 
 		label7.AutoSize = true;
-		label7.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label7.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label7.Location = new System.Drawing.Point(59, 11);
-		label7.Name = StringLookup.ajz(1272059218);
+		label7.Name = StringLookup.GetString(1272059218);
 		label7.Size = new System.Drawing.Size(162, 15);
 		label7.TabIndex = 2;
-		label7.Text = StringLookup.ajz(1272069369);
+		label7.Text = StringLookup.GetString(1272069369);
 		label7.MouseLeave += new System.EventHandler(this.label7_MouseLeave);
 		label7.Click += new System.EventHandler(this.label7_Click);
 		label7.MouseEnter += new System.EventHandler(this.label7_MouseEnter);
@@ -714,19 +714,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label8
 		// 
 		label8.Location = new System.Drawing.Point(59, 34);
-		label8.Name = StringLookup.ajz(1272059243);
+		label8.Name = StringLookup.GetString(1272059243);
 		label8.Size = new System.Drawing.Size(165, 27);
 		label8.TabIndex = 1;
-		label8.Text = StringLookup.ajz(1272069349);
+		label8.Text = StringLookup.GetString(1272069349);
 		label8.MouseLeave += new System.EventHandler(this.label8_MouseLeave);
 		label8.Click += new System.EventHandler(this.label8_Click);
 		label8.MouseEnter += new System.EventHandler(this.label8_MouseEnter);
 		// 
 		// pictureBox8
 		// 
-		pictureBox8.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272059096))));
+		pictureBox8.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272059096))));
 		pictureBox8.Location = new System.Drawing.Point(17, 18);
-		pictureBox8.Name = StringLookup.ajz(1272059072);
+		pictureBox8.Name = StringLookup.GetString(1272059072);
 		pictureBox8.Size = new System.Drawing.Size(32, 32);
 		pictureBox8.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox8.TabIndex = 0;
@@ -741,7 +741,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		panel7.Controls.Add(label4);
 		panel7.Controls.Add(pictureBox7);
 		panel7.Location = new System.Drawing.Point(15, 13);
-		panel7.Name = StringLookup.ajz(1272058671);
+		panel7.Name = StringLookup.GetString(1272058671);
 		panel7.Size = new System.Drawing.Size(236, 72);
 		panel7.TabIndex = 4;
 		panel7.MouseLeave += new System.EventHandler(this.panel7_MouseLeave);
@@ -751,12 +751,12 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label3
 		// 
 		label3.AutoSize = true;
-		label3.Font = new System.Drawing.Font(StringLookup.ajz(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
+		label3.Font = new System.Drawing.Font(StringLookup.GetString(1272059780), 8.5F, ((System.Drawing.FontStyle)((System.Drawing.FontStyle.Bold | System.Drawing.FontStyle.Underline))), System.Drawing.GraphicsUnit.Point, ((byte)(204)));
 		label3.Location = new System.Drawing.Point(59, 11);
-		label3.Name = StringLookup.ajz(1272058712);
+		label3.Name = StringLookup.GetString(1272058712);
 		label3.Size = new System.Drawing.Size(133, 15);
 		label3.TabIndex = 2;
-		label3.Text = StringLookup.ajz(1272069162);
+		label3.Text = StringLookup.GetString(1272069162);
 		label3.MouseLeave += new System.EventHandler(this.label3_MouseLeave);
 		label3.Click += new System.EventHandler(this.label3_Click);
 		label3.MouseEnter += new System.EventHandler(this.label3_MouseEnter);
@@ -764,19 +764,19 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		// label4
 		// 
 		label4.Location = new System.Drawing.Point(59, 34);
-		label4.Name = StringLookup.ajz(1272058738);
+		label4.Name = StringLookup.GetString(1272058738);
 		label4.Size = new System.Drawing.Size(165, 27);
 		label4.TabIndex = 1;
-		label4.Text = StringLookup.ajz(1272069200);
+		label4.Text = StringLookup.GetString(1272069200);
 		label4.MouseLeave += new System.EventHandler(this.label4_MouseLeave);
 		label4.Click += new System.EventHandler(this.label4_Click);
 		label4.MouseEnter += new System.EventHandler(this.label4_MouseEnter);
 		// 
 		// pictureBox7
 		// 
-		pictureBox7.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.ajz(1272058498))));
+		pictureBox7.Image = ((System.Drawing.Image)(resources.GetObject(StringLookup.GetString(1272058498))));
 		pictureBox7.Location = new System.Drawing.Point(17, 18);
-		pictureBox7.Name = StringLookup.ajz(1272058538);
+		pictureBox7.Name = StringLookup.GetString(1272058538);
 		pictureBox7.Size = new System.Drawing.Size(32, 32);
 		pictureBox7.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize;
 		pictureBox7.TabIndex = 0;
@@ -792,9 +792,9 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 		this.ClientSize = new System.Drawing.Size(547, 332);
 		this.Controls.Add(panel1);
 		this.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None;
-		this.Name = StringLookup.ajz(1272069002);
+		this.Name = StringLookup.GetString(1272069002);
 		this.StartPosition = System.Windows.Forms.FormStartPosition.Manual;
-		this.Text = StringLookup.ajz(1272069002);
+		this.Text = StringLookup.GetString(1272069002);
 		panel1.ResumeLayout(false);
 		panel24.ResumeLayout(false);
 		panel24.PerformLayout();
@@ -864,7 +864,7 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 			// The exception text is appended directly to a fixed prefix. Any spacing between them
 			// has to come from the prefix itself. Passing this form as owner keeps the box modal
 			// to the launcher.
-			MessageBox.Show(this, StringLookup.ajz(1272058623) + ex.Message, StringLookup.ajz(1272058379), MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+			MessageBox.Show(this, StringLookup.GetString(1272058623) + ex.Message, StringLookup.GetString(1272058379), MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
 		}
 	}
 
@@ -876,62 +876,62 @@ public sealed class LauncherForm : System.Windows.Forms.Form
 	/// </summary>
 	private void OpenPanel7Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272069048));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272069048));
 	}
 
 	private void OpenPanel17Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272069028));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272069028));
 	}
 
 	private void OpenPanel3Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272069059));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272069059));
 	}
 
 	private void OpenPanel11Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272069101));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272069101));
 	}
 
 	private void OpenPanel2Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272068867));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272068867));
 	}
 
 	private void OpenPanel12Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272068898));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272068898));
 	}
 
 	private void OpenPanel8Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272068940));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272068940));
 	}
 
 	private void OpenPanel9Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272068971));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272068971));
 	}
 
 	private void OpenPanel6Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272068758));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272068758));
 	}
 
 	private void OpenPanel14Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272068797));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272068797));
 	}
 
 	private void OpenPanel16Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272068830));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272068830));
 	}
 
 	private void OpenPanel24Tool()
 	{
-		StartProgram(Application.StartupPath + StringLookup.ajz(1272068804));
+		StartProgram(Application.StartupPath + StringLookup.GetString(1272068804));
 	}
 
 	/// <summary>

@@ -1,6 +1,6 @@
 /// <summary>
 /// Stand-in for the program's hidden string table, which is not shipped: every lookup answers the
-/// id's decimal text and decodes nothing. The three names are the ones the callers use.
+/// id's decimal text and decodes nothing. The two names are the ones the callers use.
 /// </summary>
 public static class StringLookup
 {
@@ -10,6 +10,4 @@ public static class StringLookup
 	}
 
 	public static string Get(int id) => GetString(id);
-
-	public static string ajz(int id) => GetString(id);
 }

@@ -95,7 +95,7 @@ public sealed class LauncherTests : IDisposable
 			var controls = new Control[] { panel, Field<Label>(launcher, "label3"), Field<Label>(launcher, "label4"), Field<PictureBox>(launcher, "pictureBox7") };
 			var boxes = CloseBoxes(() => { foreach (Control c in controls) Raise(c, "OnClick"); });
 			Assert.Equal(4, boxes.Count);
-			Assert.All(boxes, text => Assert.Contains(StringLookup.ajz(1272058623), text));
+			Assert.All(boxes, text => Assert.Contains(StringLookup.GetString(1272058623), text));
 			foreach (Control c in controls)
 			{
 				Raise(c, "OnMouseEnter");
