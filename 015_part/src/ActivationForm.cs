@@ -43,7 +43,7 @@ public sealed class ActivationForm : Form
 
 	private void InitializeForm()
 	{
-		Icon = Resources2.GetIcon11();
+		Icon = Resources.GetSystemOptimizerIcon();
 		Text = StringLookup.Get(1272057930);
 	}
 

@@ -20,7 +20,7 @@ public sealed class MenuForm : Form
 		launcher.TopLevel = false;
 		launcher.Dock = DockStyle.Fill;
 		launcher.Visible = true;
-		activateButton.Image = Resources2.GetIcon01().ToBitmap();
+		activateButton.Image = Resources.GetActivateButton().ToBitmap();
 		activateButton.ImageAlign = ContentAlignment.MiddleLeft;
 		activateButton.Text = StringLookup.Get(1272057930);
 		activateButton.Location = new Point(12, 5);
@@ -37,7 +37,7 @@ public sealed class MenuForm : Form
 		ClientSize = new Size(tilesSize.Width, tilesSize.Height + bottomPanel.Height);
 		FormBorderStyle = FormBorderStyle.FixedSingle;
 		MaximizeBox = false;
-		Icon = Resources2.GetIcon11();
+		Icon = Resources.GetSystemOptimizerIcon();
 		Text = launcher.Text;
 		StartPosition = FormStartPosition.CenterScreen;
 		ShowLicenseState();

@@ -1,17 +1,17 @@
 [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
 [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "2.0.0.0")]
-internal sealed class Resources2 {
+internal sealed class Resources {
     
     private static global::System.Resources.ResourceManager resourceMan;
     
     private static global::System.Globalization.CultureInfo resourceCulture;
     
-    internal Resources2() {
+    internal Resources() {
     }
     
     internal static global::System.Resources.ResourceManager GetResourceManager() {
         if ((resourceMan == null)) {
-            global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Application_Optimizer.Resources", typeof(Resources2).Assembly);
+            global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Application_Optimizer.Resources", typeof(Resources).Assembly);
             resourceMan = temp;
         }
         return resourceMan;
@@ -25,87 +25,87 @@ internal sealed class Resources2 {
         resourceCulture = value;
     }
 
-    internal static System.Drawing.Icon GetIcon01() {
+    internal static System.Drawing.Icon GetActivateButton() {
         object obj = GetResourceManager().GetObject("activate_button", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
     
-    internal static System.Drawing.Icon GetIcon02() {
+    internal static System.Drawing.Icon GetAdminButton() {
         object obj = GetResourceManager().GetObject("admin_button", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
     
-    internal static System.Drawing.Icon GetIcon03() {
+    internal static System.Drawing.Icon GetButtonBig() {
         object obj = GetResourceManager().GetObject("button_big", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
     
-    internal static System.Drawing.Icon GetIcon04() {
+    internal static System.Drawing.Icon GetButtonGaming() {
         object obj = GetResourceManager().GetObject("button_gaming", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
 
-    internal static System.Drawing.Icon GetIcon05() {
+    internal static System.Drawing.Icon GetButtonSmall() {
         object obj = GetResourceManager().GetObject("button_small", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
     
-    internal static System.Drawing.Icon GetIcon06() {
+    internal static System.Drawing.Icon GetButtonSmaller() {
         object obj = GetResourceManager().GetObject("button_smaller", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
 
-    internal static System.Drawing.Icon GetIcon07() {
+    internal static System.Drawing.Icon GetInstagramIcon() {
         object obj = GetResourceManager().GetObject("instagram_icon", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
 
-    internal static System.Drawing.Icon GetIcon08() {
+    internal static System.Drawing.Icon GetInstagramIcon1() {
         object obj = GetResourceManager().GetObject("instagram_icon1", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
 
-    internal static System.Drawing.Icon GetIcon09() {
+    internal static System.Drawing.Icon GetRamButton() {
         object obj = GetResourceManager().GetObject("ram_button", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
     
-    internal static System.Drawing.Icon GetIcon10() {
+    internal static System.Drawing.Icon GetStartupButton() {
         object obj = GetResourceManager().GetObject("startup_button", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
     
-    internal static System.Drawing.Icon GetIcon11() {
+    internal static System.Drawing.Icon GetSystemOptimizerIcon() {
         object obj = GetResourceManager().GetObject("system_optimizer_icon", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
     
-    internal static System.Drawing.Icon GetIcon12() {
+    internal static System.Drawing.Icon GetTelegramIcon() {
         object obj = GetResourceManager().GetObject("telegram_icon", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
 
-    internal static System.Drawing.Icon GetIcon13() {
+    internal static System.Drawing.Icon GetTelegramIcon1() {
         object obj = GetResourceManager().GetObject("telegram_icon1", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
     
-    internal static System.Drawing.Icon GetIcon14() {
+    internal static System.Drawing.Icon GetTwitterIcon() {
         object obj = GetResourceManager().GetObject("twitter_icon", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
 
-    internal static System.Drawing.Icon GetIcon15() {
+    internal static System.Drawing.Icon GetTwitterIcon1() {
         object obj = GetResourceManager().GetObject("twitter_icon1", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
 
-    internal static System.Drawing.Icon GetIcon16() {
+    internal static System.Drawing.Icon GetYoutubeIcon() {
         object obj = GetResourceManager().GetObject("youtube_icon", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
 
-    internal static System.Drawing.Icon GetIcon17() {
+    internal static System.Drawing.Icon GetYoutubeIcon1() {
         object obj = GetResourceManager().GetObject("youtube_icon1", resourceCulture);
         return ((System.Drawing.Icon)(obj));
     }
