@@ -142,15 +142,14 @@ public sealed class ActivationForm : Form
 
 	private void websiteButton_Click(object sender, EventArgs e)
 	{
-		string text = Program.EncodedText1;
+		string url = Program.WebsiteUrl;
 		try
 		{
-			string fileName = text;
-			Process.Start(fileName);
+			Process.Start(url);
 		}
 		catch (Exception)
 		{
-			MessageBox.Show(this, StringLookup.Get(1272058075) + text, StringLookup.Get(1272057867), MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+			MessageBox.Show(this, StringLookup.Get(1272058075) + url, StringLookup.Get(1272057867), MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
 		}
 	}
 

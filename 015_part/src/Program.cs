@@ -9,7 +9,7 @@ public static class Program {
 	public static Color HighlightColor = Color.LightBlue;
 	public static Color BackgroundColor = SystemColors.Control;
     public static string RegistryPath = StringLookup.GetString(1272067189);
-    public static string EncodedText1 = StringLookup.GetString(1272066944);
+    public static string WebsiteUrl = StringLookup.GetString(1272066944);
     public static string EncodedText2 = StringLookup.GetString(1272067008);
     
     public static string EncodedText3 = StringLookup.GetString(1272066872);
@@ -22,8 +22,7 @@ public static class Program {
 		try {
 			int oldVal = GetIntValue();
 			SetIntValue(oldVal + 1);
-			string newLockKey = string.Format(StringLookup.GetString(1272067296), oldVal);
-			ReadUrl(newLockKey);
+			ReadUrl(string.Format(StringLookup.GetString(1272067296), oldVal));
 		}
 		catch {
 		}
@@ -55,8 +54,8 @@ public static class Program {
 		}
 	}
 	
-	private static string ReadUrl(string readUrl) {
-		HttpWebRequest myReq = (HttpWebRequest)WebRequest.Create(readUrl);
+	private static string ReadUrl(string url) {
+		HttpWebRequest myReq = (HttpWebRequest)WebRequest.Create(url);
 		string line;
 		using (WebResponse myResp = myReq.GetResponse()) {
 			using (Stream stResponse = myResp.GetResponseStream()) {

@@ -129,7 +129,7 @@ public sealed class LauncherTests : IDisposable
 			Assert.Equal(string.Empty, LicenseManager.GetStoredKey());
 			Assert.True(form.Visible);
 
-			Assert.Contains(StringLookup.Get(1272058075) + Program.EncodedText1, string.Join("/", CloseBoxes(Field<Button>(form, "websiteButton").PerformClick)));
+			Assert.Contains(StringLookup.Get(1272058075) + Program.WebsiteUrl, string.Join("/", CloseBoxes(Field<Button>(form, "websiteButton").PerformClick)));
 			Field<Button>(form, "closeButton").PerformClick();
 			Assert.True(form.IsDisposed || !form.Visible);
 		}
