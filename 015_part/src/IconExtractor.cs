@@ -92,7 +92,7 @@ public sealed partial class IconExtractor
 		try
 		{
 			ShellFileInfo psfi = new ShellFileInfo();
-			int fileInfoSize = Marshal.SizeOf((object)psfi);
+			int fileInfoSize = Marshal.SizeOf(psfi);
 			ShellInfoFlags flags = ShellInfoFlags.Icon | ShellInfoFlags.UseFileAttributes;
 			flags = flags | (ShellInfoFlags)size;
 			SHGetFileInfo(ref path, 256, ref psfi, fileInfoSize, flags);
@@ -153,9 +153,7 @@ public sealed partial class IconExtractor
 
 	public static string[] ParseIconLocation(string location)
 	{
-		char[] separators = new char[1];
-		separators[0] = ',';
-		string[] parts = location.Split(separators);
+		string[] parts = location.Split(',');
 		if (parts.Length == 2)
 		{
 			if (parts[1][0].ToString() == StringLookup.Get(1272068697))
