@@ -59,7 +59,7 @@ public sealed class MainForm : Form
 		buttons.AutoSize = true;
 		AddButton(buttons, "Add &folder...", delegate { AddFolder(); });
 		AddButton(buttons, "&Scan", delegate { Scan(); });
-		AddButton(buttons, "Scan &range...", delegate { new DuplicateFilesForm2().ShowDialog(this); });
+		AddButton(buttons, "Scan &range...", delegate { new ScanRangeForm().ShowDialog(this); });
 		AddButton(buttons, "&Delete options...", delegate { new DuplicateFilesForm().ShowDialog(this); });
 		AddButton(buttons, "&Remove checked", delegate { RemoveChecked(); });
 		AddButton(buttons, "&Open folder", delegate { OpenSelectedFolder(); });

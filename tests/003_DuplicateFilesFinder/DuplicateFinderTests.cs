@@ -179,7 +179,7 @@ public class DuplicateFinderTests : IDisposable
 		Field<TextBox>(options, "destinationFolderTextBox").Text = target;
 		Field<Button>(options, "okButton").PerformClick();
 
-		DuplicateFilesForm2 range = new DuplicateFilesForm2();
+		ScanRangeForm range = new ScanRangeForm();
 		range.Show();
 		Field<RadioButton>(range, "radioButtonAllLogicalDrive").Checked = true;
 		// The visible button labelled "select none" unticks every row.
@@ -210,7 +210,7 @@ public class DuplicateFinderTests : IDisposable
 		AppState.Instance.FileTypes.Add(new FileTypeRule("*.mp3", "music", true));
 		AppState.Instance.FileTypes.Add(new FileTypeRule("*.avi", "", false));
 		AppState.Instance.CurrentScanMode = ScanMode.ScanOnlyUserDefindFiles;
-		DuplicateFilesForm2 range = new DuplicateFilesForm2();
+		ScanRangeForm range = new ScanRangeForm();
 		range.Show();
 		DataGridView grid = Field<DataGridView>(range, "dataGridView1");
 		// The button a user sees under a label is the first one in the group with that text.

@@ -5,7 +5,7 @@ using System.Windows.Forms;
 using System.Management;
 using Snippets.System.IO;
 
-public sealed class DuplicateFilesForm2 : Form
+public sealed class ScanRangeForm : Form
 {
 	#region Private
 	private System.ComponentModel.IContainer        components = null;
@@ -35,7 +35,7 @@ public sealed class DuplicateFilesForm2 : Form
 	private DuplicateFilesFinder.ScanMode scanMode = AppState.Instance.CurrentScanMode;
 	#endregion
 
-	public DuplicateFilesForm2()
+	public ScanRangeForm()
 	{
 		// InitializeComponent must run first, because InitForm reads the controls it creates.
 		InitializeComponent();
@@ -676,7 +676,7 @@ public sealed class DuplicateFilesForm2 : Form
 		this.buttonCancel.UseVisualStyleBackColor = true;
 		this.buttonCancel.Click += new System.EventHandler(this.OnCancel);
 		// 
-		// DuplicateFilesForm2
+		// ScanRangeForm
 		// 
 		this.AcceptButton = this.buttonOK;
 		this.AutoScaleDimensions = new System.Drawing.SizeF(6F, 13F);
@@ -690,7 +690,7 @@ public sealed class DuplicateFilesForm2 : Form
 		this.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle;
 		this.MaximizeBox = false;
 		this.MinimizeBox = false;
-		this.Name = "DuplicateFilesForm2";
+		this.Name = "ScanRangeForm";
 		this.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent;
 		this.Text = "Form";
 		this.Load += new System.EventHandler(this.GridViewForm_OnLoad);
