@@ -10,8 +10,8 @@ public sealed class ScanRangeForm : Form
 	#region Private
 	private System.ComponentModel.IContainer        components = null;
 	private System.Windows.Forms.GroupBox groupBox1;
-	private System.Windows.Forms.RadioButton radioButtonAllLogicalDrive;
 	private System.Windows.Forms.RadioButton radioButtonUsrDefined;
+	private System.Windows.Forms.RadioButton radioButtonAllLogicalDrive;
 	private System.Windows.Forms.GroupBox groupBox2;
 	private System.Windows.Forms.DataGridView dataGridView1;
 	private System.Windows.Forms.DataGridViewCheckBoxColumn checkBox;
@@ -165,28 +165,28 @@ public sealed class ScanRangeForm : Form
 			// Handlers are detached while Checked is set. Otherwise each assignment would raise
 			// CheckedChanged and call back into this method. Removing a new delegate works because
 			// delegates with the same target and method compare equal.
-			this.radioButtonUsrDefined.CheckedChanged -= new EventHandler(radioButtonUsrDefined_CheckedChanged);
 			this.radioButtonAllLogicalDrive.CheckedChanged -= new EventHandler(radioButtonAllLogicalDrive_CheckedChanged);
+			this.radioButtonUsrDefined.CheckedChanged -= new EventHandler(radioButtonUsrDefined_CheckedChanged);
 
-			this.radioButtonUsrDefined.Checked = true;
-			this.radioButtonAllLogicalDrive.Checked =false;
+			this.radioButtonAllLogicalDrive.Checked = true;
+			this.radioButtonUsrDefined.Checked =false;
 			this.groupBox2.Enabled = false;
 
-			this.radioButtonUsrDefined.CheckedChanged += new EventHandler(radioButtonUsrDefined_CheckedChanged);
 			this.radioButtonAllLogicalDrive.CheckedChanged += new EventHandler(radioButtonAllLogicalDrive_CheckedChanged);
+			this.radioButtonUsrDefined.CheckedChanged += new EventHandler(radioButtonUsrDefined_CheckedChanged);
 
 		}
 		else if ( this.scanMode == DuplicateFilesFinder.ScanMode.ScanOnlyUserDefindFiles )
 		{
-			this.radioButtonUsrDefined.CheckedChanged -= new EventHandler(radioButtonUsrDefined_CheckedChanged);
 			this.radioButtonAllLogicalDrive.CheckedChanged -= new EventHandler(radioButtonAllLogicalDrive_CheckedChanged);
+			this.radioButtonUsrDefined.CheckedChanged -= new EventHandler(radioButtonUsrDefined_CheckedChanged);
 
-			this.radioButtonUsrDefined.Checked = false;
-			this.radioButtonAllLogicalDrive.Checked = true;
+			this.radioButtonAllLogicalDrive.Checked = false;
+			this.radioButtonUsrDefined.Checked = true;
 			this.groupBox2.Enabled = true;
 
-			this.radioButtonUsrDefined.CheckedChanged += new EventHandler(radioButtonUsrDefined_CheckedChanged);
 			this.radioButtonAllLogicalDrive.CheckedChanged += new EventHandler(radioButtonAllLogicalDrive_CheckedChanged);
+			this.radioButtonUsrDefined.CheckedChanged += new EventHandler(radioButtonUsrDefined_CheckedChanged);
 
 		}
 		else
@@ -365,13 +365,13 @@ public sealed class ScanRangeForm : Form
 		return ;
 	}
 
-	private void radioButtonUsrDefined_CheckedChanged(object sender, EventArgs e)
+	private void radioButtonAllLogicalDrive_CheckedChanged(object sender, EventArgs e)
 	{
 		this.scanMode = DuplicateFilesFinder.ScanMode.ScanAllFiles;
 		this.OnRowColumnStateChanged();
 	}
 
-	private void radioButtonAllLogicalDrive_CheckedChanged(object sender, EventArgs e)
+	private void radioButtonUsrDefined_CheckedChanged(object sender, EventArgs e)
 	{
 		this.scanMode = DuplicateFilesFinder.ScanMode.ScanOnlyUserDefindFiles;
 
@@ -450,8 +450,8 @@ public sealed class ScanRangeForm : Form
 	private void InitializeComponent()
 	{
 		this.groupBox1 = new System.Windows.Forms.GroupBox();
-		this.radioButtonAllLogicalDrive = new System.Windows.Forms.RadioButton();
 		this.radioButtonUsrDefined = new System.Windows.Forms.RadioButton();
+		this.radioButtonAllLogicalDrive = new System.Windows.Forms.RadioButton();
 		this.groupBox2 = new System.Windows.Forms.GroupBox();
 		this.buttonCheckAll = new System.Windows.Forms.Button();
 		this.buttonSelectAll = new System.Windows.Forms.Button();
@@ -474,8 +474,8 @@ public sealed class ScanRangeForm : Form
 		// 
 		// groupBox1
 		// 
-		this.groupBox1.Controls.Add(this.radioButtonAllLogicalDrive);
 		this.groupBox1.Controls.Add(this.radioButtonUsrDefined);
+		this.groupBox1.Controls.Add(this.radioButtonAllLogicalDrive);
 		this.groupBox1.Location = new System.Drawing.Point(12, 12);
 		this.groupBox1.Name = "groupBox1";
 		this.groupBox1.Size = new System.Drawing.Size(325, 83);
@@ -483,29 +483,29 @@ public sealed class ScanRangeForm : Form
 		this.groupBox1.TabStop = false;
 		this.groupBox1.Text = "檔案掃描範圍";
 		// 
-		// radioButtonAllLogicalDrive
-		// 
-		this.radioButtonAllLogicalDrive.AutoSize = true;
-		this.radioButtonAllLogicalDrive.Location = new System.Drawing.Point(17, 52);
-		this.radioButtonAllLogicalDrive.Name = "radioButtonAllLogicalDrive";
-		this.radioButtonAllLogicalDrive.Size = new System.Drawing.Size(177, 17);
-		this.radioButtonAllLogicalDrive.TabIndex = 14;
-		this.radioButtonAllLogicalDrive.TabStop = true;
-		this.radioButtonAllLogicalDrive.Text = "搜尋下列檔案及子目錄";
-		this.radioButtonAllLogicalDrive.UseVisualStyleBackColor = true;
-		this.radioButtonAllLogicalDrive.CheckedChanged += new System.EventHandler(this.radioButtonAllLogicalDrive_CheckedChanged);
-		// 
 		// radioButtonUsrDefined
 		// 
 		this.radioButtonUsrDefined.AutoSize = true;
-		this.radioButtonUsrDefined.Location = new System.Drawing.Point(17, 25);
+		this.radioButtonUsrDefined.Location = new System.Drawing.Point(17, 52);
 		this.radioButtonUsrDefined.Name = "radioButtonUsrDefined";
-		this.radioButtonUsrDefined.Size = new System.Drawing.Size(107, 17);
-		this.radioButtonUsrDefined.TabIndex = 13;
+		this.radioButtonUsrDefined.Size = new System.Drawing.Size(177, 17);
+		this.radioButtonUsrDefined.TabIndex = 14;
 		this.radioButtonUsrDefined.TabStop = true;
-		this.radioButtonUsrDefined.Text = "搜尋所有檔案路徑";
+		this.radioButtonUsrDefined.Text = "搜尋下列檔案及子目錄";
 		this.radioButtonUsrDefined.UseVisualStyleBackColor = true;
 		this.radioButtonUsrDefined.CheckedChanged += new System.EventHandler(this.radioButtonUsrDefined_CheckedChanged);
+		// 
+		// radioButtonAllLogicalDrive
+		// 
+		this.radioButtonAllLogicalDrive.AutoSize = true;
+		this.radioButtonAllLogicalDrive.Location = new System.Drawing.Point(17, 25);
+		this.radioButtonAllLogicalDrive.Name = "radioButtonAllLogicalDrive";
+		this.radioButtonAllLogicalDrive.Size = new System.Drawing.Size(107, 17);
+		this.radioButtonAllLogicalDrive.TabIndex = 13;
+		this.radioButtonAllLogicalDrive.TabStop = true;
+		this.radioButtonAllLogicalDrive.Text = "搜尋所有檔案路徑";
+		this.radioButtonAllLogicalDrive.UseVisualStyleBackColor = true;
+		this.radioButtonAllLogicalDrive.CheckedChanged += new System.EventHandler(this.radioButtonAllLogicalDrive_CheckedChanged);
 		// 
 		// groupBox2
 		// 

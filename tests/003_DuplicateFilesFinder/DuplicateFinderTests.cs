@@ -181,7 +181,7 @@ public class DuplicateFinderTests : IDisposable
 
 		ScanRangeForm range = new ScanRangeForm();
 		range.Show();
-		Field<RadioButton>(range, "radioButtonAllLogicalDrive").Checked = true;
+		Field<RadioButton>(range, "radioButtonUsrDefined").Checked = true;
 		// The visible button labelled "select none" unticks every row.
 		Field<Button>(range, "buttonCheckAll").PerformClick();
 		WhenOpen(form => form is AddFileDialog, form =>
