@@ -19,14 +19,14 @@ public sealed class ScanRangeForm : Form
 	private System.Windows.Forms.DataGridViewTextBoxColumn fileSystem;
 	private System.Windows.Forms.Button buttonOK;
 	private System.Windows.Forms.Button buttonCancel;
-	private System.Windows.Forms.Button buttonSelectAll;
-	private System.Windows.Forms.Button buttonSelectNone;
+	private System.Windows.Forms.Button buttonUnselectAll;
+	private System.Windows.Forms.Button buttonCheckAll;
 	private System.Windows.Forms.Button buttonAdd;
 	private System.Windows.Forms.Button buttonRemove;
 	private System.Windows.Forms.Button buttonModify;
-	private System.Windows.Forms.Button buttonUnselectAll;
+	private System.Windows.Forms.Button buttonSelectAll;
 	private System.Windows.Forms.Button buttonSelectInvert;
-	private System.Windows.Forms.Button buttonCheckAll;
+	private System.Windows.Forms.Button buttonSelectNone;
 
 	/// <summary>
 	/// A working copy of the mode. Radio clicks change only this field, and the store receives it
@@ -117,39 +117,39 @@ public sealed class ScanRangeForm : Form
 
 	/// <summary>
 	/// Recomputes the tick buttons from the number of ticked rows, then matches the radio buttons
-	/// and list group to scanMode. Example: with 3 rows and 3 ticked, select-all is disabled; with
-	/// 0 ticked, unselect-all is disabled.
+	/// and list group to scanMode. Example: with 3 rows and 3 ticked, unselect-all is disabled; with
+	/// 0 ticked, select-all is disabled. Both are the twins under the visible buttons of those labels.
 	/// </summary>
 	private void OnRowColumnStateChanged()
 	{
 		#region EnableControls
 		if ( this.dataGridView1.Rows.Count == 0 )
 		{
-			this.buttonUnselectAll.Enabled = this.buttonSelectAll.Enabled = 
+			this.buttonSelectAll.Enabled = this.buttonUnselectAll.Enabled = 
 				this.buttonSelectInvert.Enabled = false;
 		}
 		else if ( this.dataGridView1.Rows.Count >0 )
 		{
-			this.buttonSelectAll.Enabled = this.buttonSelectInvert.Enabled = true;
+			this.buttonUnselectAll.Enabled = this.buttonSelectInvert.Enabled = true;
 
 			int count = this.SortToArrayList().Count;
 
 			if ( count == 0 )
 			{
-				this.buttonUnselectAll.Enabled = false;
-				this.buttonSelectAll.Enabled = true;
+				this.buttonSelectAll.Enabled = false;
+				this.buttonUnselectAll.Enabled = true;
 			}
 			else if ( count > 0 )
 			{
-				this.buttonUnselectAll.Enabled = true;
+				this.buttonSelectAll.Enabled = true;
 
 				if ( count == this.dataGridView1.Rows.Count )
 				{
-					this.buttonSelectAll.Enabled = false;
+					this.buttonUnselectAll.Enabled = false;
 				}
 				else if ( count < this.dataGridView1.Rows.Count )
 				{
-					this.buttonSelectAll.Enabled = true;
+					this.buttonUnselectAll.Enabled = true;
 				}
 
 			}
@@ -453,13 +453,13 @@ public sealed class ScanRangeForm : Form
 		this.radioButtonUsrDefined = new System.Windows.Forms.RadioButton();
 		this.radioButtonAllLogicalDrive = new System.Windows.Forms.RadioButton();
 		this.groupBox2 = new System.Windows.Forms.GroupBox();
-		this.buttonCheckAll = new System.Windows.Forms.Button();
-		this.buttonSelectAll = new System.Windows.Forms.Button();
-		this.buttonRemove = new System.Windows.Forms.Button();
 		this.buttonSelectNone = new System.Windows.Forms.Button();
+		this.buttonUnselectAll = new System.Windows.Forms.Button();
+		this.buttonRemove = new System.Windows.Forms.Button();
+		this.buttonCheckAll = new System.Windows.Forms.Button();
 		this.buttonSelectInvert = new System.Windows.Forms.Button();
 		this.buttonModify = new System.Windows.Forms.Button();
-		this.buttonUnselectAll = new System.Windows.Forms.Button();
+		this.buttonSelectAll = new System.Windows.Forms.Button();
 		this.buttonAdd = new System.Windows.Forms.Button();
 		this.dataGridView1 = new System.Windows.Forms.DataGridView();
 		this.checkBox = new System.Windows.Forms.DataGridViewCheckBoxColumn();
@@ -509,13 +509,13 @@ public sealed class ScanRangeForm : Form
 		// 
 		// groupBox2
 		// 
-		this.groupBox2.Controls.Add(this.buttonCheckAll);
-		this.groupBox2.Controls.Add(this.buttonSelectAll);
-		this.groupBox2.Controls.Add(this.buttonRemove);
 		this.groupBox2.Controls.Add(this.buttonSelectNone);
+		this.groupBox2.Controls.Add(this.buttonUnselectAll);
+		this.groupBox2.Controls.Add(this.buttonRemove);
+		this.groupBox2.Controls.Add(this.buttonCheckAll);
 		this.groupBox2.Controls.Add(this.buttonSelectInvert);
 		this.groupBox2.Controls.Add(this.buttonModify);
-		this.groupBox2.Controls.Add(this.buttonUnselectAll);
+		this.groupBox2.Controls.Add(this.buttonSelectAll);
 		this.groupBox2.Controls.Add(this.buttonAdd);
 		this.groupBox2.Controls.Add(this.dataGridView1);
 		this.groupBox2.Location = new System.Drawing.Point(12, 101);
@@ -525,25 +525,25 @@ public sealed class ScanRangeForm : Form
 		this.groupBox2.TabStop = false;
 		this.groupBox2.Text = "檔案路徑列表:";
 		// 
-		// buttonCheckAll
+		// buttonSelectNone
 		// 
-		this.buttonCheckAll.Location = new System.Drawing.Point(345, 164);
-		this.buttonCheckAll.Name = "buttonCheckAll";
-		this.buttonCheckAll.Size = new System.Drawing.Size(73, 23);
-		this.buttonCheckAll.TabIndex = 13;
-		this.buttonCheckAll.Text = "全不選(&O)";
-		this.buttonCheckAll.UseVisualStyleBackColor = true;
-		this.buttonCheckAll.Click += new System.EventHandler(this.buttonSelectNone_Click);
+		this.buttonSelectNone.Location = new System.Drawing.Point(345, 164);
+		this.buttonSelectNone.Name = "buttonSelectNone";
+		this.buttonSelectNone.Size = new System.Drawing.Size(73, 23);
+		this.buttonSelectNone.TabIndex = 13;
+		this.buttonSelectNone.Text = "全不選(&O)";
+		this.buttonSelectNone.UseVisualStyleBackColor = true;
+		this.buttonSelectNone.Click += new System.EventHandler(this.buttonSelectNone_Click);
 		// 
-		// buttonSelectAll
+		// buttonUnselectAll
 		// 
-		this.buttonSelectAll.Location = new System.Drawing.Point(345, 164);
-		this.buttonSelectAll.Name = "buttonSelectAll";
-		this.buttonSelectAll.Size = new System.Drawing.Size(73, 23);
-		this.buttonSelectAll.TabIndex = 13;
-		this.buttonSelectAll.Text = "全不選(&O)";
-		this.buttonSelectAll.UseVisualStyleBackColor = true;
-		this.buttonSelectAll.Click += new System.EventHandler(this.buttonSelectNone_Click);
+		this.buttonUnselectAll.Location = new System.Drawing.Point(345, 164);
+		this.buttonUnselectAll.Name = "buttonUnselectAll";
+		this.buttonUnselectAll.Size = new System.Drawing.Size(73, 23);
+		this.buttonUnselectAll.TabIndex = 13;
+		this.buttonUnselectAll.Text = "全不選(&O)";
+		this.buttonUnselectAll.UseVisualStyleBackColor = true;
+		this.buttonUnselectAll.Click += new System.EventHandler(this.buttonSelectNone_Click);
 		// 
 		// buttonRemove
 		// 
@@ -555,15 +555,15 @@ public sealed class ScanRangeForm : Form
 		this.buttonRemove.UseVisualStyleBackColor = true;
 		this.buttonRemove.Click += new System.EventHandler(this.buttonRemove_Click);
 		// 
-		// buttonSelectNone
+		// buttonCheckAll
 		// 
-		this.buttonSelectNone.Location = new System.Drawing.Point(345, 193);
-		this.buttonSelectNone.Name = "buttonSelectNone";
-		this.buttonSelectNone.Size = new System.Drawing.Size(73, 23);
-		this.buttonSelectNone.TabIndex = 14;
-		this.buttonSelectNone.Text = "全選(&M)";
-		this.buttonSelectNone.UseVisualStyleBackColor = true;
-		this.buttonSelectNone.Click += new System.EventHandler(this.buttonSelectAll_Click);
+		this.buttonCheckAll.Location = new System.Drawing.Point(345, 193);
+		this.buttonCheckAll.Name = "buttonCheckAll";
+		this.buttonCheckAll.Size = new System.Drawing.Size(73, 23);
+		this.buttonCheckAll.TabIndex = 14;
+		this.buttonCheckAll.Text = "全選(&M)";
+		this.buttonCheckAll.UseVisualStyleBackColor = true;
+		this.buttonCheckAll.Click += new System.EventHandler(this.buttonSelectAll_Click);
 		// 
 		// buttonSelectInvert
 		// 
@@ -585,15 +585,15 @@ public sealed class ScanRangeForm : Form
 		this.buttonModify.UseVisualStyleBackColor = true;
 		this.buttonModify.Click += new System.EventHandler(this.buttonModify_Click);
 		// 
-		// buttonUnselectAll
+		// buttonSelectAll
 		// 
-		this.buttonUnselectAll.Location = new System.Drawing.Point(345, 193);
-		this.buttonUnselectAll.Name = "buttonUnselectAll";
-		this.buttonUnselectAll.Size = new System.Drawing.Size(73, 23);
-		this.buttonUnselectAll.TabIndex = 14;
-		this.buttonUnselectAll.Text = "全選(&M)";
-		this.buttonUnselectAll.UseVisualStyleBackColor = true;
-		this.buttonUnselectAll.Click += new System.EventHandler(this.buttonSelectAll_Click);
+		this.buttonSelectAll.Location = new System.Drawing.Point(345, 193);
+		this.buttonSelectAll.Name = "buttonSelectAll";
+		this.buttonSelectAll.Size = new System.Drawing.Size(73, 23);
+		this.buttonSelectAll.TabIndex = 14;
+		this.buttonSelectAll.Text = "全選(&M)";
+		this.buttonSelectAll.UseVisualStyleBackColor = true;
+		this.buttonSelectAll.Click += new System.EventHandler(this.buttonSelectAll_Click);
 		// 
 		// buttonAdd
 		// 

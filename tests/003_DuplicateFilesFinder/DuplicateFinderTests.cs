@@ -183,7 +183,7 @@ public class DuplicateFinderTests : IDisposable
 		range.Show();
 		Field<RadioButton>(range, "radioButtonUsrDefined").Checked = true;
 		// The visible button labelled "select none" unticks every row.
-		Field<Button>(range, "buttonCheckAll").PerformClick();
+		Field<Button>(range, "buttonSelectNone").PerformClick();
 		WhenOpen(form => form is AddFileDialog, form =>
 		{
 			form.Controls.OfType<TextBox>().First().Text = "*.iso";
