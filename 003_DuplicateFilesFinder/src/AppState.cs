@@ -49,7 +49,7 @@ public sealed class AppState : ISerializable
 
 	public DuplicateFilesFinder.DupDeleteType DeleteType;
 
-	public string ScanFolder = string.Empty;
+	public string DestinationFolderPath = string.Empty;
 
 	public DuplicateFilesFinder.ScanMode CurrentScanMode;
 
@@ -68,7 +68,7 @@ public sealed class AppState : ISerializable
 		FileTypes = (DuplicateFilesFinder.DupFileTypes)info.GetValue(StringDecoder.ResolveString(-1624134860), typeof(DuplicateFilesFinder.DupFileTypes));
 		SkipFolders = (DuplicateFilesFinder.DupSkipFolders)info.GetValue(StringDecoder.ResolveString(-1624134877), typeof(DuplicateFilesFinder.DupSkipFolders));
 		DeleteType = (DuplicateFilesFinder.DupDeleteType)info.GetValue(StringDecoder.ResolveString(-1624134900), typeof(DuplicateFilesFinder.DupDeleteType));
-		ScanFolder = (string)info.GetString(StringDecoder.ResolveString(-1624134920));
+		DestinationFolderPath = (string)info.GetString(StringDecoder.ResolveString(-1624134920));
 		CurrentScanMode = (DuplicateFilesFinder.ScanMode)info.GetValue(StringDecoder.ResolveString(-1624134948), typeof(DuplicateFilesFinder.ScanMode));
 		DrivesToScan = (DuplicateFilesFinder.SelectedDrives)info.GetValue(StringDecoder.ResolveString(-1624134961), typeof(DuplicateFilesFinder.SelectedDrives));
 	}
@@ -122,7 +122,7 @@ public sealed class AppState : ISerializable
 		info.AddValue(StringDecoder.ResolveString(-1624134860), (DuplicateFilesFinder.DupFileTypes)this.FileTypes, typeof(DuplicateFilesFinder.DupFileTypes));
 		info.AddValue(StringDecoder.ResolveString(-1624134877), (DuplicateFilesFinder.DupSkipFolders)this.SkipFolders, typeof(DuplicateFilesFinder.DupSkipFolders));
 		info.AddValue(StringDecoder.ResolveString(-1624134900), (DuplicateFilesFinder.DupDeleteType)this.DeleteType, typeof(DuplicateFilesFinder.DupDeleteType));
-		info.AddValue(StringDecoder.ResolveString(-1624134920), (string)this.ScanFolder, typeof(string));
+		info.AddValue(StringDecoder.ResolveString(-1624134920), (string)this.DestinationFolderPath, typeof(string));
 		info.AddValue(StringDecoder.ResolveString(-1624134948), (DuplicateFilesFinder.ScanMode)this.CurrentScanMode, typeof(DuplicateFilesFinder.ScanMode));
 		info.AddValue(StringDecoder.ResolveString(-1624134961), (DuplicateFilesFinder.SelectedDrives)this.DrivesToScan, typeof(DuplicateFilesFinder.SelectedDrives));
 	}

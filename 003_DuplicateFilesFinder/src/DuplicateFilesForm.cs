@@ -139,7 +139,7 @@ public sealed class DuplicateFilesForm : System.Windows.Forms.Form
                 break;
             case DuplicateFilesFinder.DupDeleteType.MoveToFolder:
                 moveToFolderRadioButton.Checked = true;
-                destinationFolderTextBox.Text = AppState.Instance.ScanFolder;
+                destinationFolderTextBox.Text = AppState.Instance.DestinationFolderPath;
                 moveToFolderRadioButton.Enabled = true;
                 break;
         }
@@ -175,7 +175,7 @@ public sealed class DuplicateFilesForm : System.Windows.Forms.Form
                         Directory.CreateDirectory(destinationFolderTextBox.Text);
                     }
                     AppState.Instance.DeleteType = DuplicateFilesFinder.DupDeleteType.MoveToFolder;
-                    AppState.Instance.ScanFolder = destinationFolderTextBox.Text;
+                    AppState.Instance.DestinationFolderPath = destinationFolderTextBox.Text;
                 }
                 catch
                 {

@@ -223,7 +223,7 @@ public sealed class MainForm : Form
 			case DupDeleteType.Delete:
 				return ShellFileOperation.DeleteFiles(ref file, false);
 			default:
-				return ShellFileOperation.MoveDirectory(file, AppState.Instance.ScanFolder, false, true);
+				return ShellFileOperation.MoveDirectory(file, AppState.Instance.DestinationFolderPath, false, true);
 		}
 	}
 

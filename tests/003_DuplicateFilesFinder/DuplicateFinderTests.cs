@@ -156,14 +156,14 @@ public class DuplicateFinderTests : IDisposable
 		Write("scan/two.dat", "same");
 		Write("scan/three.dat", "same");
 		AppState.Instance.DeleteType = deleteType;
-		AppState.Instance.ScanFolder = Path.Combine(root, "moved");
+		AppState.Instance.DestinationFolderPath = Path.Combine(root, "moved");
 		MainForm form = ScanForm(folder);
 		form.RemoveChecked();
 		Assert.Single(Directory.GetFiles(folder));
 		Assert.Equal(new[] { Path.GetFileName(Directory.GetFiles(folder)[0]) }, Listed(form));
 		if (deleteType != DupDeleteType.Delete)
 		{
-			string bin = deleteType == DupDeleteType.Recycle ? Path.Combine(root, ".local/share/Trash/files") : AppState.Instance.ScanFolder;
+			string bin = deleteType == DupDeleteType.Recycle ? Path.Combine(root, ".local/share/Trash/files") : AppState.Instance.DestinationFolderPath;
 			Assert.Equal(2, Directory.GetFiles(bin).Length);
 		}
 	}
@@ -196,7 +196,7 @@ public class DuplicateFinderTests : IDisposable
 		// Restart: the static constructor loads the saved file again.
 		typeof(AppState).TypeInitializer.Invoke(null, null);
 		Assert.Equal(DupDeleteType.MoveToFolder, AppState.Instance.DeleteType);
-		Assert.Equal(target, AppState.Instance.ScanFolder);
+		Assert.Equal(target, AppState.Instance.DestinationFolderPath);
 		Assert.True(Directory.Exists(target));
 		Assert.Equal(ScanMode.ScanOnlyUserDefindFiles, AppState.Instance.CurrentScanMode);
 		FileTypeRule[] rules = AppState.Instance.FileTypes.Cast<FileTypeRule>().ToArray();
