@@ -90,16 +90,16 @@ public sealed class ScanRangeForm : Form
 		this.dataGridView1.Rows.Add( row );
 	}
 
-	private void GridViewForm_OnLoad(object sender, EventArgs e)
+	private void ScanRangeForm_Load(object sender, EventArgs e)
 	{
 	}
 
 	/// <summary>
 	/// This only collects the rows whose tick is set, in grid order; nothing is sorted.
 	/// </summary>
-	private ArrayList SortToArrayList()
+	private ArrayList GetCheckedRows()
 	{
-		ArrayList sortedList = new ArrayList();
+		ArrayList checkedRows = new ArrayList();
 
 		foreach (DataGridViewRow row in this.dataGridView1.Rows )
 		{
@@ -108,11 +108,11 @@ public sealed class ScanRangeForm : Form
 			// Every tick cell must hold a value whose text parses as a bool. A null value throws.
 			if ( bool.Parse(checkBoxCell.Value.ToString()) == true )
 			{
-				sortedList.Add(row);
+				checkedRows.Add(row);
 			}
 		}
 
-		return sortedList;
+		return checkedRows;
 	}
 
 	/// <summary>
@@ -132,7 +132,7 @@ public sealed class ScanRangeForm : Form
 		{
 			this.buttonUnselectAll.Enabled = this.buttonSelectInvert.Enabled = true;
 
-			int count = this.SortToArrayList().Count;
+			int count = this.GetCheckedRows().Count;
 
 			if ( count == 0 )
 			{
@@ -196,7 +196,7 @@ public sealed class ScanRangeForm : Form
 		#endregion
 	}
 
-	private void OnSelected(bool checkBoxState)
+	private void SetAllChecked(bool checkBoxState)
 	{
 		foreach (DataGridViewRow row in this.dataGridView1.Rows )
 		{
@@ -213,7 +213,7 @@ public sealed class ScanRangeForm : Form
 	/// <summary>
 	/// The grid and the tick column are read-only, so ticking is done here by hand.
 	/// </summary>
-	private void MouseDownEvent(object sender, MouseEventArgs e)
+	private void dataGridView1_MouseDown(object sender, MouseEventArgs e)
 	{
 		DataGridView dataGridView = this.dataGridView1;
 
@@ -245,13 +245,13 @@ public sealed class ScanRangeForm : Form
 
 	private void buttonSelectAll_Click(object sender, EventArgs e)
 	{
-		this.OnSelected(true);
+		this.SetAllChecked(true);
 		this.OnRowColumnStateChanged();
 	}
 
 	private void buttonSelectNone_Click(object sender, EventArgs e)
 	{
-		this.OnSelected(false);
+		this.SetAllChecked(false);
 		this.OnRowColumnStateChanged();
 	}
 
@@ -629,7 +629,7 @@ public sealed class ScanRangeForm : Form
 		this.dataGridView1.ShowRowErrors = false;
 		this.dataGridView1.Size = new System.Drawing.Size(320, 243);
 		this.dataGridView1.TabIndex = 12;
-		this.dataGridView1.MouseDown += new System.Windows.Forms.MouseEventHandler(this.MouseDownEvent);
+		this.dataGridView1.MouseDown += new System.Windows.Forms.MouseEventHandler(this.dataGridView1_MouseDown);
 		// 
 		// checkBox
 		// 
@@ -693,7 +693,7 @@ public sealed class ScanRangeForm : Form
 		this.Name = "ScanRangeForm";
 		this.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent;
 		this.Text = "Form";
-		this.Load += new System.EventHandler(this.GridViewForm_OnLoad);
+		this.Load += new System.EventHandler(this.ScanRangeForm_Load);
 		this.groupBox1.ResumeLayout(false);
 		this.groupBox1.PerformLayout();
 		this.groupBox2.ResumeLayout(false);
