@@ -16,7 +16,7 @@ public sealed class ScanRangeForm : Form
 	private System.Windows.Forms.DataGridView dataGridView1;
 	private System.Windows.Forms.DataGridViewCheckBoxColumn checkBox;
 	private System.Windows.Forms.DataGridViewTextBoxColumn path;
-	private System.Windows.Forms.DataGridViewTextBoxColumn fileSystem;
+	private System.Windows.Forms.DataGridViewTextBoxColumn note;
 	private System.Windows.Forms.Button buttonOK;
 	private System.Windows.Forms.Button buttonCancel;
 	private System.Windows.Forms.Button buttonUnselectAll;
@@ -464,7 +464,7 @@ public sealed class ScanRangeForm : Form
 		this.dataGridView1 = new System.Windows.Forms.DataGridView();
 		this.checkBox = new System.Windows.Forms.DataGridViewCheckBoxColumn();
 		this.path = new System.Windows.Forms.DataGridViewTextBoxColumn();
-		this.fileSystem = new System.Windows.Forms.DataGridViewTextBoxColumn();
+		this.note = new System.Windows.Forms.DataGridViewTextBoxColumn();
 		this.buttonOK = new System.Windows.Forms.Button();
 		this.buttonCancel = new System.Windows.Forms.Button();
 		this.groupBox1.SuspendLayout();
@@ -617,7 +617,7 @@ public sealed class ScanRangeForm : Form
 		this.dataGridView1.Columns.AddRange(new System.Windows.Forms.DataGridViewColumn[] {
         this.checkBox,
         this.path,
-        this.fileSystem});
+        this.note});
 		this.dataGridView1.Location = new System.Drawing.Point(13, 31);
 		this.dataGridView1.MultiSelect = false;
 		this.dataGridView1.Name = "dataGridView1";
@@ -648,12 +648,12 @@ public sealed class ScanRangeForm : Form
 		this.path.Resizable = System.Windows.Forms.DataGridViewTriState.True;
 		this.path.Width = 140;
 		// 
-		// fileSystem
+		// note
 		// 
-		this.fileSystem.HeaderText = "備註";
-		this.fileSystem.Name = "fileSystem";
-		this.fileSystem.ReadOnly = true;
-		this.fileSystem.Width = 140;
+		this.note.HeaderText = "備註";
+		this.note.Name = "note";
+		this.note.ReadOnly = true;
+		this.note.Width = 140;
 		// 
 		// buttonOK
 		// 
