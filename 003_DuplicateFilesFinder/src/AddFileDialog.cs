@@ -40,7 +40,7 @@ public sealed class AddFileDialog : Form
 		noteTextBox.Text = note;
 	}
 
-	public string GetFileSirectoryTextBoxText()
+	public string GetFileDirectoryTextBoxText()
 	{
 		return fileDirectoryTextBox.Text;
 	}

@@ -276,7 +276,7 @@ public sealed class ScanRangeForm : Form
 			return ;
 		}
 
-		string newFile = addForm.GetFileSirectoryTextBoxText().Trim();
+		string newFile = addForm.GetFileDirectoryTextBoxText().Trim();
 		string newNote = addForm.GetNoteTextBoxText().Trim();
 
 		// Both inputs are trimmed, so a path made only of spaces counts as empty.
@@ -328,7 +328,7 @@ public sealed class ScanRangeForm : Form
 			return ;
 		}
 
-		string newFile = modifyForm.GetFileSirectoryTextBoxText().Trim();
+		string newFile = modifyForm.GetFileDirectoryTextBoxText().Trim();
 		string newNote = modifyForm.GetNoteTextBoxText().Trim();
 
 		if ( newFile == string.Empty )
