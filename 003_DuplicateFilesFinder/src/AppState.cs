@@ -23,12 +23,12 @@ public sealed class SerializableString : ISerializable
 
 	public SerializableString(SerializationInfo info, StreamingContext ctxt)
 	{
-		this.Value = (string)info.GetString(StringDecoder.ResolveString(-1624134847));
+		this.Value = info.GetString(StringDecoder.ResolveString(-1624134847));
 	}
 
 	public void GetObjectData(SerializationInfo info, StreamingContext ctxt)
 	{
-		info.AddValue(StringDecoder.ResolveString(-1624134847), (string)this.Value, typeof(string));
+		info.AddValue(StringDecoder.ResolveString(-1624134847), this.Value, typeof(string));
 	}
 }
 
@@ -68,7 +68,7 @@ public sealed class AppState : ISerializable
 		FileTypes = (DuplicateFilesFinder.DupFileTypes)info.GetValue(StringDecoder.ResolveString(-1624134860), typeof(DuplicateFilesFinder.DupFileTypes));
 		SkipFolders = (DuplicateFilesFinder.DupSkipFolders)info.GetValue(StringDecoder.ResolveString(-1624134877), typeof(DuplicateFilesFinder.DupSkipFolders));
 		DeleteType = (DuplicateFilesFinder.DupDeleteType)info.GetValue(StringDecoder.ResolveString(-1624134900), typeof(DuplicateFilesFinder.DupDeleteType));
-		DestinationFolderPath = (string)info.GetString(StringDecoder.ResolveString(-1624134920));
+		DestinationFolderPath = info.GetString(StringDecoder.ResolveString(-1624134920));
 		CurrentScanMode = (DuplicateFilesFinder.ScanMode)info.GetValue(StringDecoder.ResolveString(-1624134948), typeof(DuplicateFilesFinder.ScanMode));
 		DrivesToScan = (DuplicateFilesFinder.SelectedDrives)info.GetValue(StringDecoder.ResolveString(-1624134961), typeof(DuplicateFilesFinder.SelectedDrives));
 	}
@@ -119,12 +119,12 @@ public sealed class AppState : ISerializable
 
 	public void GetObjectData(SerializationInfo info, StreamingContext ctxt)
 	{
-		info.AddValue(StringDecoder.ResolveString(-1624134860), (DuplicateFilesFinder.DupFileTypes)this.FileTypes, typeof(DuplicateFilesFinder.DupFileTypes));
-		info.AddValue(StringDecoder.ResolveString(-1624134877), (DuplicateFilesFinder.DupSkipFolders)this.SkipFolders, typeof(DuplicateFilesFinder.DupSkipFolders));
-		info.AddValue(StringDecoder.ResolveString(-1624134900), (DuplicateFilesFinder.DupDeleteType)this.DeleteType, typeof(DuplicateFilesFinder.DupDeleteType));
-		info.AddValue(StringDecoder.ResolveString(-1624134920), (string)this.DestinationFolderPath, typeof(string));
-		info.AddValue(StringDecoder.ResolveString(-1624134948), (DuplicateFilesFinder.ScanMode)this.CurrentScanMode, typeof(DuplicateFilesFinder.ScanMode));
-		info.AddValue(StringDecoder.ResolveString(-1624134961), (DuplicateFilesFinder.SelectedDrives)this.DrivesToScan, typeof(DuplicateFilesFinder.SelectedDrives));
+		info.AddValue(StringDecoder.ResolveString(-1624134860), this.FileTypes, typeof(DuplicateFilesFinder.DupFileTypes));
+		info.AddValue(StringDecoder.ResolveString(-1624134877), this.SkipFolders, typeof(DuplicateFilesFinder.DupSkipFolders));
+		info.AddValue(StringDecoder.ResolveString(-1624134900), this.DeleteType, typeof(DuplicateFilesFinder.DupDeleteType));
+		info.AddValue(StringDecoder.ResolveString(-1624134920), this.DestinationFolderPath, typeof(string));
+		info.AddValue(StringDecoder.ResolveString(-1624134948), this.CurrentScanMode, typeof(DuplicateFilesFinder.ScanMode));
+		info.AddValue(StringDecoder.ResolveString(-1624134961), this.DrivesToScan, typeof(DuplicateFilesFinder.SelectedDrives));
 	}
 
 	public static void Save()

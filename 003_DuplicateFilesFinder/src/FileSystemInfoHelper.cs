@@ -41,7 +41,7 @@ public sealed class FileSystemInfoHelper
     FileSystemInfoHelper.fileInfo = new FileInfo(path);
     // N0 groups thousands using the current culture with no decimals. For example, 1234567 becomes
     // "1,234,567" in English cultures.
-    return string.Format("{0:N0} bytes", (object) FileSystemInfoHelper.fileInfo.Length);
+    return string.Format("{0:N0} bytes", FileSystemInfoHelper.fileInfo.Length);
   }
 
   public static bool IsDirectoryHidden(string path)
@@ -111,13 +111,13 @@ public sealed class FileSystemInfoHelper
         // buffer bounds each read.
         using (FileStream inputStream = new FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read, 8192))
         {
-          cryptoServiceProvider.ComputeHash((Stream) inputStream);
+          cryptoServiceProvider.ComputeHash(inputStream);
           hash = cryptoServiceProvider.Hash;
         }
       }
       StringBuilder stringBuilder = new StringBuilder();
       foreach (byte num in hash)
-        stringBuilder.Append(string.Format("{0:X2}", (object) num));
+        stringBuilder.Append(string.Format("{0:X2}", num));
       return stringBuilder.ToString();
     }
     catch

@@ -59,7 +59,7 @@ public sealed partial class ListViewItemComparer : IComparer
           try
           {
             num1 = double.Parse(str1);
-            num1 = double.Parse(str1, (IFormatProvider) this.Culture.NumberFormat);
+            num1 = double.Parse(str1, this.Culture.NumberFormat);
           }
           catch
           {
@@ -70,7 +70,7 @@ public sealed partial class ListViewItemComparer : IComparer
           double num2;
           try
           {
-            num2 = double.Parse(str2, (IFormatProvider) this.Culture.NumberFormat);
+            num2 = double.Parse(str2, this.Culture.NumberFormat);
           }
           catch
           {
@@ -85,7 +85,7 @@ public sealed partial class ListViewItemComparer : IComparer
           DateTime dateTime1;
           try
           {
-            dateTime1 = DateTime.Parse(str1, (IFormatProvider) this.Culture.DateTimeFormat);
+            dateTime1 = DateTime.Parse(str1, this.Culture.DateTimeFormat);
           }
           catch
           {
@@ -94,7 +94,7 @@ public sealed partial class ListViewItemComparer : IComparer
           DateTime dateTime2;
           try
           {
-            dateTime2 = DateTime.Parse(str2, (IFormatProvider) this.Culture.DateTimeFormat);
+            dateTime2 = DateTime.Parse(str2, this.Culture.DateTimeFormat);
           }
           catch
           {
@@ -133,7 +133,7 @@ public sealed partial class ListViewItemComparer : IComparer
             {
               try
               {
-                double.Parse(str, (IFormatProvider) this.Culture.NumberFormat);
+                double.Parse(str, this.Culture.NumberFormat);
                 continue;
               }
               catch
@@ -145,7 +145,7 @@ public sealed partial class ListViewItemComparer : IComparer
             {
               try
               {
-                DateTime.Parse(str, (IFormatProvider) this.Culture.DateTimeFormat);
+                DateTime.Parse(str, this.Culture.DateTimeFormat);
                 continue;
               }
               catch
@@ -157,14 +157,14 @@ public sealed partial class ListViewItemComparer : IComparer
             {
               try
               {
-                double.Parse(str, (IFormatProvider) this.Culture.NumberFormat);
+                double.Parse(str, this.Culture.NumberFormat);
                 ++num2;
               }
               catch
               {
                 try
                 {
-                  DateTime.Parse(str, (IFormatProvider) this.Culture.DateTimeFormat);
+                  DateTime.Parse(str, this.Culture.DateTimeFormat);
                   ++num1;
                 }
                 catch
@@ -222,7 +222,7 @@ public sealed partial class ListViewItemComparer : IComparer
       ListViewItemComparer.sharedComparer = new ListViewItemComparer();
       // Clearing the sorter first ensures the assignment below installs the comparer, and
       // installing it sorts the list. Later calls sort explicitly instead.
-      listView.ListViewItemSorter = (IComparer) null;
+      listView.ListViewItemSorter = null;
     }
     ListViewItemComparer.sharedComparer.SetCultureName(string.Empty);
     ListViewItemComparer.sharedComparer.SetSortColumn(e.Column);
@@ -230,7 +230,7 @@ public sealed partial class ListViewItemComparer : IComparer
     ListViewItemComparer.sharedComparer.SetIgnoreCase(false);
     ListViewItemComparer.sharedComparer.ToggleSortOrder();
     if (listView.ListViewItemSorter == null)
-      listView.ListViewItemSorter = (IComparer) ListViewItemComparer.sharedComparer;
+      listView.ListViewItemSorter = ListViewItemComparer.sharedComparer;
     else
       listView.Sort();
   }
@@ -243,7 +243,7 @@ public sealed partial class ListViewItemComparer : IComparer
     if (this.columnComparer == null)
     {
       this.columnComparer = new ListViewItemComparer();
-      listView.ListViewItemSorter = (IComparer) null;
+      listView.ListViewItemSorter = null;
     }
     this.columnComparer.SetCultureName(string.Empty);
     this.columnComparer.SetSortColumn(column);
@@ -251,7 +251,7 @@ public sealed partial class ListViewItemComparer : IComparer
     this.columnComparer.SetIgnoreCase(false);
     this.columnComparer.SetSortOrder(SortOrder.Descending);
     if (listView.ListViewItemSorter == null)
-      listView.ListViewItemSorter = (IComparer) this.columnComparer;
+      listView.ListViewItemSorter = this.columnComparer;
     else
       listView.Sort();
   }

@@ -16,10 +16,10 @@ public sealed class ListViewItemRemover
     {
       // If the removed block reached the end of the list, that index equals Count, so selection
       // wraps to the first item.
-      if ((int) num != listView.Items.Count)
+      if (num != listView.Items.Count)
       {
-        listView.Items[(int) num].EnsureVisible();
-        listView.Items[(int) num].Selected = true;
+        listView.Items[num].EnsureVisible();
+        listView.Items[num].Selected = true;
       }
       else
       {

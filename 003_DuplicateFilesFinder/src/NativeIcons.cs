@@ -138,7 +138,7 @@ public sealed partial class NativeIcons
                 fs.Close();
             }
 
-            return (Icon)returnIco;
+            return returnIco;
         }
         catch
         {

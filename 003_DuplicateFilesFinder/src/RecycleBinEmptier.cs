@@ -12,7 +12,7 @@ public sealed class RecycleBinEmptier
     {
       // A null root path targets the recycle bins on all drives. Flags 0 keeps the shell's
       // confirmation and progress UI. Errors and the returned HRESULT are ignored.
-      RecycleBinEmptier.SHEmptyRecycleBin(IntPtr.Zero, (string) null, 0);
+      RecycleBinEmptier.SHEmptyRecycleBin(IntPtr.Zero, null, 0);
     }
     catch
     {

@@ -19,7 +19,7 @@ public sealed class SerializableText : ISerializable
 
   public void GetObjectData(SerializationInfo info, StreamingContext context)
   {
-    info.AddValue("_", (object) this.Text, typeof (string));
+    info.AddValue("_", this.Text, typeof (string));
   }
 
   public SerializableText Duplicate()
