@@ -126,7 +126,7 @@ public sealed partial class NativeIcons
             iFlag = (int)(ShellIconFlags.USEFILEATTRIBUTES | ShellIconFlags.ICON);
             // Caller flags, such as the icon size, are OR-ed on top of the fixed pair.
             iFlag = iFlag | (int)AttributsFlag;
-            Int32 returnValue = SHGetFileInfo(ref Path, 0x100, ref shfi, fileInfoSize, (ShellIconFlags)iFlag);
+            SHGetFileInfo(ref Path, 0x100, ref shfi, fileInfoSize, (ShellIconFlags)iFlag);
             Icon returnIco = Icon.FromHandle(shfi.IconHandle);
 
             // Only String.Empty skips saving. A null destination reaches FileStream, throws, and

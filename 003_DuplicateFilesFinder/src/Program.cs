@@ -34,7 +34,7 @@ internal static class Program
         {
             // Any exception from startup or the message loop ends up here and is shown in full,
             // stack trace included.
-            DialogResult result = MessageBox.Show(err.ToString(), StringDecoder.ResolveString(-1624133472), MessageBoxButtons.OK, MessageBoxIcon.Error);
+            MessageBox.Show(err.ToString(), StringDecoder.ResolveString(-1624133472), MessageBoxButtons.OK, MessageBoxIcon.Error);
         }
     }
 }

@@ -23,7 +23,7 @@ public sealed class ShellFileOperation
   {
     if (!Directory.Exists(targetPath))
     {
-      DirectoryInfo directoryInfo = Directory.CreateDirectory(targetPath);
+      Directory.CreateDirectory(targetPath);
     }
     Application.DoEvents();
     if (sourcePath.EndsWith("\\"))
@@ -84,7 +84,7 @@ public sealed class ShellFileOperation
   {
     if (!Directory.Exists(targetPath))
     {
-      DirectoryInfo directoryInfo = Directory.CreateDirectory(targetPath);
+      Directory.CreateDirectory(targetPath);
     }
     Application.DoEvents();
     if (sourcePath.EndsWith("\\"))
