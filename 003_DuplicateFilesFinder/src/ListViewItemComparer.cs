@@ -119,8 +119,8 @@ public sealed partial class ListViewItemComparer : IComparer
       return ListViewItemComparer.SortDataType.Text;
     try
     {
-      int num1 = 0;
-      int num2 = 0;
+      int dateCount = 0;
+      int numberCount = 0;
       listView.Cursor = Cursors.WaitCursor;
       foreach (ListViewItem listViewItem in listView.Items)
       {
@@ -129,7 +129,7 @@ public sealed partial class ListViewItemComparer : IComparer
           string str = listViewItem.SubItems[column].Text;
           if (str.Length > 0)
           {
-            if (num2 > 0)
+            if (numberCount > 0)
             {
               try
               {
@@ -141,7 +141,7 @@ public sealed partial class ListViewItemComparer : IComparer
                 return ListViewItemComparer.SortDataType.Text;
               }
             }
-            else if (num1 > 0)
+            else if (dateCount > 0)
             {
               try
               {
@@ -158,14 +158,14 @@ public sealed partial class ListViewItemComparer : IComparer
               try
               {
                 double.Parse(str, this.Culture.NumberFormat);
-                ++num2;
+                ++numberCount;
               }
               catch
               {
                 try
                 {
                   DateTime.Parse(str, this.Culture.DateTimeFormat);
-                  ++num1;
+                  ++dateCount;
                 }
                 catch
                 {
@@ -176,9 +176,9 @@ public sealed partial class ListViewItemComparer : IComparer
           }
         }
       }
-      if (num1 > 0)
+      if (dateCount > 0)
         return ListViewItemComparer.SortDataType.Date;
-      if (num2 > 0)
+      if (numberCount > 0)
         return ListViewItemComparer.SortDataType.Number;
       return ListViewItemComparer.SortDataType.Text;
     }
@@ -272,11 +272,11 @@ public sealed partial class ListViewItemComparer : IComparer
     int index = 0;
     while (index < length)
     {
-      string strB1 = first.Substring(index, 1);
-      string strB2 = second.Substring(index, 1);
-      int num;
-      if ((num = string.Compare(strB1, strB2, ignoreCase, culture)) != 0)
-        return (ListViewItemComparer.StringCompareResult) num;
+      string firstChar = first.Substring(index, 1);
+      string secondChar = second.Substring(index, 1);
+      int result;
+      if ((result = string.Compare(firstChar, secondChar, ignoreCase, culture)) != 0)
+        return (ListViewItemComparer.StringCompareResult) result;
       ++index;
     }
     if (second.Length > length)

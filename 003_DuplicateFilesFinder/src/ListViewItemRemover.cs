@@ -9,17 +9,17 @@ public sealed class ListViewItemRemover
       return;
     // Remember where the selection started. After removal, that index holds the item that followed
     // the removed block.
-    int num = listView.SelectedItems[0].Index;
+    int firstIndex = listView.SelectedItems[0].Index;
     foreach (ListViewItem listViewItem in listView.SelectedItems)
       listViewItem.Remove();
     if (listView.Items.Count > 0)
     {
       // If the removed block reached the end of the list, that index equals Count, so selection
       // wraps to the first item.
-      if (num != listView.Items.Count)
+      if (firstIndex != listView.Items.Count)
       {
-        listView.Items[num].EnsureVisible();
-        listView.Items[num].Selected = true;
+        listView.Items[firstIndex].EnsureVisible();
+        listView.Items[firstIndex].Selected = true;
       }
       else
       {
