@@ -114,7 +114,7 @@ public sealed partial class NativeIcons
         return null;
     }
 
-    public static Icon GetShellFileIcon(string Path, FileAttributeFlags AttributsFlag, string DestinationSave)
+    public static Icon GetShellFileIcon(string Path, FileAttributeFlags attributeFlags, string DestinationSave)
     {
         try
         {
@@ -125,7 +125,7 @@ public sealed partial class NativeIcons
             // the file need not exist.
             iFlag = (int)(ShellIconFlags.USEFILEATTRIBUTES | ShellIconFlags.ICON);
             // Caller flags, such as the icon size, are OR-ed on top of the fixed pair.
-            iFlag = iFlag | (int)AttributsFlag;
+            iFlag = iFlag | (int)attributeFlags;
             SHGetFileInfo(ref Path, 0x100, ref shfi, fileInfoSize, (ShellIconFlags)iFlag);
             Icon returnIco = Icon.FromHandle(shfi.IconHandle);
 
@@ -150,8 +150,8 @@ public sealed partial class NativeIcons
     {
         try
         {
-            IntPtr liconIcon = IntPtr.Zero;
-            IntPtr iLargeIcon = IntPtr.Zero;
+            IntPtr smallIcon = IntPtr.Zero;
+            IntPtr largeIcon = IntPtr.Zero;
 
             if (iconIndex == -1)
             {
@@ -160,7 +160,7 @@ public sealed partial class NativeIcons
 
             // Exactly one icon is requested; a result of zero or less means nothing was extracted
             // and no handle needs freeing.
-            if (ExtractIconEx(ref icoFileName, iconIndex, ref iLargeIcon, ref liconIcon, 1) <= 0)
+            if (ExtractIconEx(ref icoFileName, iconIndex, ref largeIcon, ref smallIcon, 1) <= 0)
             {
                 return null;
             }
@@ -169,24 +169,24 @@ public sealed partial class NativeIcons
 
             if (large == true)
             {
-                ptrIcon = iLargeIcon;
+                ptrIcon = largeIcon;
             }
             else
             {
-                ptrIcon = liconIcon;
+                ptrIcon = smallIcon;
             }
 
             Bitmap iconForFile = Bitmap.FromHicon(ptrIcon);
 
             // Both sizes are destroyed, including the one not turned into the bitmap, so each call
             // frees what ExtractIconEx returned.
-            if (iLargeIcon != IntPtr.Zero)
+            if (largeIcon != IntPtr.Zero)
             {
-                DestroyIcon(iLargeIcon);
+                DestroyIcon(largeIcon);
             }
-            if (liconIcon != IntPtr.Zero)
+            if (smallIcon != IntPtr.Zero)
             {
-                DestroyIcon(liconIcon);
+                DestroyIcon(smallIcon);
             }
 
             return (iconForFile);
