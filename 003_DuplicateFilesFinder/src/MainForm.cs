@@ -109,7 +109,7 @@ public sealed class MainForm : Form
 		StoreRoots();
 		Dictionary<string, long> files = new Dictionary<string, long>();
 		List<NameFilter> masks = null;
-		if (AppState.Instance.CurrentScanMode == ScanMode.ScanOnlyUserDefindFiles)
+		if (AppState.Instance.CurrentScanMode == ScanMode.ScanOnlyUserDefinedFiles)
 		{
 			masks = new List<NameFilter>();
 			foreach (FileTypeRule rule in AppState.Instance.FileTypes)

@@ -158,7 +158,7 @@ public sealed class ScanRangeForm : Form
 		#endregion
 
 
-		#region EnableRadions
+		#region EnableRadios
 
 		if ( this.scanMode == DuplicateFilesFinder.ScanMode.ScanAllFiles )
 		{
@@ -176,7 +176,7 @@ public sealed class ScanRangeForm : Form
 			this.radioButtonUsrDefined.CheckedChanged += new EventHandler(radioButtonUsrDefined_CheckedChanged);
 
 		}
-		else if ( this.scanMode == DuplicateFilesFinder.ScanMode.ScanOnlyUserDefindFiles )
+		else if ( this.scanMode == DuplicateFilesFinder.ScanMode.ScanOnlyUserDefinedFiles )
 		{
 			this.radioButtonAllLogicalDrive.CheckedChanged -= new EventHandler(radioButtonAllLogicalDrive_CheckedChanged);
 			this.radioButtonUsrDefined.CheckedChanged -= new EventHandler(radioButtonUsrDefined_CheckedChanged);
@@ -373,7 +373,7 @@ public sealed class ScanRangeForm : Form
 
 	private void radioButtonUsrDefined_CheckedChanged(object sender, EventArgs e)
 	{
-		this.scanMode = DuplicateFilesFinder.ScanMode.ScanOnlyUserDefindFiles;
+		this.scanMode = DuplicateFilesFinder.ScanMode.ScanOnlyUserDefinedFiles;
 
 		this.OnRowColumnStateChanged();
 

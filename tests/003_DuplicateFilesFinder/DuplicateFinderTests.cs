@@ -136,7 +136,7 @@ public class DuplicateFinderTests : IDisposable
 		Write("other/y.txt", "txt");
 		Write("listed/p.bin", "bin");
 		Write("listed/q.bin", "bin");
-		AppState.Instance.CurrentScanMode = ScanMode.ScanOnlyUserDefindFiles;
+		AppState.Instance.CurrentScanMode = ScanMode.ScanOnlyUserDefinedFiles;
 		AppState.Instance.FileTypes.Add(new FileTypeRule("*.JPG", "", true));
 		AppState.Instance.FileTypes.Add(new FileTypeRule("*.txt", "", false));
 		AppState.Instance.FileTypes.Add(new FileTypeRule(listedFolder, "", true));
@@ -198,7 +198,7 @@ public class DuplicateFinderTests : IDisposable
 		Assert.Equal(DupDeleteType.MoveToFolder, AppState.Instance.DeleteType);
 		Assert.Equal(target, AppState.Instance.DestinationFolderPath);
 		Assert.True(Directory.Exists(target));
-		Assert.Equal(ScanMode.ScanOnlyUserDefindFiles, AppState.Instance.CurrentScanMode);
+		Assert.Equal(ScanMode.ScanOnlyUserDefinedFiles, AppState.Instance.CurrentScanMode);
 		FileTypeRule[] rules = AppState.Instance.FileTypes.Cast<FileTypeRule>().ToArray();
 		Assert.Equal(new[] { "*.mp3", "*.iso" }, rules.Select(rule => rule.path));
 		Assert.Equal(new[] { false, true }, rules.Select(rule => rule.isScaned));
@@ -209,7 +209,7 @@ public class DuplicateFinderTests : IDisposable
 	{
 		AppState.Instance.FileTypes.Add(new FileTypeRule("*.mp3", "music", true));
 		AppState.Instance.FileTypes.Add(new FileTypeRule("*.avi", "", false));
-		AppState.Instance.CurrentScanMode = ScanMode.ScanOnlyUserDefindFiles;
+		AppState.Instance.CurrentScanMode = ScanMode.ScanOnlyUserDefinedFiles;
 		ScanRangeForm range = new ScanRangeForm();
 		range.Show();
 		DataGridView grid = Field<DataGridView>(range, "dataGridView1");

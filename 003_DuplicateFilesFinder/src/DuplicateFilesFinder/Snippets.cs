@@ -27,7 +27,7 @@ namespace DuplicateFilesFinder
 	public enum ScanMode
 	{
 		ScanAllFiles = 0,
-		ScanOnlyUserDefindFiles = 1
+		ScanOnlyUserDefinedFiles = 1
 	}
 	[Serializable]
 	public class DupFileTypes : IEnumerable, ISerializable
