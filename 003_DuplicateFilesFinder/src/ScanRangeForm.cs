@@ -215,9 +215,7 @@ public sealed class ScanRangeForm : Form
 	/// </summary>
 	private void dataGridView1_MouseDown(object sender, MouseEventArgs e)
 	{
-		DataGridView dataGridView = this.dataGridView1;
-
-		DataGridView.HitTestInfo hitTestInfo = dataGridView.HitTest(e.X, e.Y);
+		DataGridView.HitTestInfo hitTestInfo = this.dataGridView1.HitTest(e.X, e.Y);
 
 		// -1 means the press landed on the header or on empty space below the rows.
 		if( hitTestInfo.RowIndex == -1 )
@@ -225,7 +223,6 @@ public sealed class ScanRangeForm : Form
 			return ;
 		}
 
-		DataGridViewRow dataGridViewRow = this.dataGridView1.Rows[hitTestInfo.RowIndex];
 		// Selecting first makes SelectedRows[0] the pressed row, since MultiSelect is off. Any
 		// button selects the row; only a left press in column 0 toggles the tick.
 		this.dataGridView1.Rows[hitTestInfo.RowIndex].Selected = true;
@@ -351,9 +348,7 @@ public sealed class ScanRangeForm : Form
 			return ;
 		}
 
-		DataGridViewRowCollection rows = this.dataGridView1.Rows;
-
-		rows.Remove( this.dataGridView1.SelectedRows[0] ) ;
+		this.dataGridView1.Rows.Remove( this.dataGridView1.SelectedRows[0] ) ;
 
 		this.OnRowColumnStateChanged();
 	}

@@ -9,8 +9,7 @@ public sealed class WindowsVersionHelper
   public static WindowsVersion GetWindowsVersion()
   {
     OperatingSystem osVersion = Environment.OSVersion;
-    PlatformID platformID = osVersion.Platform;
-    string text = platformID.ToString();
+    string text = osVersion.Platform.ToString();
     if (text == null)
       return WindowsVersion.Unknown;
     if (text == "Win32Windows")
