@@ -473,7 +473,7 @@ public sealed class MainForm : Form
 	/// CollectEntries resets the count, so deletions from several clear-selected runs add up toward
 	/// that limit.
 	/// </summary>
-	private void DeleteEntries(EntryList2 pc)
+	private void DeleteEntries(EntryList pc)
 	{
 		bool enabled = EnvironmentGuard.IsRegistrationValid();
 		if (!enabled && this.deletedCount >= 5)
@@ -571,14 +571,14 @@ public sealed class MainForm : Form
 
 	private void DeleteCheckedEntries()
 	{
-		EntryList2 pc = new EntryList2();
+		EntryList pc = new EntryList();
 		foreach (DataGridViewRow row in this.entryGrid.Rows)
 		{
 			DataGridViewCheckBoxCell cell = (DataGridViewCheckBoxCell)row.Cells[0];
 			if (bool.Parse(cell.Value.ToString()))
 			{
 				Packet result = (Packet)row.Tag;
-				pc.ac(result);
+				pc.Add(result);
 			}
 		}
 		if (pc.Count == 0)
@@ -806,8 +806,8 @@ public sealed class MainForm : Form
 		// Reachable only from the context menu, which is attached after a row was selected.
 		DataGridViewRow row = this.entryGrid.SelectedRows[0];
 		Packet result = (Packet)row.Tag;
-		EntryList2 pc = new EntryList2();
-		pc.ac(result);
+		EntryList pc = new EntryList();
+		pc.Add(result);
 		DeleteEntries(pc);
 		UpdateCommandStates();
 	}

@@ -5,9 +5,9 @@ public sealed class NativeMethods
 {
     private const int ErrorNoMoreItems = 259;
 
-    public static EntryList2 GetUrlCacheEntries()
+    public static EntryList GetUrlCacheEntries()
     {
-        EntryList2 entries = new EntryList2();
+        EntryList entries = new EntryList();
         int size = 0;
         // A first call with no buffer and a zero size only reports the size the first entry needs.
         WinInetNative.FindFirstUrlCacheEntry(null, IntPtr.Zero, ref size);
@@ -26,7 +26,7 @@ public sealed class NativeMethods
             do
             {
                 PrivacyCleaner.INTERNET_CACHE_ENTRY_INFO entry = (PrivacyCleaner.INTERNET_CACHE_ENTRY_INFO)Marshal.PtrToStructure(buffer, typeof(PrivacyCleaner.INTERNET_CACHE_ENTRY_INFO));
-                entries.ac(entry);
+                entries.Add(entry);
                 // Each call overwrites size, so it is reset to the real buffer capacity before the
                 // next read.
                 size = bufferSize;

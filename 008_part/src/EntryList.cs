@@ -1,9 +1,9 @@
 using System.Collections;
 
-public sealed class EntryList2 : IEnumerable
+public sealed class EntryList : IEnumerable
 {
     private ArrayList entries = new ArrayList();
-    public void ac(object entry)
+    public void Add(object entry)
     {
         entries.Add(entry);
     }
