@@ -10,12 +10,12 @@ public static class IconLibrary
 		return new Icon(typeof(IconLibrary).Assembly.GetManifestResourceStream("blank.ico"));
 	}
 
-	public static Icon ce() { return Blank(); }
-	public static Icon ck() { return Blank(); }
-	public static Icon cg() { return Blank(); }
-	public static Icon cl() { return Blank(); }
-	public static Icon ch() { return Blank(); }
-	public static Icon cf() { return Blank(); }
-	public static Icon ci() { return Blank(); }
-	public static Icon gw() { return Blank(); }
+	public static Icon AppIcon() { return Blank(); }
+	public static Icon ClearAll() { return Blank(); }
+	public static Icon ClearSelected() { return Blank(); }
+	public static Icon CheckAll() { return Blank(); }
+	public static Icon UncheckAll() { return Blank(); }
+	public static Icon Exit() { return Blank(); }
+	public static Icon Translate() { return Blank(); }
+	public static Icon About() { return Blank(); }
 }

@@ -338,21 +338,21 @@ public sealed class MainForm : Form
 	{
 		// Replaces the placeholder title set in InitializeComponent.
 		Text = ApplicationInfo.GetProductName();
-		Icon = IconLibrary.ce();
-		clearAllButton.Image = IconLibrary.ck().ToBitmap();
-		clearSelectedButton.Image = IconLibrary.cg().ToBitmap();
-		checkAllButton.Image = IconLibrary.cl().ToBitmap();
-		uncheckAllButton.Image = IconLibrary.ch().ToBitmap();
-		exitMenuItem.Image = IconLibrary.cf().ToBitmap();
-		clearAllMenuItem.Image = IconLibrary.ck().ToBitmap();
-		checkAllMenuItem.Image = IconLibrary.cl().ToBitmap();
-		uncheckAllMenuItem.Image = IconLibrary.ch().ToBitmap();
-		clearSelectedMenuItem.Image = IconLibrary.cg().ToBitmap();
-		translateMenuItem.Image = IconLibrary.ci().ToBitmap();
-		aboutMenuItem.Image = IconLibrary.gw().ToBitmap();
-		checkEntryMenuItem.Image = IconLibrary.cl().ToBitmap();
-		uncheckEntryMenuItem.Image = IconLibrary.ch().ToBitmap();
-		clearEntryMenuItem.Image = IconLibrary.cg().ToBitmap();
+		Icon = IconLibrary.AppIcon();
+		clearAllButton.Image = IconLibrary.ClearAll().ToBitmap();
+		clearSelectedButton.Image = IconLibrary.ClearSelected().ToBitmap();
+		checkAllButton.Image = IconLibrary.CheckAll().ToBitmap();
+		uncheckAllButton.Image = IconLibrary.UncheckAll().ToBitmap();
+		exitMenuItem.Image = IconLibrary.Exit().ToBitmap();
+		clearAllMenuItem.Image = IconLibrary.ClearAll().ToBitmap();
+		checkAllMenuItem.Image = IconLibrary.CheckAll().ToBitmap();
+		uncheckAllMenuItem.Image = IconLibrary.UncheckAll().ToBitmap();
+		clearSelectedMenuItem.Image = IconLibrary.ClearSelected().ToBitmap();
+		translateMenuItem.Image = IconLibrary.Translate().ToBitmap();
+		aboutMenuItem.Image = IconLibrary.About().ToBitmap();
+		checkEntryMenuItem.Image = IconLibrary.CheckAll().ToBitmap();
+		uncheckEntryMenuItem.Image = IconLibrary.UncheckAll().ToBitmap();
+		clearEntryMenuItem.Image = IconLibrary.ClearSelected().ToBitmap();
 		TreeNode node = new TreeNode(PrivacyCleaner.Localization.Strings.selectall);
 		node.Nodes.Add(CreateCategoryNode(PrivacyCleaner.Localization.Strings.visited_urls, CacheCategory.visited_urls));
 		node.Nodes.Add(CreateCategoryNode(PrivacyCleaner.Localization.Strings.cookies, CacheCategory.cookies));
