@@ -473,7 +473,7 @@ public sealed class MainForm : Form
 	/// CollectEntries resets the count, so deletions from several clear-selected runs add up toward
 	/// that limit.
 	/// </summary>
-	private void DeleteEntries(EntryList pc)
+	private void DeleteEntries(EntryList packets)
 	{
 		bool enabled = EnvironmentGuard.IsRegistrationValid();
 		if (!enabled && this.deletedCount >= 5)
@@ -489,7 +489,7 @@ public sealed class MainForm : Form
 			if (dr == DialogResult.Cancel)
 				return;
 		}
-		using (ProgressDialog cpw = new ProgressDialog())
+		using (ProgressDialog progress = new ProgressDialog())
 		{
 			// Block input while Application.DoEvents pumps messages during the loop. The outer
 			// finally restores it on every path.
@@ -497,20 +497,20 @@ public sealed class MainForm : Form
 			try
 			{
 				int i = 0;
-				cpw.SetAnimation((ProgressAnimation)164);
-				cpw.StartWithLines(0, PrivacyCleaner.Localization.Strings.wait, PrivacyCleaner.Localization.Strings.clearing);
+				progress.SetAnimation((ProgressAnimation)164);
+				progress.StartWithLines(0, PrivacyCleaner.Localization.Strings.wait, PrivacyCleaner.Localization.Strings.clearing);
 				Application.DoEvents();
 				this.statusLabel.Text = PrivacyCleaner.Localization.Strings.cleaning;
 				Application.DoEvents();
-				IEnumerator entries = pc.GetEnumerator();
+				IEnumerator entries = packets.GetEnumerator();
 				try
 				{
 					while (entries.MoveNext())
 					{
 						Packet result = (Packet)entries.Current;
-						// A true result from cpw.UpdateProgress ends the loop early, and the summary is still
+						// A true result from progress.UpdateProgress ends the loop early, and the summary is still
 						// shown.
-						if (cpw.UpdateProgress(i, pc.Count, PrivacyCleaner.Localization.Strings.deleting + result.Title))
+						if (progress.UpdateProgress(i, packets.Count, PrivacyCleaner.Localization.Strings.deleting + result.Title))
 						{
 							break;
 						}
@@ -571,22 +571,22 @@ public sealed class MainForm : Form
 
 	private void DeleteCheckedEntries()
 	{
-		EntryList pc = new EntryList();
+		EntryList packets = new EntryList();
 		foreach (DataGridViewRow row in this.entryGrid.Rows)
 		{
 			DataGridViewCheckBoxCell cell = (DataGridViewCheckBoxCell)row.Cells[0];
 			if (bool.Parse(cell.Value.ToString()))
 			{
 				Packet result = (Packet)row.Tag;
-				pc.Add(result);
+				packets.Add(result);
 			}
 		}
-		if (pc.Count == 0)
+		if (packets.Count == 0)
 		{
 			MessageBox.Show(this, PrivacyCleaner.Localization.Strings.nothingselected, PrivacyCleaner.Localization.Strings.information, MessageBoxButtons.OK, MessageBoxIcon.Information);
 			return;
 		}
-		DeleteEntries(pc);
+		DeleteEntries(packets);
 		UpdateCommandStates();
 	}
 
@@ -797,8 +797,8 @@ public sealed class MainForm : Form
 
 	private void aboutMenuItem_Click(object sender, EventArgs e)
 	{
-		AboutDialog cw = new AboutDialog();
-		cw.ShowDialog(this);
+		AboutDialog about = new AboutDialog();
+		about.ShowDialog(this);
 	}
 
 	private void clearEntryMenuItem_Click(object sender, EventArgs e)
@@ -806,9 +806,9 @@ public sealed class MainForm : Form
 		// Reachable only from the context menu, which is attached after a row was selected.
 		DataGridViewRow row = this.entryGrid.SelectedRows[0];
 		Packet result = (Packet)row.Tag;
-		EntryList pc = new EntryList();
-		pc.Add(result);
-		DeleteEntries(pc);
+		EntryList packets = new EntryList();
+		packets.Add(result);
+		DeleteEntries(packets);
 		UpdateCommandStates();
 	}
 
