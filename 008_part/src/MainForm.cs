@@ -497,7 +497,7 @@ public sealed class MainForm : Form
 			try
 			{
 				int i = 0;
-				progress.SetAnimation((ProgressAnimation)164);
+				progress.SetAnimation(ProgressAnimation.FileNuke);
 				progress.StartWithLines(0, PrivacyCleaner.Localization.Strings.wait, PrivacyCleaner.Localization.Strings.clearing);
 				Application.DoEvents();
 				this.statusLabel.Text = PrivacyCleaner.Localization.Strings.cleaning;
