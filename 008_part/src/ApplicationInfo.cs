@@ -8,15 +8,15 @@ public sealed class ApplicationInfo
     public ApplicationInfo()
     {
     }
-    private static System.Diagnostics.FileVersionInfo bw = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetEntryAssembly().Location);
+    private static System.Diagnostics.FileVersionInfo versionInfo = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetEntryAssembly().Location);
     private static System.Threading.Mutex instanceMutex;
-    public static string GetCompanyName() { return bw.CompanyName; }
+    public static string GetCompanyName() { return versionInfo.CompanyName; }
 
-    public static string GetProductName() { return bw.ProductName; }
-    public static int GetFileMajorVersion() { return bw.FileMajorPart; }
+    public static string GetProductName() { return versionInfo.ProductName; }
+    public static int GetFileMajorVersion() { return versionInfo.FileMajorPart; }
 
     
-    public static int GetFileMinorVersion() { return bw.FileMinorPart; }
+    public static int GetFileMinorVersion() { return versionInfo.FileMinorPart; }
 
     public static string GetProcessName() { return System.Diagnostics.Process.GetCurrentProcess().ProcessName; }
 
