@@ -369,7 +369,7 @@ public sealed class MainForm : Form
 		this.statusLabel.Text = PrivacyCleaner.Localization.Strings.version + ApplicationInfo.GetProductName();
 		// This form is handed to OptionsDialog before any OptionsDialog is created in
 		// CollectEntries.
-		OptionsDialog.cn = this;
+		OptionsDialog.MainWindow = this;
 		UpdateCommandStates();
 	}
 

@@ -10,7 +10,7 @@ using PrivacyCleaner;
 /// </summary>
 public sealed class OptionsDialog : Form
 {
-	public static MainForm cn;
+	public static MainForm MainWindow;
 
 	private const int CookieCacheEntry = 0x00100000;
 	private const int UrlHistoryCacheEntry = 0x00200000;
@@ -47,15 +47,15 @@ public sealed class OptionsDialog : Form
 		IEnumerator records = ServiceHost.Instance.Store.Enumerate();
 		while (records.MoveNext())
 			categories.Add(records.Current);
-		cn.entryGrid.Rows.Clear();
+		MainWindow.entryGrid.Rows.Clear();
 		foreach (INTERNET_CACHE_ENTRY_INFO entry in NativeMethods.GetUrlCacheEntries())
 		{
 			if (!categories.Contains(GetCategory(entry)))
 				continue;
 			string url = entry.lpszSourceUrlName;
 			string name = Path.GetFileName(string.IsNullOrEmpty(entry.lpszLocalFileName) ? url : entry.lpszLocalFileName);
-			int index = cn.entryGrid.Rows.Add(true, name, url);
-			cn.entryGrid.Rows[index].Tag = new Packet(name, url, entry);
+			int index = MainWindow.entryGrid.Rows.Add(true, name, url);
+			MainWindow.entryGrid.Rows[index].Tag = new Packet(name, url, entry);
 		}
 		Close();
 	}
