@@ -11,7 +11,6 @@ public sealed class ServiceHost
     static ServiceHost()
     {
         Instance = new ServiceHost();
-        Instance = new ServiceHost();
     }
 
     public Repository Store = new Repository();
