@@ -686,8 +686,7 @@ public sealed class MainForm : Form
 
 	private void entryGrid_MouseDown(object sender, MouseEventArgs e)
 	{
-		DataGridView dgv = this.entryGrid;
-		DataGridView.HitTestInfo info = dgv.HitTest(e.X, e.Y);
+		DataGridView.HitTestInfo info = this.entryGrid.HitTest(e.X, e.Y);
 		if (info.RowIndex != -1)
 		{
 			DataGridViewRow row = this.entryGrid.Rows[info.RowIndex];
