@@ -50,8 +50,7 @@ Public NotInheritable Class AboutForm
     Private Sub WebpageLink_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         ' Any failure to start the browser is ignored and the dialog stays open.
         Try
-            Dim target As String = AppLinks.WebpageUrl
-            Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(target)
+            System.Diagnostics.Process.Start(AppLinks.WebpageUrl)
         Catch
         End Try
     End Sub
@@ -60,7 +59,7 @@ Public NotInheritable Class AboutForm
         Try
             ' The mailto prefix hands the address to the default mail client; failures are
             ' ignored.
-            Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start("mailto:" + AppLinks.TechSupport)
+            System.Diagnostics.Process.Start("mailto:" + AppLinks.TechSupport)
         Catch
         End Try
     End Sub
