@@ -25,10 +25,10 @@ Partial Class AboutForm
         Me.Label5 = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.OK_Btn = New System.Windows.Forms.Button()
-        Me.VersionLbl = New System.Windows.Forms.PictureBox()
+        Me.AppIconPictureBox = New System.Windows.Forms.PictureBox()
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
-        CType(Me.VersionLbl, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AppIconPictureBox, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'AboutLbl
@@ -153,20 +153,20 @@ Partial Class AboutForm
         Me.OK_Btn.UseVisualStyleBackColor = True
         AddHandler Me.OK_Btn.Click, AddressOf Me.OK_Btn_Click
         '
-        'VersionLbl
+        'AppIconPictureBox
         '
-        Me.VersionLbl.Location = New System.Drawing.Point(11, 6)
-        Me.VersionLbl.Name = "VersionLbl"
-        Me.VersionLbl.Size = New System.Drawing.Size(44, 37)
-        Me.VersionLbl.TabIndex = 13
-        Me.VersionLbl.TabStop = False
+        Me.AppIconPictureBox.Location = New System.Drawing.Point(11, 6)
+        Me.AppIconPictureBox.Name = "AppIconPictureBox"
+        Me.AppIconPictureBox.Size = New System.Drawing.Size(44, 37)
+        Me.AppIconPictureBox.TabIndex = 13
+        Me.AppIconPictureBox.TabStop = False
         '
         'AboutForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(391, 221)
-        Me.Controls.Add(Me.VersionLbl)
+        Me.Controls.Add(Me.AppIconPictureBox)
         Me.Controls.Add(Me.OK_Btn)
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.GroupBox1)
@@ -184,7 +184,7 @@ Partial Class AboutForm
         Me.GroupBox1.PerformLayout()
         Me.GroupBox2.ResumeLayout(False)
         Me.GroupBox2.PerformLayout()
-        CType(Me.VersionLbl, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AppIconPictureBox, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub
@@ -201,5 +201,5 @@ Partial Class AboutForm
     Private Label6 As System.Windows.Forms.Label
     Private OK_Btn As System.Windows.Forms.Button
     Private LicenseLbl As System.Windows.Forms.RichTextBox
-    Private VersionLbl As System.Windows.Forms.PictureBox
+    Private AppIconPictureBox As System.Windows.Forms.PictureBox
 End Class

@@ -16,7 +16,7 @@ Public NotInheritable Class AboutForm
         AboutLbl.Text = AppInfo.GetProductName() _
            & vbCrLf & "Version " & AppInfo.GetMajorVersion() & "." & AppInfo.GetMinorVersion() & "."
 
-        VersionLbl.Image = Resources2.GetAppIcon().ToBitmap()
+        AppIconPictureBox.Image = Resources2.GetAppIcon().ToBitmap()
 
         If ReleaseNotes.ProductLicense() = True Then
             LicenseLbl.Text = ReleaseNotes.ProductLicensee()
