@@ -38,12 +38,12 @@ Public NotInheritable Class AppInfo
     ''' Returns True only when another process already holds the same mutex name.
     ''' </summary>
     Public Shared Function IsSingleInstance() As Boolean
-        Dim appObject As Mutex
+        Dim namedMutex As Mutex
         Dim createdNew As Boolean
         ' The process name is appended, so copies started under a different executable name do not
         ' block each other.
-        appObject = New Mutex(False, "Local2531ac8a-11ea-11dc-9180-2ff255d89593" & GetProcessName(), createdNew)
-        _instanceMutex = appObject
+        namedMutex = New Mutex(False, "Local2531ac8a-11ea-11dc-9180-2ff255d89593" & GetProcessName(), createdNew)
+        _instanceMutex = namedMutex
 
         If createdNew = True Then
             Return False ' Indicates it's the only one instance.
