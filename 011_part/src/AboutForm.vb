@@ -10,13 +10,13 @@ Public NotInheritable Class AboutForm
     Private Sub LoadAboutInfo()
         Me.Text = "About Service Manager"
 
-        Me.Icon = Resources2.GetAppIcon()
+        Me.Icon = Resources.GetAppIcon()
 
         ' Major 2 and minor 5 display as "Version 2.5." with a trailing dot.
         AboutLbl.Text = AppInfo.GetProductName() _
            & vbCrLf & "Version " & AppInfo.GetMajorVersion() & "." & AppInfo.GetMinorVersion() & "."
 
-        AppIconPictureBox.Image = Resources2.GetAppIcon().ToBitmap()
+        AppIconPictureBox.Image = Resources.GetAppIcon().ToBitmap()
 
         If ReleaseNotes.ProductLicense() = True Then
             LicenseLbl.Text = ReleaseNotes.ProductLicensee()

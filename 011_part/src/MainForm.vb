@@ -12,7 +12,7 @@ Public NotInheritable Class MainForm
 
     Private Sub InitializeForm()
         Me.Text = AppInfo.GetProductName()
-        Me.Icon = Resources2.GetAppIcon()
+        Me.Icon = Resources.GetAppIcon()
     End Sub
 
     Private Sub ShowAbout(ByVal sender As Object, ByVal e As EventArgs)

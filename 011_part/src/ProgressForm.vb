@@ -13,7 +13,7 @@ Public NotInheritable Class ProgressForm
 
     Private Sub InitializeForm()
         Me.Text = AppInfo.GetProductName()
-        Me.Icon = Resources2.GetAppIcon()
+        Me.Icon = Resources.GetAppIcon()
     End Sub
 
 End Class
