@@ -198,7 +198,7 @@ End Module
 
 Module RegistrySettings
     Dim DefaultIcon As String
-    Dim openIras As RegistryKey
+    Dim openKey As RegistryKey
     Public Sub RemoveMachineKeyTree()
         Try
             Registry.LocalMachine.DeleteSubKeyTree(ResourceStrings.GetString(450602667))
@@ -219,16 +219,16 @@ Module RegistrySettings
             ' if both or neither are set, nothing happens.
             If type = String.Empty Then
                 If extension = String.Empty And nameofkey <> String.Empty Then
-                    openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602786), True)
-                    openIras.DeleteValue(nameofkey)
+                    openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602786), True)
+                    openKey.DeleteValue(nameofkey)
                 ElseIf extension <> String.Empty And nameofkey = String.Empty Then
-                    openIras = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension)
-                    If openIras Is Nothing Then
+                    openKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension)
+                    If openKey Is Nothing Then
                         Exit Sub
                     End If
                     ' An empty default value removes the whole per-user extension key; otherwise
                     ' only the subkey is removed and the default value is kept.
-                    If openIras.GetValue(String.Empty, String.Empty) = String.Empty Then
+                    If openKey.GetValue(String.Empty, String.Empty) = String.Empty Then
                         Registry.CurrentUser.DeleteSubKeyTree(ResourceStrings.GetString(450602853) & extension)
                     Else
                         If Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension & ResourceStrings.GetString(450603945)) Is Nothing Then
@@ -239,18 +239,18 @@ Module RegistrySettings
                     End If
                 End If
             Else
-                openIras = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension & ResourceStrings.GetString(450603945), True)
+                openKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension & ResourceStrings.GetString(450603945), True)
                 ' When the default value matches the entry being removed, it is first reset to one
                 ' of two fixed strings so it no longer holds the removed command. A missing key
                 ' or name throws, and that is ignored.
-                If openIras.GetValue(type) IsNot Nothing AndAlso openIras.GetValue(String.Empty) = openIras.GetValue(type) Then
+                If openKey.GetValue(type) IsNot Nothing AndAlso openKey.GetValue(String.Empty) = openKey.GetValue(type) Then
                     If type = ResourceStrings.GetString(450607205) Then
-                        openIras.SetValue(String.Empty, ResourceStrings.GetString(450602917))
+                        openKey.SetValue(String.Empty, ResourceStrings.GetString(450602917))
                     Else
-                        openIras.SetValue(String.Empty, ResourceStrings.GetString(450602888))
+                        openKey.SetValue(String.Empty, ResourceStrings.GetString(450602888))
                     End If
                 End If
-                openIras.DeleteValue(type)
+                openKey.DeleteValue(type)
             End If
         Catch
         End Try
@@ -273,20 +273,20 @@ Module RegistrySettings
             If extension <> ResourceStrings.GetString(450609013) AndAlso extension <> ResourceStrings.GetString(450609045) AndAlso extension <> ResourceStrings.GetString(450607155) Then
                 Registry.CurrentUser.DeleteSubKeyTree(ResourceStrings.GetString(450602899) & extension)
             Else
-                openIras = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602899) & extension, True)
-                openIras.SetValue(String.Empty, String.Empty)
+                openKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602899) & extension, True)
+                openKey.SetValue(String.Empty, String.Empty)
             End If
         End If
 
     End Sub
     Public Function GetUserAssociation(ByVal extension As String, ByVal nameofkey As String) As String()
         Try
-            openIras = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & nameofkey & ResourceStrings.GetString(450603945))
-            With openIras
+            openKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & nameofkey & ResourceStrings.GetString(450603945))
+            With openKey
                 ' A missing value compares equal to an empty string, so the function returns
                 ' Nothing; a missing key throws and also returns Nothing.
                 If .GetValue(extension) <> String.Empty Then
-                    Return OpenWithFromSubString(CType(openIras.GetValue(extension), String))
+                    Return OpenWithFromSubString(CType(openKey.GetValue(extension), String))
                 End If
             End With
         Catch
@@ -329,10 +329,10 @@ Module RegistrySettings
     End Function
     Public Function GetMachineAssociation(ByVal SYFDRIVE As String) As String()
         Try
-            openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & SYFDRIVE(0) & ResourceStrings.GetString(450603945))
-            If Not (openIras Is Nothing) Then
-                If openIras.GetValue(String.Empty) <> String.Empty Then
-                    Return OpenWithFromSubString(openIras.GetValue(String.Empty))
+            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & SYFDRIVE(0) & ResourceStrings.GetString(450603945))
+            If Not (openKey Is Nothing) Then
+                If openKey.GetValue(String.Empty) <> String.Empty Then
+                    Return OpenWithFromSubString(openKey.GetValue(String.Empty))
                 End If
             End If
         Catch
@@ -341,10 +341,10 @@ Module RegistrySettings
     End Function
     Public Function FindAssociationByValue(ByVal valueName As String) As String()
         Try
-            openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602786))
-            For Each DefaultIcon In openIras.GetValueNames
+            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602786))
+            For Each DefaultIcon In openKey.GetValueNames
                 If DefaultIcon = valueName Then
-                    Return OpenWithFromSubString(CType(openIras.GetValue(DefaultIcon), String))
+                    Return OpenWithFromSubString(CType(openKey.GetValue(DefaultIcon), String))
                 End If
             Next
         Catch
@@ -355,15 +355,15 @@ Module RegistrySettings
         Try
             ' A missing key returns Nothing and is created below; the value is written in the form
             ' type, separator, command.
-            openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & nameofkay(0) & ResourceStrings.GetString(450603945), True)
+            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & nameofkay(0) & ResourceStrings.GetString(450603945), True)
         Catch ex As Exception
-            openIras = Nothing
+            openKey = Nothing
         End Try
-        If openIras Is Nothing Then
-            openIras = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602735) & nameofkay(0) & ResourceStrings.GetString(450603945))
-            openIras = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & CType(nameofkay(0), String) & ResourceStrings.GetString(450603945), True)
+        If openKey Is Nothing Then
+            openKey = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602735) & nameofkay(0) & ResourceStrings.GetString(450603945))
+            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & CType(nameofkay(0), String) & ResourceStrings.GetString(450603945), True)
         End If
-        openIras.SetValue(String.Empty, type + ResourceStrings.GetString(450603914) + commandline)
+        openKey.SetValue(String.Empty, type + ResourceStrings.GetString(450603914) + commandline)
     End Sub
 
     ''' <summary>
@@ -375,21 +375,21 @@ Module RegistrySettings
             ' With no nameofkey, the target is chosen by which of type and typekey is set; if both
             ' or neither are set, nothing is written.
             If type = String.Empty And typekey <> String.Empty Then
-                openIras = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602786))
-                openIras.SetValue(typekey, valuetype + ResourceStrings.GetString(450603914) + commandline)
+                openKey = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602786))
+                openKey.SetValue(typekey, valuetype + ResourceStrings.GetString(450603914) + commandline)
             ElseIf typekey = String.Empty And type <> String.Empty Then
-                openIras = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & type & ResourceStrings.GetString(450603945))
+                openKey = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & type & ResourceStrings.GetString(450603945))
                 ' nameofkey is empty here, so this sets the subkey's default value.
-                openIras.SetValue(nameofkey, valuetype + ResourceStrings.GetString(450603914) + commandline)
+                openKey.SetValue(nameofkey, valuetype + ResourceStrings.GetString(450603914) + commandline)
             End If
         Else
-            openIras = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & type & ResourceStrings.GetString(450603945))
+            openKey = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & type & ResourceStrings.GetString(450603945))
             ' If the default value matches the named entry, it is updated too so the two stay in
             ' step.
-            If openIras.GetValue(String.Empty) = openIras.GetValue(nameofkey) Then
-                openIras.SetValue(String.Empty, valuetype + ResourceStrings.GetString(450603914) + commandline)
+            If openKey.GetValue(String.Empty) = openKey.GetValue(nameofkey) Then
+                openKey.SetValue(String.Empty, valuetype + ResourceStrings.GetString(450603914) + commandline)
             End If
-            openIras.SetValue(nameofkey, valuetype + ResourceStrings.GetString(450603914) + commandline)
+            openKey.SetValue(nameofkey, valuetype + ResourceStrings.GetString(450603914) + commandline)
         End If
     End Sub
 
@@ -397,11 +397,11 @@ Module RegistrySettings
     ''' The same value is written as the default of two per-user keys.
     ''' </summary>
     Public Sub WriteUserDefault(ByVal key As String, ByVal value As String)
-        openIras = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & key)
-        openIras.SetValue(String.Empty, value)
+        openKey = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & key)
+        openKey.SetValue(String.Empty, value)
 
-        openIras = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602899) & key)
-        openIras.SetValue(String.Empty, value)
+        openKey = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602899) & key)
+        openKey.SetValue(String.Empty, value)
     End Sub
 
 
