@@ -286,7 +286,7 @@ Module RegistrySettings
                 ' A missing value compares equal to an empty string, so the function returns
                 ' Nothing; a missing key throws and also returns Nothing.
                 If .GetValue(extension) <> String.Empty Then
-                    Return OpenWithFromSubString(CType(openKey.GetValue(extension), String))
+                    Return SplitIconLocation(CType(openKey.GetValue(extension), String))
                 End If
             End With
         Catch
@@ -332,7 +332,7 @@ Module RegistrySettings
             openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & SYFDRIVE(0) & ResourceStrings.GetString(450603945))
             If Not (openKey Is Nothing) Then
                 If openKey.GetValue(String.Empty) <> String.Empty Then
-                    Return OpenWithFromSubString(openKey.GetValue(String.Empty))
+                    Return SplitIconLocation(openKey.GetValue(String.Empty))
                 End If
             End If
         Catch
@@ -344,7 +344,7 @@ Module RegistrySettings
             openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602786))
             For Each DefaultIcon In openKey.GetValueNames
                 If DefaultIcon = valueName Then
-                    Return OpenWithFromSubString(CType(openKey.GetValue(DefaultIcon), String))
+                    Return SplitIconLocation(CType(openKey.GetValue(DefaultIcon), String))
                 End If
             Next
         Catch
@@ -409,12 +409,12 @@ Module RegistrySettings
     ''' Splits on commas. Every caller wraps this in a Try, so a conversion error here yields
     ''' Nothing there.
     ''' </summary>
-    Private Function OpenWithFromSubString(ByVal openwitwith As String) As String()
-        Dim seperator() As Char
+    Private Function SplitIconLocation(ByVal iconLocation As String) As String()
+        Dim separator() As Char
         Dim splitString() As String
-        ReDim seperator(0)
-        seperator(0) = ","c
-        splitString = openwitwith.Split(seperator)
+        ReDim separator(0)
+        separator(0) = ","c
+        splitString = iconLocation.Split(separator)
 
         If splitString.Length = 2 Then
             ' If the second part starts with this character, the character is dropped and the
