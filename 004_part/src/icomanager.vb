@@ -205,11 +205,11 @@ Module RegistrySettings
         Catch
         End Try
     End Sub
-    Public Sub RemoveMachineKeyByPrefix(ByVal extension As String)
+    Public Sub RemoveDriveKey(ByVal drive As String)
         Try
             ' Only the first character of the argument is used in the key name; an empty string
             ' throws and is ignored.
-            Registry.LocalMachine.DeleteSubKeyTree(ResourceStrings.GetString(450602735) & extension(0))
+            Registry.LocalMachine.DeleteSubKeyTree(ResourceStrings.GetString(450602735) & drive(0))
         Catch
         End Try
     End Sub
@@ -327,9 +327,9 @@ Module RegistrySettings
         End Select
         Return returnstring
     End Function
-    Public Function GetMachineAssociation(ByVal SYFDRIVE As String) As String()
+    Public Function GetDriveIcon(ByVal drive As String) As String()
         Try
-            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & SYFDRIVE(0) & ResourceStrings.GetString(450603945))
+            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & drive(0) & ResourceStrings.GetString(450603945))
             If Not (openKey Is Nothing) Then
                 If openKey.GetValue(String.Empty) <> String.Empty Then
                     Return SplitIconLocation(openKey.GetValue(String.Empty))
@@ -351,19 +351,19 @@ Module RegistrySettings
         End Try
         Return Nothing
     End Function
-    Public Sub WriteMachineAssociation(ByVal nameofkay As String, ByVal type As String, ByVal commandline As String)
+    Public Sub SetDriveIcon(ByVal drive As String, ByVal iconFile As String, ByVal iconIndex As String)
         Try
             ' A missing key returns Nothing and is created below; the value is written in the form
-            ' type, separator, command.
-            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & nameofkay(0) & ResourceStrings.GetString(450603945), True)
+            ' icon file, separator, icon index.
+            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & drive(0) & ResourceStrings.GetString(450603945), True)
         Catch ex As Exception
             openKey = Nothing
         End Try
         If openKey Is Nothing Then
-            openKey = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602735) & nameofkay(0) & ResourceStrings.GetString(450603945))
-            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & CType(nameofkay(0), String) & ResourceStrings.GetString(450603945), True)
+            openKey = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602735) & drive(0) & ResourceStrings.GetString(450603945))
+            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & CType(drive(0), String) & ResourceStrings.GetString(450603945), True)
         End If
-        openKey.SetValue(String.Empty, type + ResourceStrings.GetString(450603914) + commandline)
+        openKey.SetValue(String.Empty, iconFile + ResourceStrings.GetString(450603914) + iconIndex)
     End Sub
 
     ''' <summary>

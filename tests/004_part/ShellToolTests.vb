@@ -186,15 +186,15 @@ Public Class ShellToolTests
     Public Sub DriveIconsAreSetReadAndReset()
         Dim driveKey As String = S(450602735) & "Q"
         Try
-            WriteMachineAssociation("Q", "q.ico", "0")
+            SetDriveIcon("Q", "q.ico", "0")
             Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey(driveKey & S(450603945), True)
             Assert.Equal("q.ico" & S(450603914) & "0", key.GetValue(""))
             ' A drive key that cannot be opened is an error, and the last key written stays as it was.
-            Assert.ThrowsAny(Of Exception)(Sub() WriteMachineAssociation("", "x.ico", "1"))
+            Assert.ThrowsAny(Of Exception)(Sub() SetDriveIcon("", "x.ico", "1"))
             Assert.Equal("q.ico" & S(450603914) & "0", key.GetValue(""))
             key.SetValue("", "q.ico,4")
-            Assert.Equal(New String() {"q.ico", "4"}, GetMachineAssociation("Q:\"))
-            RemoveMachineKeyByPrefix("Q")
+            Assert.Equal(New String() {"q.ico", "4"}, GetDriveIcon("Q:\"))
+            RemoveDriveKey("Q")
             Assert.Null(Registry.LocalMachine.OpenSubKey(driveKey))
 
             Registry.LocalMachine.CreateSubKey(S(450602667) & "\R")
