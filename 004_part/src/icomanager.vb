@@ -361,7 +361,7 @@ Module RegistrySettings
         End Try
         If openKey Is Nothing Then
             openKey = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602735) & drive(0) & ResourceStrings.GetString(450603945))
-            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & CType(drive(0), String) & ResourceStrings.GetString(450603945), True)
+            openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602735) & drive(0) & ResourceStrings.GetString(450603945), True)
         End If
         openKey.SetValue(String.Empty, iconFile + ResourceStrings.GetString(450603914) + iconIndex)
     End Sub
