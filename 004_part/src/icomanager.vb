@@ -370,26 +370,26 @@ Module RegistrySettings
     ''' There is no Try here, so errors, such as writing a machine key without rights, reach the
     ''' caller.
     ''' </summary>
-    Public Sub WriteUserAssociation(ByVal extension As String, ByVal type As String, ByVal typekey As String, ByVal nameofkey As String, ByVal valuetype As String, ByVal commandline As String)
+    Public Sub WriteUserAssociation(ByVal extension As String, ByVal type As String, ByVal typekey As String, ByVal nameofkey As String, ByVal iconFile As String, ByVal iconIndex As String)
         If nameofkey = String.Empty Then
             ' With no nameofkey, the target is chosen by which of type and typekey is set; if both
             ' or neither are set, nothing is written.
             If type = String.Empty And typekey <> String.Empty Then
                 openKey = Registry.LocalMachine.CreateSubKey(ResourceStrings.GetString(450602786))
-                openKey.SetValue(typekey, valuetype + ResourceStrings.GetString(450603914) + commandline)
+                openKey.SetValue(typekey, iconFile + ResourceStrings.GetString(450603914) + iconIndex)
             ElseIf typekey = String.Empty And type <> String.Empty Then
                 openKey = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & type & ResourceStrings.GetString(450603945))
                 ' nameofkey is empty here, so this sets the subkey's default value.
-                openKey.SetValue(nameofkey, valuetype + ResourceStrings.GetString(450603914) + commandline)
+                openKey.SetValue(nameofkey, iconFile + ResourceStrings.GetString(450603914) + iconIndex)
             End If
         Else
             openKey = Registry.CurrentUser.CreateSubKey(ResourceStrings.GetString(450602853) & type & ResourceStrings.GetString(450603945))
             ' If the default value matches the named entry, it is updated too so the two stay in
             ' step.
             If openKey.GetValue(String.Empty) = openKey.GetValue(nameofkey) Then
-                openKey.SetValue(String.Empty, valuetype + ResourceStrings.GetString(450603914) + commandline)
+                openKey.SetValue(String.Empty, iconFile + ResourceStrings.GetString(450603914) + iconIndex)
             End If
-            openKey.SetValue(nameofkey, valuetype + ResourceStrings.GetString(450603914) + commandline)
+            openKey.SetValue(nameofkey, iconFile + ResourceStrings.GetString(450603914) + iconIndex)
         End If
     End Sub
 
