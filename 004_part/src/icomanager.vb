@@ -7,7 +7,7 @@ Module ShellIntegration
             Dim lvi As ListViewItem
             Dim icn As Icon
             Dim arline(1) As String
-            arline(0) = OpenCommand(ext)
+            arline(0) = GetProgId(ext)
             arline(1) = ext
             lvi = New ListViewItem(arline)
             lvi.Checked = False
@@ -41,7 +41,7 @@ Module ShellIntegration
         End Try
         Return Icon
     End Function
-    Private Function OpenCommand(ByVal Extension As String) As String
+    Private Function GetProgId(ByVal Extension As String) As String
         Dim ProgID As String
         Try
             Dim ExtKey As RegistryKey
@@ -50,7 +50,7 @@ Module ShellIntegration
             ' An empty default value falls back to the built-in table, which returns an empty
             ' string for unlisted extensions.
             If (ProgID = String.Empty) Then
-                ProgID = OpenCommanduFormProgId(Extension)
+                ProgID = BuiltInProgId(Extension)
             End If
         Catch ex As Exception
             Return String.Empty
@@ -58,7 +58,7 @@ Module ShellIntegration
         Return ProgID
     End Function
 
-    Private Function OpenCommanduFormProgId(ByVal extension As String) As String
+    Private Function BuiltInProgId(ByVal extension As String) As String
         Select Case extension
             Case ResourceStrings.GetString(450607616)
                 Return ResourceStrings.GetString(450607676)
@@ -94,7 +94,7 @@ Module ShellIntegration
             ' the entries added below still appear.
             For Each item As String In rk.GetValueNames()
                 Try
-                    arline(0) = OpenCommand(item)
+                    arline(0) = GetProgId(item)
                     arline(1) = item
                     dic.Add(item)
                     lvi = New ListViewItem(arline)
