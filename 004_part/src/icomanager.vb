@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 
 Module ShellIntegration
 
-    Private Sub AddExtensionsInDB(ByVal ext As String, ByVal ls As ListView, ByVal il As ImageList)
+    Private Sub AddExtensionItem(ByVal ext As String, ByVal ls As ListView, ByVal il As ImageList)
         Try
             Dim lvi As ListViewItem
             Dim icn As Icon
@@ -118,13 +118,13 @@ Module ShellIntegration
         ' dic holds the names already read. The first two come unchecked; the last takes the state
         ' that SaveFileTypeChecks keeps under its own per-user key (unchecked when none is kept).
         If Not dic.Contains(ResourceStrings.GetString(450609013)) Then
-            AddExtensionsInDB(ResourceStrings.GetString(450609013), list, ilist)
+            AddExtensionItem(ResourceStrings.GetString(450609013), list, ilist)
         End If
         If Not dic.Contains(ResourceStrings.GetString(450604029)) Then
-            AddExtensionsInDB(ResourceStrings.GetString(450604029), list, ilist)
+            AddExtensionItem(ResourceStrings.GetString(450604029), list, ilist)
         End If
         If Not dic.Contains(ResourceStrings.GetString(450607155)) Then
-            AddExtensionsInDB(ResourceStrings.GetString(450607155), list, ilist)
+            AddExtensionItem(ResourceStrings.GetString(450607155), list, ilist)
             Dim reskey As RegistryKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602214))
             list.Items(list.Items.Count - 1).Checked = reskey IsNot Nothing AndAlso reskey.GetValue(ResourceStrings.GetString(450607155), 1) = 0
         End If
