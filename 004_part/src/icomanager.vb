@@ -182,9 +182,9 @@ Module ShellIntegration
         End Try
     End Function
 
-    Public Sub SetShellToggleState(ByVal desitype As String)
+    Public Sub SetShellToggleState(ByVal state As String)
         Try
-            If desitype = ResourceStrings.GetString(450608999) Then
+            If state = ResourceStrings.GetString(450608999) Then
                 ' An Integer argument is stored as a DWORD.
                 Registry.ClassesRoot.CreateSubKey(ResourceStrings.GetString(450602277)).SetValue(ResourceStrings.GetString(450602346), 84)
             Else
