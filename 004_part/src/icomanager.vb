@@ -27,7 +27,6 @@ Module ShellIntegration
         Dim Icon As Icon
         Try
             ExtKey = Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(450603870) + Extension + ResourceStrings.GetString(450603945))
-            Dim ff As New IconExtractor
             ' A missing extension key leaves ExtKey as Nothing; the call here then throws and is
             ' caught below.
             Dim DefaultIcon As String = System.Environment.ExpandEnvironmentVariables(CType(ExtKey.GetValue("", ""), String))
