@@ -10,7 +10,7 @@ Module ShellSettings
         bRegistryKey.DeleteValue(ResourceStrings.GetString(450602307), False)
     End Sub
 
-    Public Sub SetListViewStyle( _
+    Public Sub SetIconSpacing( _
      ByVal this As System.Windows.Forms.ListView, _
      ByVal x As Int64, _
      ByVal y As Int64)
