@@ -149,11 +149,11 @@ Partial Public NotInheritable Class IconExtractor
         <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=80)> Public TypeName As String
     End Structure
 
-    Public Shared Function ParseIconLocation(ByVal sIN As String) As String()
+    Public Shared Function ParseIconLocation(ByVal iconLocation As String) As String()
 
-        Dim sINa() As Char = New Char() {","c}
+        Dim separator() As Char = New Char() {","c}
 
-        Dim s As String() = sIN.Split(sINa)
+        Dim s As String() = iconLocation.Split(separator)
 
         If s.Length = 2 Then
 
