@@ -20,10 +20,10 @@ Partial Public NotInheritable Class MainForm
         Me.btnOS_Updater = New System.Windows.Forms.Button
         Me.btnApplications = New System.Windows.Forms.Button
         Me.btnThemes = New System.Windows.Forms.Button
-        Me.pnlIconSet = New System.Windows.Forms.Panel
+        Me.pnlStatus = New System.Windows.Forms.Panel
         Me.lblApplicationStatus = New System.Windows.Forms.Label
         Me.pnlLeft.SuspendLayout()
-        Me.pnlIconSet.SuspendLayout()
+        Me.pnlStatus.SuspendLayout()
         Me.SuspendLayout()
         '
         'pnlToolStrip
@@ -97,14 +97,14 @@ Partial Public NotInheritable Class MainForm
         Me.btnThemes.UseVisualStyleBackColor = True
         AddHandler Me.btnThemes.Click, AddressOf Me.OnThemesShow
         '
-        'pnlIconSet
+        'pnlStatus
         '
-        Me.pnlIconSet.Controls.Add(Me.lblApplicationStatus)
-        Me.pnlIconSet.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.pnlIconSet.Location = New System.Drawing.Point(163, 408)
-        Me.pnlIconSet.Name = ResourceStrings.GetString(450603748)
-        Me.pnlIconSet.Size = New System.Drawing.Size(542, 23)
-        Me.pnlIconSet.TabIndex = 2
+        Me.pnlStatus.Controls.Add(Me.lblApplicationStatus)
+        Me.pnlStatus.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlStatus.Location = New System.Drawing.Point(163, 408)
+        Me.pnlStatus.Name = ResourceStrings.GetString(450603748)
+        Me.pnlStatus.Size = New System.Drawing.Size(542, 23)
+        Me.pnlStatus.TabIndex = 2
         '
         'lblApplicationStatus
         '
@@ -120,7 +120,7 @@ Partial Public NotInheritable Class MainForm
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(705, 431)
-        Me.Controls.Add(Me.pnlIconSet)
+        Me.Controls.Add(Me.pnlStatus)
         Me.Controls.Add(Me.pnlLeft)
         Me.Controls.Add(Me.pnlToolStrip)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
@@ -132,15 +132,15 @@ Partial Public NotInheritable Class MainForm
         Me.Text = ResourceStrings.GetString(450603809)
         AddHandler Me.Load, AddressOf Me.MainForm_Load
         Me.pnlLeft.ResumeLayout(False)
-        Me.pnlIconSet.ResumeLayout(False)
-        Me.pnlIconSet.PerformLayout()
+        Me.pnlStatus.ResumeLayout(False)
+        Me.pnlStatus.PerformLayout()
         Me.ResumeLayout(False)
 
     End Sub
 
     Private pnlToolStrip As System.Windows.Forms.Panel
     Private pnlLeft As System.Windows.Forms.Panel
-    Private pnlIconSet As System.Windows.Forms.Panel
+    Private pnlStatus As System.Windows.Forms.Panel
     Private btnIcons As System.Windows.Forms.Button
     Private btnInstaller As System.Windows.Forms.Button
     Private btnOS_Updater As System.Windows.Forms.Button
