@@ -278,14 +278,14 @@ Module RegistrySettings
         End If
 
     End Sub
-    Public Function GetUserAssociation(ByVal extension As String, ByVal nameofkey As String) As String()
+    Public Function GetUserAssociation(ByVal valueName As String, ByVal extension As String) As String()
         Try
-            openKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & nameofkey & ResourceStrings.GetString(450603945))
+            openKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602853) & extension & ResourceStrings.GetString(450603945))
             With openKey
                 ' A missing value compares equal to an empty string, so the function returns
                 ' Nothing; a missing key throws and also returns Nothing.
-                If .GetValue(extension) <> String.Empty Then
-                    Return SplitIconLocation(CType(openKey.GetValue(extension), String))
+                If .GetValue(valueName) <> String.Empty Then
+                    Return SplitIconLocation(CType(openKey.GetValue(valueName), String))
                 End If
             End With
         Catch
