@@ -196,7 +196,7 @@ Module ShellIntegration
 End Module
 
 Module RegistrySettings
-    Dim DefaultIcon As String
+    Dim currentName As String
     Dim openKey As RegistryKey
     Public Sub RemoveMachineKeyTree()
         Try
@@ -341,9 +341,9 @@ Module RegistrySettings
     Public Function FindAssociationByValue(ByVal valueName As String) As String()
         Try
             openKey = Registry.LocalMachine.OpenSubKey(ResourceStrings.GetString(450602786))
-            For Each DefaultIcon In openKey.GetValueNames
-                If DefaultIcon = valueName Then
-                    Return SplitIconLocation(CType(openKey.GetValue(DefaultIcon), String))
+            For Each currentName In openKey.GetValueNames
+                If currentName = valueName Then
+                    Return SplitIconLocation(CType(openKey.GetValue(currentName), String))
                 End If
             Next
         Catch
