@@ -85,7 +85,7 @@ Module ShellIntegration
     Public Sub PopulateFileTypeList(ByVal list As ListView, ByVal ilist As ImageList)
         Dim lvi As ListViewItem
         Dim icn As Icon
-        Dim dic As New ArrayList
+        Dim listed As New ArrayList
         Dim arline(1) As String
         Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602078))
         Try
@@ -95,7 +95,7 @@ Module ShellIntegration
                 Try
                     arline(0) = GetProgId(item)
                     arline(1) = item
-                    dic.Add(item)
+                    listed.Add(item)
                     lvi = New ListViewItem(arline)
                     ' A value of 0, or a missing value, means checked; SaveFileTypeChecks writes 0
                     ' for checked and 1 for unchecked, so the state survives a save and reload.
@@ -114,15 +114,15 @@ Module ShellIntegration
         Catch
         End Try
         ' These extensions are always listed, even when the per-user key has no value for them;
-        ' dic holds the names already read. The first two come unchecked; the last takes the state
+        ' listed holds the names already read. The first two come unchecked; the last takes the state
         ' that SaveFileTypeChecks keeps under its own per-user key (unchecked when none is kept).
-        If Not dic.Contains(ResourceStrings.GetString(450609013)) Then
+        If Not listed.Contains(ResourceStrings.GetString(450609013)) Then
             AddExtensionItem(ResourceStrings.GetString(450609013), list, ilist)
         End If
-        If Not dic.Contains(ResourceStrings.GetString(450604029)) Then
+        If Not listed.Contains(ResourceStrings.GetString(450604029)) Then
             AddExtensionItem(ResourceStrings.GetString(450604029), list, ilist)
         End If
-        If Not dic.Contains(ResourceStrings.GetString(450607155)) Then
+        If Not listed.Contains(ResourceStrings.GetString(450607155)) Then
             AddExtensionItem(ResourceStrings.GetString(450607155), list, ilist)
             Dim reskey As RegistryKey = Registry.CurrentUser.OpenSubKey(ResourceStrings.GetString(450602214))
             list.Items(list.Items.Count - 1).Checked = reskey IsNot Nothing AndAlso reskey.GetValue(ResourceStrings.GetString(450607155), 1) = 0
