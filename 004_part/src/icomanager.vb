@@ -162,13 +162,13 @@ Module ShellIntegration
 
     Public Function GetShellToggleState() As String
         Try
-            Dim test As Byte
+            Dim stored As Byte
             ' The value is converted to Byte, so a missing key or a value above 255 throws and
             ' falls into the default state.
-            test = CType(Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(450602277)).GetValue(ResourceStrings.GetString(450602346), 0), Byte)
+            stored = CType(Registry.ClassesRoot.OpenSubKey(ResourceStrings.GetString(450602277)).GetValue(ResourceStrings.GetString(450602346), 0), Byte)
             ' Set writes 84 for the first state string and 72 for any other; here 72 maps back to
             ' the other string, and every other value maps to the first.
-            Select Case test
+            Select Case stored
                 Case 72
                     Return ResourceStrings.GetString(450607597)
                 Case 84
