@@ -59,7 +59,7 @@ Friend Module DisplaySettingsNative
         Dim BitsPerPixel As Short
         Dim PelsWidth As Integer
         Dim PelsHeight As Integer
-        Dim ControlFlags As Integer
+        Dim DisplayFlags As Integer
         Dim DisplayFrequency As Integer
         Dim ICMMethod As Integer
         Dim ICMIntent As Integer
