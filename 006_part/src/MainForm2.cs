@@ -1528,17 +1528,17 @@ public sealed class MainForm2 : Form
     }
     private void FileMasksMenuItem_Click(object sender, EventArgs e)
     {
-        GeneralOptionsDialog fileMaskDialog = new GeneralOptionsDialog();
+        FileMasksDialog fileMaskDialog = new FileMasksDialog();
         DialogResult result = fileMaskDialog.ShowDialog(this);
     }
     private void FileOptionsMenuItem_Click(object sender, EventArgs e)
     {
-        MainForm fileOptionDialog = new MainForm();
+        FileOptionsDialog fileOptionDialog = new FileOptionsDialog();
         DialogResult result = fileOptionDialog.ShowDialog(this);
     }
     private void SkipOptionsMenuItem_Click(object sender, EventArgs e)
     {
-        AboutDialog skipFileDialog = new AboutDialog();
+        SkipListsDialog skipFileDialog = new SkipListsDialog();
         DialogResult result = skipFileDialog.ShowDialog(this);
     }
     private void FreeUpMenuItem_Click(object sender, EventArgs e)
@@ -1561,7 +1561,7 @@ public sealed class MainForm2 : Form
     }
     private void AboutMenuItem_Click(object sender, EventArgs e)
     {
-        ReportDialog aboutDialog = new ReportDialog();
+        AboutDialog aboutDialog = new AboutDialog();
         DialogResult result = aboutDialog.ShowDialog(this);
     }
 }

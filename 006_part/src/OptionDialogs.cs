@@ -67,12 +67,12 @@ internal static class OptionsLayout
 /// <summary>
 /// File masks that the custom-mask search looks for.
 /// </summary>
-public sealed class GeneralOptionsDialog : Form
+public sealed class FileMasksDialog : Form
 {
 	internal ListBox masksList;
 	internal TextBox maskTextBox = new TextBox();
 
-	public GeneralOptionsDialog()
+	public FileMasksDialog()
 	{
 		OptionsLayout.Frame(this, "File masks", new Size(420, 200), delegate { Session.ml.Masks = new ArrayList(masksList.Items); });
 		masksList = OptionsLayout.AddList(this, "Masks:", 10, Session.ml.Masks);
@@ -92,14 +92,14 @@ public sealed class GeneralOptionsDialog : Form
 /// <summary>
 /// File options: what cleaning does with an item, and the folder that moved items go to.
 /// </summary>
-public sealed class MainForm : Form
+public sealed class FileOptionsDialog : Form
 {
 	internal RadioButton recycleRadioButton = new RadioButton();
 	internal RadioButton deleteRadioButton = new RadioButton();
 	internal RadioButton moveRadioButton = new RadioButton();
 	internal TextBox folderTextBox = new TextBox();
 
-	public MainForm()
+	public FileOptionsDialog()
 	{
 		OptionsLayout.Frame(this, "File options", new Size(420, 150), Save);
 		RadioButton[] buttons = { recycleRadioButton, deleteRadioButton, moveRadioButton };
@@ -134,12 +134,12 @@ public sealed class MainForm : Form
 /// <summary>
 /// The skip lists: files and folders that the scan leaves alone.
 /// </summary>
-public sealed class AboutDialog : Form
+public sealed class SkipListsDialog : Form
 {
 	internal ListBox filesList;
 	internal ListBox foldersList;
 
-	public AboutDialog()
+	public SkipListsDialog()
 	{
 		OptionsLayout.Frame(this, "Skip files and folders", new Size(420, 320), Save);
 		filesList = OptionsLayout.AddList(this, "Files:", 10, OptionsLayout.Texts(Session.ml.mp));
@@ -164,9 +164,9 @@ public sealed class AboutDialog : Form
 /// <summary>
 /// About box: product name and version.
 /// </summary>
-public sealed class ReportDialog : Form
+public sealed class AboutDialog : Form
 {
-	public ReportDialog()
+	public AboutDialog()
 	{
 		Text = "About";
 		FormBorderStyle = FormBorderStyle.FixedDialog;

@@ -313,17 +313,17 @@ public class JunkCleanerTests : IDisposable
 	{
 		Session.ml.mp.Add(new DupFinder::SerializableText("/x/skipped.tmp"));
 		Session.ml.mo.Add(new DupFinder::SerializableText("/x/folder"));
-		GeneralOptionsDialog masks = new GeneralOptionsDialog();
+		FileMasksDialog masks = new FileMasksDialog();
 		masks.Show();
 		masks.maskTextBox.Text = "*.bak";
 		Click(masks, "Add");
 		Click(masks, "OK");
-		MainForm fileOptions = new MainForm();
+		FileOptionsDialog fileOptions = new FileOptionsDialog();
 		fileOptions.Show();
 		fileOptions.moveRadioButton.Checked = true;
 		fileOptions.folderTextBox.Text = "/x/moved";
 		Click(fileOptions, "OK");
-		AboutDialog skipLists = new AboutDialog();
+		SkipListsDialog skipLists = new SkipListsDialog();
 		skipLists.Show();
 		skipLists.filesList.SelectedIndex = 0;
 		Click(skipLists, "Remove");
