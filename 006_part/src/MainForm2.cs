@@ -1223,14 +1223,14 @@ public sealed class MainForm2 : Form
             MessageBox.Show(this, StringResources.ResolveString(-1199451754), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
             return;
         }
-        // The checked drive names are handed to the scan through Options.IncludedPaths. ConfigureDialog is
+        // The checked drive names are handed to the scan through Options.IncludedPaths. ScanDialog is
         // modal, and nd, ne and nf are cleared only after it closes, so the scan sees the drives
         // while the dialog is open and the next scan starts from empty lists.
         foreach (ListViewItem item in this.listView1.CheckedItems)
         {
             JunkCleaner.Options.IncludedPaths.Add(item.Text);
         }
-        new ConfigureDialog().ShowDialog(this);
+        new ScanDialog().ShowDialog(this);
 
         JunkCleaner.Options.ExcludedFileNames.Clear();
         JunkCleaner.Options.ExcludedPathParts.Clear();
@@ -1301,10 +1301,10 @@ public sealed class MainForm2 : Form
             Application.Exit();
             return;
         }
-        // Cross-thread checks are switched off before ConfigureDialog gets a reference to this
+        // Cross-thread checks are switched off before ScanDialog gets a reference to this
         // form, so other threads can write to the grid, tree and status label directly.
         Control.CheckForIllegalCrossThreadCalls = false;
-        ConfigureDialog.df = this;
+        ScanDialog.MainWindow = this;
         this.statusLabel.Text = StringResources.ResolveString(-1199450417) + DupFinder::AppInfo.GetProductName();
         this.LoadDrives();
         // These three lists must exist before StartScan adds drive names to nd and clears ne and

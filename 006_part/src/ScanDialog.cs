@@ -9,15 +9,15 @@ using DupFinder::DuplicateFilesFinder;
 /// the saved masks and skip folders, each checked drive is walked, and every find becomes a checked
 /// row of the main window's grid. Cancel stops the walk; the dialog closes when the scan ends.
 /// </summary>
-public sealed class ConfigureDialog : Form
+public sealed class ScanDialog : Form
 {
-	public static MainForm2 df;
+	public static MainForm2 MainWindow;
 
 	private static Bitmap rowImage = new Bitmap(16, 16);
 	private Label pathLabel = new Label();
 	private bool cancelled;
 
-	public ConfigureDialog()
+	public ScanDialog()
 	{
 		Text = DupFinder::AppInfo.GetProductName();
 		FormBorderStyle = FormBorderStyle.FixedDialog;
@@ -41,7 +41,7 @@ public sealed class ConfigureDialog : Form
 
 	private void RunScan()
 	{
-		foreach (TreeNode node in df.scanTree.Nodes[0].Nodes)
+		foreach (TreeNode node in MainWindow.scanTree.Nodes[0].Nodes)
 		{
 			bool on = node.Checked;
 			switch ((CleanupSearchKind)node.Tag)
@@ -82,7 +82,7 @@ public sealed class ConfigureDialog : Form
 		{
 			JunkCleaner.Options.ExcludedPathParts.Add(folder.Text);
 		}
-		df.fileGrid.Rows.Clear();
+		MainWindow.fileGrid.Rows.Clear();
 		// Created after the masks are in place: the engine reads them once, when it is made.
 		CleanupEngine engine = new CleanupEngine();
 		engine.AddDeleteRequestedHandler(new EventHandler<DeleteRequestArgs>(AddFind));
@@ -99,7 +99,7 @@ public sealed class ConfigureDialog : Form
 
 	private void AddFind(object sender, DeleteRequestArgs e)
 	{
-		df.fileGrid.Rows.Add(true, rowImage, e.Path, e.Size, e.Description);
+		MainWindow.fileGrid.Rows.Add(true, rowImage, e.Path, e.Size, e.Description);
 	}
 
 	/// <summary>
