@@ -7,6 +7,6 @@ internal static class Program
 	static void Main()
 	{
 		Application.EnableVisualStyles();
-		Application.Run(new MainForm2());
+		Application.Run(new MainForm());
 	}
 }

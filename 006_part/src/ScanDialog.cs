@@ -11,7 +11,7 @@ using DupFinder::DuplicateFilesFinder;
 /// </summary>
 public sealed class ScanDialog : Form
 {
-	public static MainForm2 MainWindow;
+	public static MainForm MainWindow;
 
 	private static Bitmap rowImage = new Bitmap(16, 16);
 	private Label pathLabel = new Label();

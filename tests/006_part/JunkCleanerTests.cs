@@ -90,9 +90,9 @@ public class JunkCleanerTests : IDisposable
 		owner.GetType().GetMethod(name, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(owner, new object[] { null, EventArgs.Empty }.Take(name.EndsWith("_Click") ? 2 : 0).ToArray());
 	}
 
-	private static MainForm2 Open()
+	private static MainForm Open()
 	{
-		MainForm2 form = new MainForm2();
+		MainForm form = new MainForm();
 		form.Show();
 		return form;
 	}
@@ -100,7 +100,7 @@ public class JunkCleanerTests : IDisposable
 	/// <summary>
 	/// Scans the test folder, as the one checked drive, for the given kinds.
 	/// </summary>
-	private MainForm2 Scan(MainForm2 form, params CleanupSearchKind[] kinds)
+	private MainForm Scan(MainForm form, params CleanupSearchKind[] kinds)
 	{
 		ListView drives = Field<ListView>(form, "listView1");
 		foreach (ListViewItem drive in drives.Items)
@@ -116,17 +116,17 @@ public class JunkCleanerTests : IDisposable
 		return form;
 	}
 
-	private static string[] Found(MainForm2 form)
+	private static string[] Found(MainForm form)
 	{
 		return form.fileGrid.Rows.Cast<DataGridViewRow>().Select(row => Path.GetFileName((string)row.Cells[2].Value)).OrderBy(name => name).ToArray();
 	}
 
-	private static void Select(MainForm2 form, string name)
+	private static void Select(MainForm form, string name)
 	{
 		form.fileGrid.Rows.Cast<DataGridViewRow>().Single(row => Path.GetFileName((string)row.Cells[2].Value) == name).Selected = true;
 	}
 
-	private static bool[] Checks(MainForm2 form)
+	private static bool[] Checks(MainForm form)
 	{
 		return form.fileGrid.Rows.Cast<DataGridViewRow>().Select(row => (bool)row.Cells[0].Value).ToArray();
 	}
@@ -134,7 +134,7 @@ public class JunkCleanerTests : IDisposable
 	[Fact]
 	public void StartListsTheDrivesAndAnExpiredTrialExits()
 	{
-		MainForm2 form = Open();
+		MainForm form = Open();
 		ListView drives = Field<ListView>(form, "listView1");
 		Assert.NotEmpty(drives.Items);
 		// With no saved drives the root drive is checked.
@@ -147,7 +147,7 @@ public class JunkCleanerTests : IDisposable
 		{
 			Assert.Equal(0, Prerequisites.rw());
 			// The program's Main returns once the expired box is answered (it runs on a thread of its own, so a loop that never ends fails the test).
-			System.Threading.Thread main = new System.Threading.Thread(() => typeof(MainForm2).Assembly.EntryPoint.Invoke(null, null)) { IsBackground = true };
+			System.Threading.Thread main = new System.Threading.Thread(() => typeof(MainForm).Assembly.EntryPoint.Invoke(null, null)) { IsBackground = true };
 			main.Start();
 			for (int wait = 0; wait < 200 && main.IsAlive; wait++)
 			{
@@ -187,7 +187,7 @@ public class JunkCleanerTests : IDisposable
 		Write("empty.dat", "");
 		Write("full/inner.txt", "keep");
 		Directory.CreateDirectory(Path.Combine(scan, "emptyfolder"));
-		MainForm2 form = Scan(Open(), kind);
+		MainForm form = Scan(Open(), kind);
 		Assert.Equal(new[] { junk }, Found(form));
 		Assert.Equal(new[] { true }, Checks(form));
 	}
@@ -209,7 +209,7 @@ public class JunkCleanerTests : IDisposable
 		try
 		{
 			// p2's package path cannot be read, and b may be its package: nothing is offered.
-			MainForm2 form = Scan(Open(), CleanupSearchKind.search_invalid_msi_files);
+			MainForm form = Scan(Open(), CleanupSearchKind.search_invalid_msi_files);
 			Assert.Empty(Found(form));
 			// p2 read with no package: b is an orphan.
 			Registry.LocalMachine.CreateSubKey(product + "p2-1199445112").Close();
@@ -230,7 +230,7 @@ public class JunkCleanerTests : IDisposable
 		Session.ml.Masks.Add("*.tmp");
 		Write("a.tmp", "a");
 		Write("b.tmp", "b");
-		MainForm2 form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
+		MainForm form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
 		Call(form, "UnselectAllButton_Click");
 		Assert.Equal(new[] { false, false }, Checks(form));
 		Assert.False(Field<ToolStripButton>(form, "toolStripButton2").Enabled);
@@ -256,7 +256,7 @@ public class JunkCleanerTests : IDisposable
 		Write("a.tmp", "a");
 		Write("b.tmp", "b");
 		Write("keep.txt", "keep");
-		MainForm2 form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
+		MainForm form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
 		Call(form, "DeleteButton_Click");
 		Assert.Empty(Found(form));
 		Assert.Equal(new[] { "keep.txt" }, Directory.GetFiles(scan).Select(Path.GetFileName));
@@ -276,7 +276,7 @@ public class JunkCleanerTests : IDisposable
 		{
 			Write(i + ".tmp", "junk");
 		}
-		MainForm2 form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
+		MainForm form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
 		Call(form, "DeleteButton_Click");
 		Assert.Equal(2, Directory.GetFiles(scan).Length);
 		Assert.Equal(2, form.fileGrid.Rows.Count);
@@ -290,7 +290,7 @@ public class JunkCleanerTests : IDisposable
 		Write("a.tmp", "a");
 		Write("b.tmp", "b");
 		Directory.CreateDirectory(Path.Combine(scan, "emptyfolder"));
-		MainForm2 form = Scan(Open(), CleanupSearchKind.search_by_custom_masks, CleanupSearchKind.search_empty_folder);
+		MainForm form = Scan(Open(), CleanupSearchKind.search_by_custom_masks, CleanupSearchKind.search_empty_folder);
 		Assert.Equal(new[] { "a.tmp", "b.tmp", "emptyfolder" }, Found(form));
 		Select(form, "a.tmp");
 		Call(form, "OpenItemMenuItem_Click");

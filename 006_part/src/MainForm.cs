@@ -6,7 +6,7 @@ using System.IO;
 using System.Threading;
 using System.Windows.Forms;
 
-public sealed class MainForm2 : Form
+public sealed class MainForm : Form
 {
 
     #region Design
@@ -70,7 +70,7 @@ public sealed class MainForm2 : Form
     private void InitializeComponent()
     {
         this.components = new System.ComponentModel.Container();
-        System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(MainForm2));
+        System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(MainForm));
         this.toolStrip1 = new System.Windows.Forms.ToolStrip();
         this.scanButton = new System.Windows.Forms.ToolStripButton();
         this.toolStripButton2 = new System.Windows.Forms.ToolStripButton();
@@ -642,7 +642,7 @@ public sealed class MainForm2 : Form
         this.selectDuplicatesButton.Text = StringResources.ResolveString(-1199448303);
         this.selectDuplicatesButton.UseVisualStyleBackColor = true;
         // 
-        // MainForm2
+        // MainForm
         // 
         this.AutoScaleDimensions = new System.Drawing.SizeF(6F, 13F);
         this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
@@ -655,8 +655,8 @@ public sealed class MainForm2 : Form
         this.Name = StringResources.ResolveString(-1199448276);
         this.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
         this.Text = StringResources.ResolveString(-1199448258);
-        this.Load += new System.EventHandler(this.MainForm2_Load);
-        this.Resize += new System.EventHandler(this.MainForm2_Resize);
+        this.Load += new System.EventHandler(this.MainForm_Load);
+        this.Resize += new System.EventHandler(this.MainForm_Resize);
         this.toolStrip1.ResumeLayout(false);
         this.toolStrip1.PerformLayout();
         this.statusStrip1.ResumeLayout(false);
@@ -688,7 +688,7 @@ public sealed class MainForm2 : Form
     private static string trialNoticeMessage = StringResources.ResolveString(-1199450567);
     private static string buyFullVersionMessage = StringResources.ResolveString(-1199450942);
 
-    public MainForm2()
+    public MainForm()
     {
         InitializeComponent();
         InitializeView();
@@ -1280,7 +1280,7 @@ public sealed class MainForm2 : Form
         this.toolStripButton3.Enabled = this.unselectAllMenuItem.Enabled = true;
         this.toolStripButton2.Enabled = this.deleteSelectedMenuItem.Enabled = true;
     }
-    private void MainForm2_Load(object sender, EventArgs e)
+    private void MainForm_Load(object sender, EventArgs e)
     {
         // When the product is unlicensed and the remaining count reported by Prerequisites.rw is
         // zero, the user may open the purchase location, and then the application exits.
@@ -1315,7 +1315,7 @@ public sealed class MainForm2 : Form
 
         this.UpdateCommandStates();
     }
-    private void MainForm2_Resize(object sender, EventArgs e)
+    private void MainForm_Resize(object sender, EventArgs e)
     {
         // Column 2 takes half of the form's width change since construction. For example, from 250
         // with the form widened by 200 pixels, it becomes 350. Shrinking the form reduces the
