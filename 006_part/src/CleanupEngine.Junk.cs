@@ -9,7 +9,7 @@ public sealed partial class CleanupEngine
 	/// </summary>
 	private bool IsJunkFile(string path)
 	{
-		foreach (string mask in JunkCleaner.Options.ExcludedFileNames)
+		foreach (string mask in JunkCleaner.Options.FileMasks)
 		{
 			if (new DupFinder::NameFilter(mask, true).em(Path.GetFileName(path)))
 			{

@@ -29,7 +29,7 @@ public sealed partial class CleanupEngine
 		leftoverPatterns.Add(StringResources.ResolveString(-1199455272));
 		leftoverPatterns.Add(StringResources.ResolveString(-1199451095));
 		// Computed once from the options current at construction, so later changes to
-		// ExcludedFileNames do not update this flag.
+		// FileMasks do not update this flag.
 		matchAllFiles = ContainsMatchAllPattern();
 	}
 
@@ -80,7 +80,7 @@ public sealed partial class CleanupEngine
 		{
 			string fileName = Path.GetFileName(path).ToLower();
 			// This name is accepted before the hidden and system checks, but only when the same
-			// name is among the excluded file names.
+			// name is among the file masks.
 			if (fileName == StringResources.ResolveString(-1199451079) && matchAllFiles)
 			{
 				return true;
@@ -145,7 +145,7 @@ public sealed partial class CleanupEngine
 	/// </summary>
 	private bool ContainsMatchAllPattern()
 	{
-		foreach (string pattern in JunkCleaner.Options.ExcludedFileNames)
+		foreach (string pattern in JunkCleaner.Options.FileMasks)
 		{
 			if (pattern.ToLower() == StringResources.ResolveString(-1199451079))
 			{
@@ -432,11 +432,11 @@ public sealed partial class CleanupEngine
 			JunkCleaner.CleanerOptions options = JunkCleaner.Options;
 			// Shows the message only when no option at all is set; the folder walk runs only for
 			// options that ScanFolder applies.
-			if (options.ExcludedFileNames.Count == 0 && !options.ScanUserProfiles && !options.DeleteBrokenShortcuts && !options.DeleteEmptyFolders && !options.CleanCommonAppData && !options.CleanTempFolder && !options.DeleteLeftoverFolders && !options.DeleteEmptyFiles && !options.CleanInstallerLeftovers)
+			if (options.FileMasks.Count == 0 && !options.CleanStartMenu && !options.DeleteBrokenShortcuts && !options.DeleteEmptyFolders && !options.CleanProgramFiles && !options.CleanTempFolder && !options.DeleteLeftoverFolders && !options.DeleteEmptyFiles && !options.CleanInstallerLeftovers)
 			{
 				MessageBox.Show(StringResources.ResolveString(-1199451754), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
 			}
-			else if (options.ExcludedFileNames.Count > 0 || options.DeleteBrokenShortcuts || options.DeleteEmptyFolders || options.DeleteLeftoverFolders || options.DeleteEmptyFiles)
+			else if (options.FileMasks.Count > 0 || options.DeleteBrokenShortcuts || options.DeleteEmptyFolders || options.DeleteLeftoverFolders || options.DeleteEmptyFiles)
 			{
 				ScanFolder(path);
 			}
@@ -564,11 +564,11 @@ public sealed partial class CleanupEngine
 					CleanFolderContents(Directory.GetParent(Environment.SystemDirectory).ToString() + StringResources.ResolveString(-1199450757));
 				}
 			}
-			if (JunkCleaner.Options.ScanUserProfiles)
+			if (JunkCleaner.Options.CleanStartMenu)
 			{
 				ScanMenuFolders();
 			}
-			if (JunkCleaner.Options.CleanCommonAppData)
+			if (JunkCleaner.Options.CleanProgramFiles)
 			{
 				ScanProgramFilesFolders();
 			}

@@ -15,7 +15,7 @@ public sealed class JunkCleaner
 	{
 		public ArrayList IncludedPaths;
 
-		public ArrayList ExcludedFileNames;
+		public ArrayList FileMasks;
 
 		public ArrayList ExcludedPathParts;
 
@@ -33,9 +33,9 @@ public sealed class JunkCleaner
 
 		public bool DeleteEmptyFolders;
 
-		public bool ScanUserProfiles;
+		public bool CleanStartMenu;
 
-		public bool CleanCommonAppData;
+		public bool CleanProgramFiles;
 
 		public bool SkipHiddenItems;
 
@@ -49,6 +49,6 @@ public sealed class JunkCleaner
 
 		public JunkFilesCleaner.JunkDeleteType DeleteMode;
 
-		public string ReportPath;
+		public string MoveTargetFolder;
 	}
 }

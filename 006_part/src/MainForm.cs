@@ -926,7 +926,7 @@ public sealed class MainForm : Form
         // The deletion mode and target folder are copied from the session into the cleaner options
         // on every call, so changes made in the option dialogs apply to the next clean.
         JunkCleaner.Options.DeleteMode = Session.ml.mq;
-        JunkCleaner.Options.ReportPath = Session.ml.ms;
+        JunkCleaner.Options.MoveTargetFolder = Session.ml.ms;
 
         if (MessageBox.Show(this, StringResources.ResolveString(-1199448762), StringResources.ResolveString(-1199448807), MessageBoxButtons.YesNo, MessageBoxIcon.Warning) == DialogResult.No)
         {
@@ -1096,20 +1096,20 @@ public sealed class MainForm : Form
                     // An empty target folder falls back to a folder under the application's
                     // startup path. If the configured folder cannot be created, the fallback
                     // folder is created and used instead for this clean.
-                    if (JunkCleaner.Options.ReportPath == string.Empty)
+                    if (JunkCleaner.Options.MoveTargetFolder == string.Empty)
                     {
-                        JunkCleaner.Options.ReportPath = Application.StartupPath + StringResources.ResolveString(-1199452728);
+                        JunkCleaner.Options.MoveTargetFolder = Application.StartupPath + StringResources.ResolveString(-1199452728);
                     }
-                    if (!Directory.Exists(JunkCleaner.Options.ReportPath))
+                    if (!Directory.Exists(JunkCleaner.Options.MoveTargetFolder))
                     {
                         try
                         {
-                            Directory.CreateDirectory(JunkCleaner.Options.ReportPath);
+                            Directory.CreateDirectory(JunkCleaner.Options.MoveTargetFolder);
                         }
                         catch
                         {
-                            JunkCleaner.Options.ReportPath = Application.StartupPath + StringResources.ResolveString(-1199452728);
-                            Directory.CreateDirectory(JunkCleaner.Options.ReportPath);
+                            JunkCleaner.Options.MoveTargetFolder = Application.StartupPath + StringResources.ResolveString(-1199452728);
+                            Directory.CreateDirectory(JunkCleaner.Options.MoveTargetFolder);
                         }
                     }
                 }
@@ -1150,7 +1150,7 @@ public sealed class MainForm : Form
                         }
                         // MoveFolder is used for every item in this mode, whether the path is a
                         // file or a folder.
-                        if (DupFinder::ShellFileOperation.MoveDirectory(item, JunkCleaner.Options.ReportPath, false, true) == 0)
+                        if (DupFinder::ShellFileOperation.MoveDirectory(item, JunkCleaner.Options.MoveTargetFolder, false, true) == 0)
                         {
                             this.clearedCount++;
                             RemoveRow(item);
@@ -1232,7 +1232,7 @@ public sealed class MainForm : Form
         }
         new ScanDialog().ShowDialog(this);
 
-        JunkCleaner.Options.ExcludedFileNames.Clear();
+        JunkCleaner.Options.FileMasks.Clear();
         JunkCleaner.Options.ExcludedPathParts.Clear();
         JunkCleaner.Options.IncludedPaths.Clear();
         this.UpdateCommandStates();
@@ -1310,7 +1310,7 @@ public sealed class MainForm : Form
         // These three lists must exist before StartScan adds drive names to nd and clears ne and
         // nf. Creating them here, after LoadDrives, keeps a scan from starting against null lists.
         JunkCleaner.Options.ExcludedPathParts = new System.Collections.ArrayList();
-        JunkCleaner.Options.ExcludedFileNames = new System.Collections.ArrayList();
+        JunkCleaner.Options.FileMasks = new System.Collections.ArrayList();
         JunkCleaner.Options.IncludedPaths = new System.Collections.ArrayList();
 
         this.UpdateCommandStates();

@@ -49,17 +49,17 @@ public sealed class ScanDialog : Form
 				case CleanupSearchKind.search_by_custom_masks:
 					if (on)
 					{
-						JunkCleaner.Options.ExcludedFileNames.AddRange(Session.ml.Masks);
+						JunkCleaner.Options.FileMasks.AddRange(Session.ml.Masks);
 					}
 					break;
 				case CleanupSearchKind.search_invalid_start_menu:
-					JunkCleaner.Options.ScanUserProfiles = on;
+					JunkCleaner.Options.CleanStartMenu = on;
 					break;
 				case CleanupSearchKind.search_temporary_files:
 					JunkCleaner.Options.CleanTempFolder = on;
 					break;
 				case CleanupSearchKind.search_obsolete_files_in_Program_Files:
-					JunkCleaner.Options.CleanCommonAppData = on;
+					JunkCleaner.Options.CleanProgramFiles = on;
 					break;
 				case CleanupSearchKind.search_invalid_shortcuts:
 					JunkCleaner.Options.DeleteBrokenShortcuts = on;
