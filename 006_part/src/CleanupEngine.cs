@@ -45,18 +45,14 @@ public sealed partial class CleanupEngine
 		deleteRequested = (EventHandler<DeleteRequestArgs>)Delegate.Remove(deleteRequested, handler);
 	}
 
-	/// <summary>
-	/// Shares the Add name with the delete-request overload and is told apart only by the handler
-	/// type, so it subscribes to path reports.
-	/// </summary>
 	[MethodImpl(MethodImplOptions.Synchronized)]
-	public void AddDeleteRequestedHandler(EventHandler<PathReportArgs> handler)
+	public void AddPathReportedHandler(EventHandler<PathReportArgs> handler)
 	{
 		pathReported = (EventHandler<PathReportArgs>)Delegate.Combine(pathReported, handler);
 	}
 
 	[MethodImpl(MethodImplOptions.Synchronized)]
-	public void RemoveDeleteRequestedHandler(EventHandler<PathReportArgs> handler)
+	public void RemovePathReportedHandler(EventHandler<PathReportArgs> handler)
 	{
 		pathReported = (EventHandler<PathReportArgs>)Delegate.Remove(pathReported, handler);
 	}

@@ -86,7 +86,7 @@ public sealed class ScanDialog : Form
 		// Created after the masks are in place: the engine reads them once, when it is made.
 		CleanupEngine engine = new CleanupEngine();
 		engine.AddDeleteRequestedHandler(new EventHandler<DeleteRequestArgs>(AddFind));
-		engine.AddDeleteRequestedHandler(new EventHandler<PathReportArgs>(ShowPath));
+		engine.AddPathReportedHandler(new EventHandler<PathReportArgs>(ShowPath));
 		foreach (string drive in JunkCleaner.Options.IncludedPaths)
 		{
 			if (!cancelled)
