@@ -13,7 +13,7 @@ public sealed partial class CleanupEngine
 		{
 			if (new DupFinder::NameFilter(mask, true).em(Path.GetFileName(path)))
 			{
-				return !Session.ml.mp.Contains(path);
+				return !Session.Current.mp.Contains(path);
 			}
 		}
 		return false;

@@ -870,7 +870,7 @@ public sealed class MainForm : Form
         // With no saved drives, only the drive that holds the system directory is pre-checked,
         // matched by its first letter, compared case-insensitively. Otherwise the saved drives are
         // re-checked by their trimmed root names.
-        if (Session.ml.mr.Count == 0)
+        if (Session.Current.mr.Count == 0)
         {
             // Mono's SystemDirectory is empty; the separator then stands for the root drive.
             char ch = (Environment.SystemDirectory + Path.DirectorySeparatorChar).ToLower()[0];
@@ -887,7 +887,7 @@ public sealed class MainForm : Form
         {
             foreach (ListViewItem i in this.listView1.Items)
             {
-                if (Session.ml.mr.Contains(i.Text.Trim()))
+                if (Session.Current.mr.Contains(i.Text.Trim()))
                 {
                     i.Checked = true;
                     Application.DoEvents();
@@ -925,8 +925,8 @@ public sealed class MainForm : Form
     {
         // The deletion mode and target folder are copied from the session into the cleaner options
         // on every call, so changes made in the option dialogs apply to the next clean.
-        JunkCleaner.Options.DeleteMode = Session.ml.mq;
-        JunkCleaner.Options.MoveTargetFolder = Session.ml.ms;
+        JunkCleaner.Options.DeleteMode = Session.Current.mq;
+        JunkCleaner.Options.MoveTargetFolder = Session.Current.ms;
 
         if (MessageBox.Show(this, StringResources.ResolveString(-1199448762), StringResources.ResolveString(-1199448807), MessageBoxButtons.YesNo, MessageBoxIcon.Warning) == DialogResult.No)
         {
@@ -1348,10 +1348,10 @@ public sealed class MainForm : Form
         {
             return;
         }
-        Session.ml.mr.Clear();
+        Session.Current.mr.Clear();
         foreach (ListViewItem checkedItem in this.listView1.CheckedItems)
         {
-            Session.ml.mr.Add(new DupFinder::SerializableString(checkedItem.Text));
+            Session.Current.mr.Add(new DupFinder::SerializableString(checkedItem.Text));
         }
 
     }
@@ -1490,27 +1490,27 @@ public sealed class MainForm : Form
         string path = this.fileGrid.SelectedRows[0].Cells[2].Value.ToString();
         // A path that still exists as a file goes to the skip-files list, and a folder goes to the
         // skip-folders list. Duplicates are reported and not added again, and a path that no
-        // longer exists is only reported. Session.mt runs after an add, and any failure it raises
+        // longer exists is only reported. Session.Save runs after an add, and any failure it raises
         // is ignored.
         if (System.IO.File.Exists(path))
         {
-            JunkFilesCleaner.JunkSkipFiles skipFiles = Session.ml.mp;
+            JunkFilesCleaner.JunkSkipFiles skipFiles = Session.Current.mp;
             if (skipFiles.Contains(path))
             {
                 MessageBox.Show(this, StringResources.ResolveString(-1199456238), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Information);
                 return;
             }
-            Session.ml.mp.Add(new DupFinder::SerializableText(path));
+            Session.Current.mp.Add(new DupFinder::SerializableText(path));
             MessageBox.Show(this, StringResources.ResolveString(-1199450386), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Information);
         }
         else if (System.IO.Directory.Exists(path))
         {
-            if (Session.ml.mo.Contains(path))
+            if (Session.Current.mo.Contains(path))
             {
                 MessageBox.Show(this, StringResources.ResolveString(-1199456147), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Information);
                 return;
             }
-            Session.ml.mo.Add(new DupFinder::SerializableText(path));
+            Session.Current.mo.Add(new DupFinder::SerializableText(path));
             MessageBox.Show(this, StringResources.ResolveString(-1199450469), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Information);
         }
         else
@@ -1520,7 +1520,7 @@ public sealed class MainForm : Form
         }
         try
         {
-            Session.mt();
+            Session.Save();
         }
         catch
         {

@@ -21,7 +21,7 @@ internal static class OptionsLayout
 		form.AcceptButton = AddButton(form, "OK", size.Width - 170, size.Height - 33, delegate
 		{
 			save();
-			Session.mt();
+			Session.Save();
 			form.DialogResult = DialogResult.OK;
 			form.Close();
 		});
@@ -74,8 +74,8 @@ public sealed class FileMasksDialog : Form
 
 	public FileMasksDialog()
 	{
-		OptionsLayout.Frame(this, "File masks", new Size(420, 200), delegate { Session.ml.Masks = new ArrayList(masksList.Items); });
-		masksList = OptionsLayout.AddList(this, "Masks:", 10, Session.ml.Masks);
+		OptionsLayout.Frame(this, "File masks", new Size(420, 200), delegate { Session.Current.Masks = new ArrayList(masksList.Items); });
+		masksList = OptionsLayout.AddList(this, "Masks:", 10, Session.Current.Masks);
 		maskTextBox.SetBounds(10, 140, 310, 20);
 		Controls.Add(maskTextBox);
 		OptionsLayout.AddButton(this, "Add", 330, 138, delegate
@@ -110,9 +110,9 @@ public sealed class FileOptionsDialog : Form
 			buttons[i].SetBounds(10, 10 + i * 24, 300, 22);
 			Controls.Add(buttons[i]);
 		}
-		buttons[(int)Session.ml.mq].Checked = true;
+		buttons[(int)Session.Current.mq].Checked = true;
 		folderTextBox.SetBounds(10, 84, 310, 20);
-		folderTextBox.Text = Session.ml.ms;
+		folderTextBox.Text = Session.Current.ms;
 		Controls.Add(folderTextBox);
 		OptionsLayout.AddButton(this, "Browse...", 330, 82, delegate
 		{
@@ -126,8 +126,8 @@ public sealed class FileOptionsDialog : Form
 
 	private void Save()
 	{
-		Session.ml.mq = deleteRadioButton.Checked ? JunkDeleteType.Delete : moveRadioButton.Checked ? JunkDeleteType.MoveToFolder : JunkDeleteType.Recycle;
-		Session.ml.ms = folderTextBox.Text;
+		Session.Current.mq = deleteRadioButton.Checked ? JunkDeleteType.Delete : moveRadioButton.Checked ? JunkDeleteType.MoveToFolder : JunkDeleteType.Recycle;
+		Session.Current.ms = folderTextBox.Text;
 	}
 }
 
@@ -142,21 +142,21 @@ public sealed class SkipListsDialog : Form
 	public SkipListsDialog()
 	{
 		OptionsLayout.Frame(this, "Skip files and folders", new Size(420, 320), Save);
-		filesList = OptionsLayout.AddList(this, "Files:", 10, OptionsLayout.Texts(Session.ml.mp));
-		foldersList = OptionsLayout.AddList(this, "Folders:", 145, OptionsLayout.Texts(Session.ml.mo));
+		filesList = OptionsLayout.AddList(this, "Files:", 10, OptionsLayout.Texts(Session.Current.mp));
+		foldersList = OptionsLayout.AddList(this, "Folders:", 145, OptionsLayout.Texts(Session.Current.mo));
 	}
 
 	private void Save()
 	{
-		Session.ml.mp.Clear();
+		Session.Current.mp.Clear();
 		foreach (string file in filesList.Items)
 		{
-			Session.ml.mp.Add(new DupFinder::SerializableText(file));
+			Session.Current.mp.Add(new DupFinder::SerializableText(file));
 		}
-		Session.ml.mo.Clear();
+		Session.Current.mo.Clear();
 		foreach (string folder in foldersList.Items)
 		{
-			Session.ml.mo.Add(new DupFinder::SerializableText(folder));
+			Session.Current.mo.Add(new DupFinder::SerializableText(folder));
 		}
 	}
 }

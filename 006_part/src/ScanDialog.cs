@@ -49,7 +49,7 @@ public sealed class ScanDialog : Form
 				case CleanupSearchKind.search_by_custom_masks:
 					if (on)
 					{
-						JunkCleaner.Options.FileMasks.AddRange(Session.ml.Masks);
+						JunkCleaner.Options.FileMasks.AddRange(Session.Current.Masks);
 					}
 					break;
 				case CleanupSearchKind.search_invalid_start_menu:
@@ -78,7 +78,7 @@ public sealed class ScanDialog : Form
 					break;
 			}
 		}
-		foreach (DupFinder::SerializableText folder in Session.ml.mo)
+		foreach (DupFinder::SerializableText folder in Session.Current.mo)
 		{
 			JunkCleaner.Options.ExcludedPathParts.Add(folder.Text);
 		}

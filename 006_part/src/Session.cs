@@ -17,7 +17,7 @@ public sealed class Session
 	/// </summary>
 	private const string SessionFile = "JunkFilesCleaner.dat";
 
-	public static Session ml = Load();
+	public static Session Current = Load();
 
 	/// <summary>Skip folders.</summary>
 	public DupSkipFolders mo = new DupSkipFolders();
@@ -52,11 +52,11 @@ public sealed class Session
 		}
 	}
 
-	public static void mt()
+	public static void Save()
 	{
 		using (FileStream stream = File.Create(SessionFile))
 		{
-			new BinaryFormatter().Serialize(stream, ml);
+			new BinaryFormatter().Serialize(stream, Current);
 		}
 	}
 }

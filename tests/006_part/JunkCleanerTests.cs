@@ -44,7 +44,7 @@ public class JunkCleanerTests : IDisposable
 		Environment.SetEnvironmentVariable("HOME", root);
 		// The trial's first-run time is kept under this key: a key the tests made is removed again.
 		keyExisted = Registry.LocalMachine.OpenSubKey(Prerequisites.KeyPath) != null;
-		Session.ml = new Session();
+		Session.Current = new Session();
 		answerer.Tick += delegate
 		{
 			foreach (Form box in Application.OpenForms.Cast<Form>().Where(form => answers.ContainsKey(form.Text)).ToArray())
@@ -181,7 +181,7 @@ public class JunkCleanerTests : IDisposable
 	[InlineData(CleanupSearchKind.search_empty_folder, "emptyfolder")]
 	public void ScanListsExactlyTheJunkOfEachKind(CleanupSearchKind kind, string junk)
 	{
-		Session.ml.Masks.Add("*.TMP");
+		Session.Current.Masks.Add("*.TMP");
 		Write("junk.tmp", "junk");
 		Write("keep.txt", "keep");
 		Write("empty.dat", "");
@@ -227,7 +227,7 @@ public class JunkCleanerTests : IDisposable
 	[Fact]
 	public void SelectAndUnselectAllAndOne()
 	{
-		Session.ml.Masks.Add("*.tmp");
+		Session.Current.Masks.Add("*.tmp");
 		Write("a.tmp", "a");
 		Write("b.tmp", "b");
 		MainForm form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
@@ -250,9 +250,9 @@ public class JunkCleanerTests : IDisposable
 	[InlineData(JunkDeleteType.MoveToFolder)]
 	public void CleanRemovesTheCheckedJunkAndItsRows(JunkDeleteType deleteType)
 	{
-		Session.ml.Masks.Add("*.tmp");
-		Session.ml.mq = deleteType;
-		Session.ml.ms = Path.Combine(root, "moved");
+		Session.Current.Masks.Add("*.tmp");
+		Session.Current.mq = deleteType;
+		Session.Current.ms = Path.Combine(root, "moved");
 		Write("a.tmp", "a");
 		Write("b.tmp", "b");
 		Write("keep.txt", "keep");
@@ -262,7 +262,7 @@ public class JunkCleanerTests : IDisposable
 		Assert.Equal(new[] { "keep.txt" }, Directory.GetFiles(scan).Select(Path.GetFileName));
 		if (deleteType != JunkDeleteType.Delete)
 		{
-			string bin = deleteType == JunkDeleteType.Recycle ? Path.Combine(root, ".local/share/Trash/files") : Session.ml.ms;
+			string bin = deleteType == JunkDeleteType.Recycle ? Path.Combine(root, ".local/share/Trash/files") : Session.Current.ms;
 			Assert.Equal(2, Directory.GetFiles(bin).Length);
 		}
 	}
@@ -270,8 +270,8 @@ public class JunkCleanerTests : IDisposable
 	[Fact]
 	public void TrialCopyCleansAtMostFiveItemsAScan()
 	{
-		Session.ml.Masks.Add("*.tmp");
-		Session.ml.mq = JunkDeleteType.Delete;
+		Session.Current.Masks.Add("*.tmp");
+		Session.Current.mq = JunkDeleteType.Delete;
 		for (int i = 0; i < 7; i++)
 		{
 			Write(i + ".tmp", "junk");
@@ -286,7 +286,7 @@ public class JunkCleanerTests : IDisposable
 	[Fact]
 	public void OpenItemAndFolderAndSkippedItemsAreNotFoundAgain()
 	{
-		Session.ml.Masks.Add("*.tmp");
+		Session.Current.Masks.Add("*.tmp");
 		Write("a.tmp", "a");
 		Write("b.tmp", "b");
 		Directory.CreateDirectory(Path.Combine(scan, "emptyfolder"));
@@ -311,8 +311,8 @@ public class JunkCleanerTests : IDisposable
 	[Fact]
 	public void OptionDialogsChangeMasksDeleteModeAndSkipListsAndTheyPersist()
 	{
-		Session.ml.mp.Add(new DupFinder::SerializableText("/x/skipped.tmp"));
-		Session.ml.mo.Add(new DupFinder::SerializableText("/x/folder"));
+		Session.Current.mp.Add(new DupFinder::SerializableText("/x/skipped.tmp"));
+		Session.Current.mo.Add(new DupFinder::SerializableText("/x/folder"));
 		FileMasksDialog masks = new FileMasksDialog();
 		masks.Show();
 		masks.maskTextBox.Text = "*.bak";
@@ -330,12 +330,12 @@ public class JunkCleanerTests : IDisposable
 		Click(skipLists, "OK");
 
 		// Restart: the settings are loaded from the saved file again.
-		Session.ml = null;
+		Session.Current = null;
 		typeof(Session).TypeInitializer.Invoke(null, null);
-		Assert.Equal(new[] { "*.bak" }, Session.ml.Masks.Cast<string>());
-		Assert.Equal(JunkDeleteType.MoveToFolder, Session.ml.mq);
-		Assert.Equal("/x/moved", Session.ml.ms);
-		Assert.Equal(0, Session.ml.mp.Count);
-		Assert.True(Session.ml.mo.Contains("/x/folder"));
+		Assert.Equal(new[] { "*.bak" }, Session.Current.Masks.Cast<string>());
+		Assert.Equal(JunkDeleteType.MoveToFolder, Session.Current.mq);
+		Assert.Equal("/x/moved", Session.Current.ms);
+		Assert.Equal(0, Session.Current.mp.Count);
+		Assert.True(Session.Current.mo.Contains("/x/folder"));
 	}
 }
