@@ -833,7 +833,7 @@ public sealed class MainForm : Form
                 items[3] = n.DriveFormat;
 
                 // The formatted size strings are parsed back to numbers to get the free-space
-                // ratio. This relies on hp producing a value that Double.Parse accepts in the
+                // ratio. This relies on FormatGigabytes producing a value that Double.Parse accepts in the
                 // current culture. For example, 50 free out of 200 total gives 0.25, which the
                 // format string then renders.
                 var freeSpace = Double.Parse(DupFinder::DriveSpaceFormatter.FormatGigabytes(n.TotalFreeSpace));
@@ -979,7 +979,7 @@ public sealed class MainForm : Form
                 Application.DoEvents();
                 foreach (var item in items)
                 {
-                    // bz returns true when the progress dialog was cancelled, and that ends the
+                    // UpdateProgress returns true when the progress dialog was cancelled, and that ends the
                     // loop before the current item.
                     if (this.progressDialog.UpdateProgress(i, items.Count, StringResources.ResolveString(-1199451219) + item))
                     {
@@ -1032,7 +1032,7 @@ public sealed class MainForm : Form
             }
             else if (JunkCleaner.Options.DeleteMode == JunkFilesCleaner.JunkDeleteType.Recycle)
             {
-                // Before recycling, the user may confirm a call to CleanupService.cw. The fixed
+                // Before recycling, the user may confirm emptying the recycle bin first. The fixed
                 // three-second pause gives it time before the first file is touched.
                 if (MessageBox.Show(this, StringResources.ResolveString(-1199451305), StringResources.ResolveString(-1199451271), MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes)
                 {
@@ -1148,7 +1148,7 @@ public sealed class MainForm : Form
                             }
                             break;
                         }
-                        // MoveFolder is used for every item in this mode, whether the path is a
+                        // MoveDirectory is used for every item in this mode, whether the path is a
                         // file or a folder.
                         if (DupFinder::ShellFileOperation.MoveDirectory(item, JunkCleaner.Options.MoveTargetFolder, false, true) == 0)
                         {
@@ -1224,7 +1224,7 @@ public sealed class MainForm : Form
             return;
         }
         // The checked drive names are handed to the scan through Options.IncludedPaths. ScanDialog is
-        // modal, and nd, ne and nf are cleared only after it closes, so the scan sees the drives
+        // modal, and the three lists are cleared only after it closes, so the scan sees the drives
         // while the dialog is open and the next scan starts from empty lists.
         foreach (ListViewItem item in this.listView1.CheckedItems)
         {
@@ -1307,8 +1307,9 @@ public sealed class MainForm : Form
         ScanDialog.MainWindow = this;
         this.statusLabel.Text = StringResources.ResolveString(-1199450417) + DupFinder::AppInfo.GetProductName();
         this.LoadDrives();
-        // These three lists must exist before StartScan adds drive names to nd and clears ne and
-        // nf. Creating them here, after LoadDrives, keeps a scan from starting against null lists.
+        // These three lists must exist before StartScan adds drive names to IncludedPaths and clears
+        // FileMasks and ExcludedPathParts. Creating them here, after LoadDrives, keeps a scan from
+        // starting against null lists.
         JunkCleaner.Options.ExcludedPathParts = new System.Collections.ArrayList();
         JunkCleaner.Options.FileMasks = new System.Collections.ArrayList();
         JunkCleaner.Options.IncludedPaths = new System.Collections.ArrayList();
