@@ -13,9 +13,9 @@ public sealed class MainForm : Form
     private System.ComponentModel.IContainer components;
     private ToolStrip toolStrip1;
     private StatusStrip statusStrip1;
-    private ToolStripButton toolStripButton1;
-    private ToolStripButton toolStripButton3;
-    private ToolStripButton toolStripButton2;
+    private ToolStripButton selectAllButton;
+    private ToolStripButton unselectAllButton;
+    private ToolStripButton deleteSelectedButton;
     private ToolStripSeparator toolStripSeparator1;
     public ToolStripStatusLabel statusLabel;
     public ImageList driveIcons;
@@ -73,10 +73,10 @@ public sealed class MainForm : Form
         System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(MainForm));
         this.toolStrip1 = new System.Windows.Forms.ToolStrip();
         this.scanButton = new System.Windows.Forms.ToolStripButton();
-        this.toolStripButton2 = new System.Windows.Forms.ToolStripButton();
+        this.deleteSelectedButton = new System.Windows.Forms.ToolStripButton();
         this.toolStripSeparator1 = new System.Windows.Forms.ToolStripSeparator();
-        this.toolStripButton1 = new System.Windows.Forms.ToolStripButton();
-        this.toolStripButton3 = new System.Windows.Forms.ToolStripButton();
+        this.selectAllButton = new System.Windows.Forms.ToolStripButton();
+        this.unselectAllButton = new System.Windows.Forms.ToolStripButton();
         this.statusStrip1 = new System.Windows.Forms.StatusStrip();
         this.statusLabel = new System.Windows.Forms.ToolStripStatusLabel();
         this.driveIcons = new System.Windows.Forms.ImageList(this.components);
@@ -145,10 +145,10 @@ public sealed class MainForm : Form
         this.toolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden;
         this.toolStrip1.Items.AddRange(new System.Windows.Forms.ToolStripItem[] {
         this.scanButton,
-        this.toolStripButton2,
+        this.deleteSelectedButton,
         this.toolStripSeparator1,
-        this.toolStripButton1,
-        this.toolStripButton3});
+        this.selectAllButton,
+        this.unselectAllButton});
         this.toolStrip1.Location = new System.Drawing.Point(0, 24);
         this.toolStrip1.Name = StringResources.ResolveString(-1199455039);
         this.toolStrip1.Size = new System.Drawing.Size(817, 25);
@@ -164,37 +164,37 @@ public sealed class MainForm : Form
         this.scanButton.Text = StringResources.ResolveString(-1199454984);
         this.scanButton.Click += new System.EventHandler(this.ScanButton_Click);
         // 
-        // toolStripButton2
+        // deleteSelectedButton
         // 
-        this.toolStripButton2.Image = ((System.Drawing.Image)(resources.GetObject(StringResources.ResolveString(-1199455069))));
-        this.toolStripButton2.ImageTransparentColor = System.Drawing.Color.Magenta;
-        this.toolStripButton2.Name = StringResources.ResolveString(-1199455045);
-        this.toolStripButton2.Size = new System.Drawing.Size(233, 22);
-        this.toolStripButton2.Text = StringResources.ResolveString(-1199455159);
-        this.toolStripButton2.Click += new System.EventHandler(this.DeleteButton_Click);
+        this.deleteSelectedButton.Image = ((System.Drawing.Image)(resources.GetObject(StringResources.ResolveString(-1199455069))));
+        this.deleteSelectedButton.ImageTransparentColor = System.Drawing.Color.Magenta;
+        this.deleteSelectedButton.Name = StringResources.ResolveString(-1199455045);
+        this.deleteSelectedButton.Size = new System.Drawing.Size(233, 22);
+        this.deleteSelectedButton.Text = StringResources.ResolveString(-1199455159);
+        this.deleteSelectedButton.Click += new System.EventHandler(this.DeleteButton_Click);
         // 
         // toolStripSeparator1
         // 
         this.toolStripSeparator1.Name = StringResources.ResolveString(-1199455225);
         this.toolStripSeparator1.Size = new System.Drawing.Size(6, 25);
         // 
-        // toolStripButton1
+        // selectAllButton
         // 
-        this.toolStripButton1.Image = ((System.Drawing.Image)(resources.GetObject(StringResources.ResolveString(-1199455203))));
-        this.toolStripButton1.ImageTransparentColor = System.Drawing.Color.Magenta;
-        this.toolStripButton1.Name = StringResources.ResolveString(-1199455184);
-        this.toolStripButton1.Size = new System.Drawing.Size(185, 22);
-        this.toolStripButton1.Text = StringResources.ResolveString(-1199454771);
-        this.toolStripButton1.Click += new System.EventHandler(this.SelectAllButton_Click);
+        this.selectAllButton.Image = ((System.Drawing.Image)(resources.GetObject(StringResources.ResolveString(-1199455203))));
+        this.selectAllButton.ImageTransparentColor = System.Drawing.Color.Magenta;
+        this.selectAllButton.Name = StringResources.ResolveString(-1199455184);
+        this.selectAllButton.Size = new System.Drawing.Size(185, 22);
+        this.selectAllButton.Text = StringResources.ResolveString(-1199454771);
+        this.selectAllButton.Click += new System.EventHandler(this.SelectAllButton_Click);
         // 
-        // toolStripButton3
+        // unselectAllButton
         // 
-        this.toolStripButton3.Image = ((System.Drawing.Image)(resources.GetObject(StringResources.ResolveString(-1199454734))));
-        this.toolStripButton3.ImageTransparentColor = System.Drawing.Color.Magenta;
-        this.toolStripButton3.Name = StringResources.ResolveString(-1199454825);
-        this.toolStripButton3.Size = new System.Drawing.Size(198, 22);
-        this.toolStripButton3.Text = StringResources.ResolveString(-1199454802);
-        this.toolStripButton3.Click += new System.EventHandler(this.UnselectAllButton_Click);
+        this.unselectAllButton.Image = ((System.Drawing.Image)(resources.GetObject(StringResources.ResolveString(-1199454734))));
+        this.unselectAllButton.ImageTransparentColor = System.Drawing.Color.Magenta;
+        this.unselectAllButton.Name = StringResources.ResolveString(-1199454825);
+        this.unselectAllButton.Size = new System.Drawing.Size(198, 22);
+        this.unselectAllButton.Text = StringResources.ResolveString(-1199454802);
+        this.unselectAllButton.Click += new System.EventHandler(this.UnselectAllButton_Click);
         // 
         // statusStrip1
         // 
@@ -709,9 +709,9 @@ public sealed class MainForm : Form
         this.initialFormWidth = this.Width;
         this.initialColumnWidth = this.fileGrid.Columns[2].Width;
         this.scanButton.Image = this.scanMenuItem.Image = Resources2.GetIconResource15().ToBitmap();
-        this.toolStripButton1.Image = this.selectAllMenuItem.Image = this.selectItemMenuItem.Image = Resources2.GetIconResource16().ToBitmap();
-        this.toolStripButton3.Image = this.unselectAllMenuItem.Image = this.unselectItemMenuItem.Image = Resources2.GetIconResource07().ToBitmap();
-        this.toolStripButton2.Image = this.deleteSelectedMenuItem.Image = this.deleteItemMenuItem.Image = Resources2.GetIconResource06().ToBitmap();
+        this.selectAllButton.Image = this.selectAllMenuItem.Image = this.selectItemMenuItem.Image = Resources2.GetIconResource16().ToBitmap();
+        this.unselectAllButton.Image = this.unselectAllMenuItem.Image = this.unselectItemMenuItem.Image = Resources2.GetIconResource07().ToBitmap();
+        this.deleteSelectedButton.Image = this.deleteSelectedMenuItem.Image = this.deleteItemMenuItem.Image = Resources2.GetIconResource06().ToBitmap();
 
         this.freeUpMenuItem.Image = Resources2.GetIconResource09().ToBitmap();
         this.aboutMenuItem.Image = Resources2.GetIconResource01().ToBitmap();
@@ -1257,28 +1257,28 @@ public sealed class MainForm : Form
         // selection enables all three. The delete commands need at least one checked row.
         if (totalItems == 0)
         {
-            this.toolStripButton1.Enabled = this.selectAllMenuItem.Enabled = false;
-            this.toolStripButton3.Enabled = this.unselectAllMenuItem.Enabled = false;
-            this.toolStripButton2.Enabled = this.deleteSelectedMenuItem.Enabled = false;
+            this.selectAllButton.Enabled = this.selectAllMenuItem.Enabled = false;
+            this.unselectAllButton.Enabled = this.unselectAllMenuItem.Enabled = false;
+            this.deleteSelectedButton.Enabled = this.deleteSelectedMenuItem.Enabled = false;
             return;
         }
         if (i == 0)
         {
-            this.toolStripButton1.Enabled = this.selectAllMenuItem.Enabled = true;
-            this.toolStripButton3.Enabled = this.unselectAllMenuItem.Enabled = false;
-            this.toolStripButton2.Enabled = this.deleteSelectedMenuItem.Enabled = false;
+            this.selectAllButton.Enabled = this.selectAllMenuItem.Enabled = true;
+            this.unselectAllButton.Enabled = this.unselectAllMenuItem.Enabled = false;
+            this.deleteSelectedButton.Enabled = this.deleteSelectedMenuItem.Enabled = false;
             return;
         }
         if (totalItems == i)
         {
-            this.toolStripButton1.Enabled = this.selectAllMenuItem.Enabled = false;
-            this.toolStripButton3.Enabled = this.unselectAllMenuItem.Enabled = true;
-            this.toolStripButton2.Enabled = this.deleteSelectedMenuItem.Enabled = true;
+            this.selectAllButton.Enabled = this.selectAllMenuItem.Enabled = false;
+            this.unselectAllButton.Enabled = this.unselectAllMenuItem.Enabled = true;
+            this.deleteSelectedButton.Enabled = this.deleteSelectedMenuItem.Enabled = true;
             return;
         }
-        this.toolStripButton1.Enabled = this.selectAllMenuItem.Enabled = true;
-        this.toolStripButton3.Enabled = this.unselectAllMenuItem.Enabled = true;
-        this.toolStripButton2.Enabled = this.deleteSelectedMenuItem.Enabled = true;
+        this.selectAllButton.Enabled = this.selectAllMenuItem.Enabled = true;
+        this.unselectAllButton.Enabled = this.unselectAllMenuItem.Enabled = true;
+        this.deleteSelectedButton.Enabled = this.deleteSelectedMenuItem.Enabled = true;
     }
     private void MainForm_Load(object sender, EventArgs e)
     {

@@ -233,13 +233,13 @@ public class JunkCleanerTests : IDisposable
 		MainForm form = Scan(Open(), CleanupSearchKind.search_by_custom_masks);
 		Call(form, "UnselectAllButton_Click");
 		Assert.Equal(new[] { false, false }, Checks(form));
-		Assert.False(Field<ToolStripButton>(form, "toolStripButton2").Enabled);
+		Assert.False(Field<ToolStripButton>(form, "deleteSelectedButton").Enabled);
 		form.fileGrid.Rows[1].Selected = true;
 		Call(form, "SelectItemMenuItem_Click");
 		Assert.Equal(new[] { false, true }, Checks(form));
 		Call(form, "SelectAllMenuItem_Click");
 		Assert.Equal(new[] { true, true }, Checks(form));
-		Assert.False(Field<ToolStripButton>(form, "toolStripButton1").Enabled);
+		Assert.False(Field<ToolStripButton>(form, "selectAllButton").Enabled);
 		Call(form, "UnselectItemMenuItem_Click");
 		Assert.Equal(new[] { true, false }, Checks(form));
 	}
