@@ -43,7 +43,7 @@ public sealed class MainForm : Form
     private SplitContainer mainSplitContainer;
     private SplitContainer rightSplitContainer;
     public DataGridView fileGrid;
-    private ListView listView1;
+    private ListView driveList;
     private ColumnHeader columnHeader1;
     private ColumnHeader columnHeader2;
     private ColumnHeader columnHeader3;
@@ -112,7 +112,7 @@ public sealed class MainForm : Form
         this.scanTree = new System.Windows.Forms.TreeView();
         this.selectOptionsButton = new System.Windows.Forms.Button();
         this.rightSplitContainer = new System.Windows.Forms.SplitContainer();
-        this.listView1 = new System.Windows.Forms.ListView();
+        this.driveList = new System.Windows.Forms.ListView();
         this.columnHeader1 = new System.Windows.Forms.ColumnHeader();
         this.columnHeader2 = new System.Windows.Forms.ColumnHeader();
         this.columnHeader3 = new System.Windows.Forms.ColumnHeader();
@@ -479,7 +479,7 @@ public sealed class MainForm : Form
         // 
         // rightSplitContainer.Panel1
         // 
-        this.rightSplitContainer.Panel1.Controls.Add(this.listView1);
+        this.rightSplitContainer.Panel1.Controls.Add(this.driveList);
         this.rightSplitContainer.Panel1.Controls.Add(this.selectDrivesButton);
         // 
         // rightSplitContainer.Panel2
@@ -490,27 +490,27 @@ public sealed class MainForm : Form
         this.rightSplitContainer.SplitterDistance = 126;
         this.rightSplitContainer.TabIndex = 0;
         // 
-        // listView1
+        // driveList
         // 
-        this.listView1.CheckBoxes = true;
-        this.listView1.Columns.AddRange(new System.Windows.Forms.ColumnHeader[] {
+        this.driveList.CheckBoxes = true;
+        this.driveList.Columns.AddRange(new System.Windows.Forms.ColumnHeader[] {
         this.columnHeader1,
         this.columnHeader2,
         this.columnHeader3,
         this.columnHeader4,
         this.columnHeader5,
         this.columnHeader6});
-        this.listView1.Dock = System.Windows.Forms.DockStyle.Fill;
-        this.listView1.FullRowSelect = true;
-        this.listView1.Location = new System.Drawing.Point(0, 23);
-        this.listView1.MultiSelect = false;
-        this.listView1.Name = StringResources.ResolveString(-1199448547);
-        this.listView1.Size = new System.Drawing.Size(556, 101);
-        this.listView1.SmallImageList = this.driveIcons;
-        this.listView1.TabIndex = 5;
-        this.listView1.UseCompatibleStateImageBehavior = false;
-        this.listView1.View = System.Windows.Forms.View.Details;
-        this.listView1.ItemChecked += new System.Windows.Forms.ItemCheckedEventHandler(this.DriveList_ItemChecked);
+        this.driveList.Dock = System.Windows.Forms.DockStyle.Fill;
+        this.driveList.FullRowSelect = true;
+        this.driveList.Location = new System.Drawing.Point(0, 23);
+        this.driveList.MultiSelect = false;
+        this.driveList.Name = StringResources.ResolveString(-1199448547);
+        this.driveList.Size = new System.Drawing.Size(556, 101);
+        this.driveList.SmallImageList = this.driveIcons;
+        this.driveList.TabIndex = 5;
+        this.driveList.UseCompatibleStateImageBehavior = false;
+        this.driveList.View = System.Windows.Forms.View.Details;
+        this.driveList.ItemChecked += new System.Windows.Forms.ItemCheckedEventHandler(this.DriveList_ItemChecked);
         // 
         // columnHeader1
         // 
@@ -814,8 +814,8 @@ public sealed class MainForm : Form
         // the checks below are restored. It must stay true until after every item's Checked state
         // is set.
         loadingDrives = true;
-        this.listView1.Items.Clear();
-        this.listView1.BeginUpdate();
+        this.driveList.Items.Clear();
+        this.driveList.BeginUpdate();
         foreach (var n in DriveInfo.GetDrives())
         {
             // Only ready fixed and removable drives are listed. Network, optical and RAM drives,
@@ -857,15 +857,15 @@ public sealed class MainForm : Form
                 catch
                 {
                 }
-                this.listView1.Items.Add(i);
+                this.driveList.Items.Add(i);
                 Application.DoEvents();
             }
 
             Application.DoEvents();
         }
-        if (this.listView1.Items.Count > 0)
+        if (this.driveList.Items.Count > 0)
         {
-            this.listView1.SelectedIndices.Add(0);
+            this.driveList.SelectedIndices.Add(0);
         }
         // With no saved drives, only the drive that holds the system directory is pre-checked,
         // matched by its first letter, compared case-insensitively. Otherwise the saved drives are
@@ -874,7 +874,7 @@ public sealed class MainForm : Form
         {
             // Mono's SystemDirectory is empty; the separator then stands for the root drive.
             char ch = (Environment.SystemDirectory + Path.DirectorySeparatorChar).ToLower()[0];
-            foreach (ListViewItem i in this.listView1.Items)
+            foreach (ListViewItem i in this.driveList.Items)
             {
                 if (i.Text.ToLower()[0] == ch)
                 {
@@ -885,7 +885,7 @@ public sealed class MainForm : Form
         }
         else
         {
-            foreach (ListViewItem i in this.listView1.Items)
+            foreach (ListViewItem i in this.driveList.Items)
             {
                 if (Session.Current.mr.Contains(i.Text.Trim()))
                 {
@@ -895,7 +895,7 @@ public sealed class MainForm : Form
                 Application.DoEvents();
             }
         }
-        this.listView1.EndUpdate();
+        this.driveList.EndUpdate();
         loadingDrives = false;
     }
     private void SetAllChecked(bool isChecked)
@@ -1204,7 +1204,7 @@ public sealed class MainForm : Form
         this.clearedCount = 0;
         // A scan needs at least one checked drive and at least one checked option. The root's own
         // check is not consulted.
-        if (this.listView1.CheckedItems.Count == 0)
+        if (this.driveList.CheckedItems.Count == 0)
         {
             MessageBox.Show(this, StringResources.ResolveString(-1199451678), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
             return;
@@ -1226,7 +1226,7 @@ public sealed class MainForm : Form
         // The checked drive names are handed to the scan through Options.IncludedPaths. ScanDialog is
         // modal, and the three lists are cleared only after it closes, so the scan sees the drives
         // while the dialog is open and the next scan starts from empty lists.
-        foreach (ListViewItem item in this.listView1.CheckedItems)
+        foreach (ListViewItem item in this.driveList.CheckedItems)
         {
             JunkCleaner.Options.IncludedPaths.Add(item.Text);
         }
@@ -1350,7 +1350,7 @@ public sealed class MainForm : Form
             return;
         }
         Session.Current.mr.Clear();
-        foreach (ListViewItem checkedItem in this.listView1.CheckedItems)
+        foreach (ListViewItem checkedItem in this.driveList.CheckedItems)
         {
             Session.Current.mr.Add(new DupFinder::SerializableString(checkedItem.Text));
         }

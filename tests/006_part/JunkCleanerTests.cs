@@ -102,7 +102,7 @@ public class JunkCleanerTests : IDisposable
 	/// </summary>
 	private MainForm Scan(MainForm form, params CleanupSearchKind[] kinds)
 	{
-		ListView drives = Field<ListView>(form, "listView1");
+		ListView drives = Field<ListView>(form, "driveList");
 		foreach (ListViewItem drive in drives.Items)
 		{
 			drive.Checked = false;
@@ -135,7 +135,7 @@ public class JunkCleanerTests : IDisposable
 	public void StartListsTheDrivesAndAnExpiredTrialExits()
 	{
 		MainForm form = Open();
-		ListView drives = Field<ListView>(form, "listView1");
+		ListView drives = Field<ListView>(form, "driveList");
 		Assert.NotEmpty(drives.Items);
 		// With no saved drives the root drive is checked.
 		Assert.True(drives.Items.Cast<ListViewItem>().Single(drive => drive.Text == "/").Checked);
