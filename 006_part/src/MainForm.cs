@@ -708,20 +708,20 @@ public sealed class MainForm : Form
         this.Icon = Resources2.GetFormIcon();
         this.initialFormWidth = this.Width;
         this.initialColumnWidth = this.fileGrid.Columns[2].Width;
-        this.scanButton.Image = this.scanMenuItem.Image = Resources2.GetIconResource15().ToBitmap();
-        this.selectAllButton.Image = this.selectAllMenuItem.Image = this.selectItemMenuItem.Image = Resources2.GetIconResource16().ToBitmap();
-        this.unselectAllButton.Image = this.unselectAllMenuItem.Image = this.unselectItemMenuItem.Image = Resources2.GetIconResource07().ToBitmap();
-        this.deleteSelectedButton.Image = this.deleteSelectedMenuItem.Image = this.deleteItemMenuItem.Image = Resources2.GetIconResource06().ToBitmap();
+        this.scanButton.Image = this.scanMenuItem.Image = Resources2.GetScanIcon().ToBitmap();
+        this.selectAllButton.Image = this.selectAllMenuItem.Image = this.selectItemMenuItem.Image = Resources2.GetSelectIcon().ToBitmap();
+        this.unselectAllButton.Image = this.unselectAllMenuItem.Image = this.unselectItemMenuItem.Image = Resources2.GetUnselectIcon().ToBitmap();
+        this.deleteSelectedButton.Image = this.deleteSelectedMenuItem.Image = this.deleteItemMenuItem.Image = Resources2.GetDeleteIcon().ToBitmap();
 
-        this.freeUpMenuItem.Image = Resources2.GetIconResource09().ToBitmap();
-        this.aboutMenuItem.Image = Resources2.GetIconResource01().ToBitmap();
-        this.exitMenuItem.Image = Resources2.GetIconResource04().ToBitmap();
-        this.openItemMenuItem.Image = Resources2.GetIconResource11().ToBitmap();
-        this.openLocationMenuItem.Image = Resources2.GetIconResource13().ToBitmap();
-        this.addToSkipMenuItem.Image = Resources2.GetIconResource02().ToBitmap();
-        this.fileOptionsMenuItem.Image = Resources2.GetIconResource18().ToBitmap();
-        this.skipOptionsMenuItem.Image = Resources2.GetIconResource10().ToBitmap();
-        this.fileMasksMenuItem.Image = Resources2.GetIconResource05().ToBitmap();
+        this.freeUpMenuItem.Image = Resources2.GetFreeUpIcon().ToBitmap();
+        this.aboutMenuItem.Image = Resources2.GetAboutIcon().ToBitmap();
+        this.exitMenuItem.Image = Resources2.GetExitIcon().ToBitmap();
+        this.openItemMenuItem.Image = Resources2.GetOpenIcon().ToBitmap();
+        this.openLocationMenuItem.Image = Resources2.GetOpenLocationIcon().ToBitmap();
+        this.addToSkipMenuItem.Image = Resources2.GetAddToSkipIcon().ToBitmap();
+        this.fileOptionsMenuItem.Image = Resources2.GetFileOptionsIcon().ToBitmap();
+        this.skipOptionsMenuItem.Image = Resources2.GetSkipOptionsIcon().ToBitmap();
+        this.fileMasksMenuItem.Image = Resources2.GetFileMasksIcon().ToBitmap();
 
         TreeNode root = new TreeNode(StringResources.ResolveString(-1199448894));
         root.Nodes.Add(this.CreateOptionNode(StringResources.ResolveString(-1199448860), CleanupSearchKind.search_by_custom_masks));

@@ -18,67 +18,67 @@ internal static class Resources2
 		return GetIcon("FormIcon");
 	}
 
-	public static Icon GetIconResource01()
+	public static Icon GetAboutIcon()
 	{
 		return GetIcon("IconResource01");
 	}
 
-	public static Icon GetIconResource02()
+	public static Icon GetAddToSkipIcon()
 	{
 		return GetIcon("IconResource02");
 	}
 
-	public static Icon GetIconResource04()
+	public static Icon GetExitIcon()
 	{
 		return GetIcon("IconResource04");
 	}
 
-	public static Icon GetIconResource05()
+	public static Icon GetFileMasksIcon()
 	{
 		return GetIcon("IconResource05");
 	}
 
-	public static Icon GetIconResource06()
+	public static Icon GetDeleteIcon()
 	{
 		return GetIcon("IconResource06");
 	}
 
-	public static Icon GetIconResource07()
+	public static Icon GetUnselectIcon()
 	{
 		return GetIcon("IconResource07");
 	}
 
-	public static Icon GetIconResource09()
+	public static Icon GetFreeUpIcon()
 	{
 		return GetIcon("IconResource09");
 	}
 
-	public static Icon GetIconResource10()
+	public static Icon GetSkipOptionsIcon()
 	{
 		return GetIcon("IconResource10");
 	}
 
-	public static Icon GetIconResource11()
+	public static Icon GetOpenIcon()
 	{
 		return GetIcon("IconResource11");
 	}
 
-	public static Icon GetIconResource13()
+	public static Icon GetOpenLocationIcon()
 	{
 		return GetIcon("IconResource13");
 	}
 
-	public static Icon GetIconResource15()
+	public static Icon GetScanIcon()
 	{
 		return GetIcon("IconResource15");
 	}
 
-	public static Icon GetIconResource16()
+	public static Icon GetSelectIcon()
 	{
 		return GetIcon("IconResource16");
 	}
 
-	public static Icon GetIconResource18()
+	public static Icon GetFileOptionsIcon()
 	{
 		return GetIcon("IconResource18");
 	}
