@@ -1530,17 +1530,17 @@ public sealed class MainForm : Form
     private void FileMasksMenuItem_Click(object sender, EventArgs e)
     {
         FileMasksDialog fileMaskDialog = new FileMasksDialog();
-        DialogResult result = fileMaskDialog.ShowDialog(this);
+        fileMaskDialog.ShowDialog(this);
     }
     private void FileOptionsMenuItem_Click(object sender, EventArgs e)
     {
         FileOptionsDialog fileOptionDialog = new FileOptionsDialog();
-        DialogResult result = fileOptionDialog.ShowDialog(this);
+        fileOptionDialog.ShowDialog(this);
     }
     private void SkipOptionsMenuItem_Click(object sender, EventArgs e)
     {
         SkipListsDialog skipFileDialog = new SkipListsDialog();
-        DialogResult result = skipFileDialog.ShowDialog(this);
+        skipFileDialog.ShowDialog(this);
     }
     private void FreeUpMenuItem_Click(object sender, EventArgs e)
     {
@@ -1563,6 +1563,6 @@ public sealed class MainForm : Form
     private void AboutMenuItem_Click(object sender, EventArgs e)
     {
         AboutDialog aboutDialog = new AboutDialog();
-        DialogResult result = aboutDialog.ShowDialog(this);
+        aboutDialog.ShowDialog(this);
     }
 }
