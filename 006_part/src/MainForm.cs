@@ -768,16 +768,16 @@ public sealed class MainForm : Form
             }
             else
             {
-                bool flag = true;
+                bool allChecked = true;
                 foreach (TreeNode node in scanTree.Nodes[0].Nodes)
                 {
                     if (node.Checked == false)
                     {
-                        flag = false;
+                        allChecked = false;
                         break;
                     }
                 }
-                scanTree.Nodes[0].Checked = flag;
+                scanTree.Nodes[0].Checked = allChecked;
             }
         }
         finally
@@ -1209,16 +1209,16 @@ public sealed class MainForm : Form
             MessageBox.Show(this, StringResources.ResolveString(-1199451678), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
             return;
         }
-        bool flag = false;
+        bool anyChecked = false;
         foreach (TreeNode node in scanTree.Nodes[0].Nodes)
         {
             if (node.Checked == true)
             {
-                flag = true;
+                anyChecked = true;
                 break;
             }
         }
-        if (flag == false)
+        if (anyChecked == false)
         {
             MessageBox.Show(this, StringResources.ResolveString(-1199451754), StringResources.ResolveString(-1199453422), MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
             return;
@@ -1452,9 +1452,9 @@ public sealed class MainForm : Form
     /// </summary>
     private void DeleteItemMenuItem_Click(object sender, EventArgs e)
     {
-        string fExe = this.fileGrid.SelectedRows[0].Cells[2].Value.ToString();
+        string path = this.fileGrid.SelectedRows[0].Cells[2].Value.ToString();
         List<String> items = new List<string>();
-        items.Add(fExe);
+        items.Add(path);
         CleanItems(items);
         UpdateCommandStates();
     }
