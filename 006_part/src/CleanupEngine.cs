@@ -355,9 +355,9 @@ public sealed partial class CleanupEngine
 	{
 		try
 		{
-			string startMenu = Directory.GetParent(Environment.GetFolderPath(Environment.SpecialFolder.Programs).ToString()).ToString();
+			string startMenu = Directory.GetParent(Environment.GetFolderPath(Environment.SpecialFolder.Programs)).ToString();
 			RemoveEmptyMenuFolders(Directory.GetDirectories(startMenu));
-			string programs = Environment.GetFolderPath(Environment.SpecialFolder.Programs).ToString();
+			string programs = Environment.GetFolderPath(Environment.SpecialFolder.Programs);
 			RemoveEmptyMenuFolders(Directory.GetDirectories(programs));
 			string commonStartMenu;
 			string commonPrograms;
@@ -582,7 +582,7 @@ public sealed partial class CleanupEngine
 	{
 		try
 		{
-			string programFiles = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString();
+			string programFiles = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles);
 			foreach (string folder in Directory.GetDirectories(programFiles))
 			{
 				string folderName = Path.GetFileName(folder).ToLower();
