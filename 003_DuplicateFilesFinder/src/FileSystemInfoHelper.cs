@@ -78,8 +78,8 @@ public sealed class FileSystemInfoHelper
     // A name matching either filter is never excluded, and its attributes are not read.
     NameFilter firstFilter = new NameFilter("yy", true);
     NameFilter secondFilter = new NameFilter("zz", true);
-    bool firstMatch = firstFilter.em(Path.GetFileName(path).ToLower());
-    bool secondMatch = secondFilter.em(Path.GetFileName(path).ToLower());
+    bool firstMatch = firstFilter.IsMatch(Path.GetFileName(path).ToLower());
+    bool secondMatch = secondFilter.IsMatch(Path.GetFileName(path).ToLower());
     if (firstMatch || secondMatch)
       return false;
     FileSystemInfoHelper.directoryInfo = new DirectoryInfo(path);

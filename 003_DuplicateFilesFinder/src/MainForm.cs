@@ -179,7 +179,7 @@ public sealed class MainForm : Form
 		{
 			foreach (string file in Directory.GetFiles(folder))
 			{
-				if (FileSystemInfoHelper.IsSystemFileName(file) || masks != null && !masks.Exists(mask => mask.em(Path.GetFileName(file))))
+				if (FileSystemInfoHelper.IsSystemFileName(file) || masks != null && !masks.Exists(mask => mask.IsMatch(Path.GetFileName(file))))
 				{
 					continue;
 				}

@@ -14,7 +14,7 @@ public sealed class NameFilter
 		regex = new Regex(expression, ignoreCase ? RegexOptions.IgnoreCase : RegexOptions.None);
 	}
 
-	public bool em(string name)
+	public bool IsMatch(string name)
 	{
 		return regex.IsMatch(name);
 	}

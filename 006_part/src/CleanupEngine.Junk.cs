@@ -11,7 +11,7 @@ public sealed partial class CleanupEngine
 	{
 		foreach (string mask in JunkCleaner.Options.FileMasks)
 		{
-			if (new DupFinder::NameFilter(mask, true).em(Path.GetFileName(path)))
+			if (new DupFinder::NameFilter(mask, true).IsMatch(Path.GetFileName(path)))
 			{
 				return !Session.Current.mp.Contains(path);
 			}

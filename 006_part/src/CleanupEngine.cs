@@ -267,7 +267,7 @@ public sealed partial class CleanupEngine
 				// The matcher is rebuilt for each pattern and each path; a pattern that throws is
 				// ignored and the next one is tried.
 				DupFinder::NameFilter matcher = new DupFinder::NameFilter(pattern.ToLower(), true);
-				if (matcher.em(Path.GetFileName(path).ToLower()))
+				if (matcher.IsMatch(Path.GetFileName(path).ToLower()))
 				{
 					return true;
 				}
