@@ -14,7 +14,7 @@ public enum ShellIconFlags
 /// Icon size flags that callers OR onto the SHGetFileInfo flags.
 /// </summary>
 [Flags]
-public enum FileAttributeFlags
+public enum IconSizeFlags
 {
 	LargeIcon = 0,
 	SmallIcon = 1

@@ -114,7 +114,7 @@ public sealed partial class NativeIcons
         return null;
     }
 
-    public static Icon GetShellFileIcon(string Path, FileAttributeFlags attributeFlags, string DestinationSave)
+    public static Icon GetShellFileIcon(string Path, IconSizeFlags attributeFlags, string DestinationSave)
     {
         try
         {

@@ -850,7 +850,7 @@ public sealed class MainForm : Form
                     // Icon lookup failures leave the item without an image and do not stop the
                     // listing. The image index is the last one added to driveIcons, which is never
                     // cleared, so icons build up across reloads while the indexes stay valid.
-                    var icon = DupFinder::NativeIcons.GetShellFileIcon(items[0], DupFinder::FileAttributeFlags.SmallIcon, string.Empty);
+                    var icon = DupFinder::NativeIcons.GetShellFileIcon(items[0], DupFinder::IconSizeFlags.SmallIcon, string.Empty);
                     this.driveIcons.Images.Add(icon);
                     i.ImageIndex = this.driveIcons.Images.Count - 1;
                 }
