@@ -17,7 +17,7 @@ Partial Public NotInheritable Class ProgressDialogHost
     ''' <summary>
     ''' Sets the dialog's title.
     ''' </summary>
-    Public Sub ca(ByVal title As String)
+    Public Sub SetTitle(ByVal title As String)
         _title = title
         _dialog.SetTitle(title)
     End Sub
@@ -25,7 +25,7 @@ Partial Public NotInheritable Class ProgressDialogHost
     ''' <summary>
     ''' Sets the text on the dialog's first line.
     ''' </summary>
-    Public Sub cb(ByVal text As String)
+    Public Sub SetText(ByVal text As String)
         _text = text
         _dialog.SetLine(1, text, 0, IntPtr.Zero)
     End Sub
@@ -33,7 +33,7 @@ Partial Public NotInheritable Class ProgressDialogHost
     ''' <summary>
     ''' Sets the message shown once the user cancels.
     ''' </summary>
-    Public Sub cd(ByVal message As String)
+    Public Sub SetCancelMessage(ByVal message As String)
         _cancelMessage = message
         _dialog.SetCancelMsg(message, IntPtr.Zero)
     End Sub

@@ -20,9 +20,9 @@ Partial Public NotInheritable Class ProgressDialogHost
 #Region " Methods "
     Public Sub New()
         _dialog = New ProgressDialogClass
-        ca(StringDecoder.pr(-434024839))
-        cb(StringDecoder.pr(-434028157))
-        cd(StringDecoder.pr(-434028140))
+        SetTitle(StringDecoder.pr(-434024839))
+        SetText(StringDecoder.pr(-434028157))
+        SetCancelMessage(StringDecoder.pr(-434028140))
     End Sub
     Private Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Integer
     Private Declare Function FreeLibrary Lib "kernel32" (ByVal hLibModule As Integer) As Integer

@@ -76,9 +76,9 @@ Public Class PartTests
     <Fact>
     Public Sub ProgressDialog_TakesTitleTextAndCancelMessage_AndDisposes()
         Dim host As New ProgressDialogHost()
-        host.ca("Title")
-        host.cb("Line")
-        host.cd("Cancelled")
+        host.SetTitle("Title")
+        host.SetText("Line")
+        host.SetCancelMessage("Cancelled")
         Dim dialog As Form = CType(GetType(ProgressDialogHost).GetField("_dialog", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(host), Form)
         Assert.Equal("Title", dialog.Text)
         Assert.Contains("Line", dialog.Controls.OfType(Of Label)().Select(Function(l) l.Text))
