@@ -2,11 +2,11 @@ Public NotInheritable Class AppVersionInfo
 
     Private Shared _versionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetEntryAssembly().Location)
 
-    Public Shared Function bk() As String
+    Public Shared Function GetCompanyName() As String
         Return _versionInfo.CompanyName
     End Function
 
-    Public Shared Function bl() As String
+    Public Shared Function GetProductName() As String
         Return _versionInfo.ProductName
     End Function
 

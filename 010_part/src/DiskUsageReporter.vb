@@ -83,7 +83,7 @@ Friend Module DiskUsageReporter
     End Class
 
     Public NotInheritable Class UserSettingsStore
-        Private Shared _settingsKey As RegistryKey = Registry.CurrentUser.OpenSubKey(StringDecoder.pr(-434028457) & AppVersionInfo.bk() & StringDecoder.pr(-434028084) & AppVersionInfo.bl(), True)
+        Private Shared _settingsKey As RegistryKey = Registry.CurrentUser.OpenSubKey(StringDecoder.pr(-434028457) & AppVersionInfo.GetCompanyName() & StringDecoder.pr(-434028084) & AppVersionInfo.GetProductName(), True)
     End Class
 
     Public NotInheritable Class ReservedTwo
