@@ -1,6 +1,6 @@
 ''' <summary>
-''' Host window of the favorites viewer: shows MainForm2 inside it, with the status text and
-''' progress bar that MainForm2 drives through MainForm2.Status.
+''' Host window of the favorites viewer: shows FavoritesViewer inside it, with the status text and
+''' progress bar that FavoritesViewer drives through FavoritesViewer.Status.
 ''' </summary>
 Public NotInheritable Class MainWindow
     Inherits System.Windows.Forms.Form
@@ -9,7 +9,7 @@ Public NotInheritable Class MainWindow
     Public ProgressBarCur As ToolStripProgressBar
     Private StatusBar As StatusStrip
     Private MainMenu As MenuStrip
-    Private Viewer As MainForm2
+    Private Viewer As FavoritesViewer
 
     Public Sub New()
         Me.LabelCurProcess = New ToolStripStatusLabel("Idle")
@@ -22,8 +22,8 @@ Public NotInheritable Class MainWindow
         Me.MainMenu.Items.Add("Add-ons", Nothing, AddressOf Me.AddOns_Click)
         Me.MainMenu.Items.Add("About", Nothing, AddressOf Me.About_Click)
         Me.Text = "IE Manager"
-        MainForm2.Status = Me
-        Me.Viewer = New MainForm2()
+        FavoritesViewer.Status = Me
+        Me.Viewer = New FavoritesViewer()
         Me.Viewer.TopLevel = False
         Me.ClientSize = New System.Drawing.Size(Me.Viewer.Width, Me.Viewer.Height + Me.MainMenu.Height + Me.StatusBar.Height)
         Me.Viewer.Dock = DockStyle.Fill

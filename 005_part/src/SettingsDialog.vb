@@ -12,7 +12,7 @@ Public NotInheritable Class SettingsDialog
     Public Sub New()
         Me.nudThreads = New NumericUpDown() With {.Minimum = 1, .Maximum = 255, .Value = MaxThreads, .Location = New System.Drawing.Point(160, 12)}
         Me.cbxRunMode = New ComboBox() With {.DropDownStyle = ComboBoxStyle.DropDownList, .Location = New System.Drawing.Point(160, 42)}
-        ' "Yes" deletes the checked favorites, any other value moves them (MainForm2.DeleteField_Click).
+        ' "Yes" deletes the checked favorites, any other value moves them (FavoritesViewer.DeleteField_Click).
         Me.cbxRunMode.Items.AddRange(New Object() {"Yes", "No"})
         Me.cbxRunMode.SelectedItem = If(RunMode = "Yes", "Yes", "No")
         Me.nudTimeout = New NumericUpDown() With {.Minimum = 100, .Maximum = 600000, .Increment = 1000, .Value = WaitTimeoutMs, .Location = New System.Drawing.Point(160, 72)}

@@ -17,12 +17,12 @@ Friend Module SharedState
     End Function
 
     Public NotInheritable Class ItemWorker
-        Private owner As MainForm2
+        Private owner As FavoritesViewer
         Private itemIndex As Integer
         Private itemUrl As String
 
         Public Sub New(ByVal index As Integer, ByRef frm As System.Windows.Forms.Form, ByVal url As String)
-            Me.owner = CType(frm, MainForm2)
+            Me.owner = CType(frm, FavoritesViewer)
             Me.itemUrl = url
             Me.itemIndex = index
         End Sub

@@ -89,7 +89,7 @@ Public NotInheritable Class FavoritesTests
     End Sub
 
     Private Function Status() As String
-        Return MainForm2.Status.LabelCurProcess.Text
+        Return FavoritesViewer.Status.LabelCurProcess.Text
     End Function
 
     ' Starts the program's window and waits until it has loaded the favourites.

@@ -5,7 +5,7 @@ Imports System.Threading
 ''' Lists favorites and checks each link on its own background thread. Workers report back through
 ''' UpdateItem, which hands each report to the UI thread, one at a time.
 ''' </summary>
-Public NotInheritable Class MainForm2
+Public NotInheritable Class FavoritesViewer
 
     Private check_started As Boolean
     Private cancelled As Boolean
@@ -220,7 +220,7 @@ Public NotInheritable Class MainForm2
         Me.writing_file = False
     End Sub
 
-    Private Sub MainForm2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FavoritesViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' UpdateItem runs its reports on the UI thread. This stays from when workers set control
         ' properties themselves.
         CheckForIllegalCrossThreadCalls = False
@@ -229,7 +229,7 @@ Public NotInheritable Class MainForm2
         Me.CheckDead_Start.Enabled = True
     End Sub
 
-    Private Sub MainForm2_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub FavoritesViewer_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
         StopCheckThread()
     End Sub
 

@@ -1,4 +1,4 @@
-Partial Class MainForm2
+Partial Class FavoritesViewer
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
@@ -123,8 +123,8 @@ Partial Class MainForm2
         Me.Name = "Favorite_Viewer"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Favorite_Viewer"
-        AddHandler Load, AddressOf Me.MainForm2_Load
-        AddHandler FormClosed, AddressOf Me.MainForm2_FormClosed
+        AddHandler Load, AddressOf Me.FavoritesViewer_Load
+        AddHandler FormClosed, AddressOf Me.FavoritesViewer_FormClosed
         Me.ResumeLayout(False)
 
     End Sub
