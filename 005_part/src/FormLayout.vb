@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Text.RegularExpressions
 
 ''' <summary>
-''' Lays out the designer shells (MainForm, OptionsForm, InputForm, ReportForm, ResultForm):
+''' Lays out the designer shells (BrowserSettingsForm, OptionsForm, InputForm, ReportForm, ResultForm):
 ''' names each declared control after its field, gives captions from those names, stacks the
 ''' controls of each group box or tab page and lets the pages flow.
 ''' </summary>

@@ -34,7 +34,7 @@ Public NotInheritable Class MainWindow
     End Sub
 
     Private Sub Settings_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim settings As New MainForm()
+        Dim settings As New BrowserSettingsForm()
         settings.Show(Me)
     End Sub
 

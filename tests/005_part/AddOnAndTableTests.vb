@@ -76,9 +76,9 @@ End Class
 Public NotInheritable Class XmlTableTests
     <Fact>
     Public Sub WebFilterTableIsSavedAndLoadedBack()
-        MainForm.SettingsFile = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString(), "settings.xml")
+        BrowserSettingsForm.SettingsFile = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString(), "settings.xml")
         Try
-            Dim form As New MainForm()
+            Dim form As New BrowserSettingsForm()
             form.Show()
             Dim list As ListView = CType(form.Controls.Find("lvWebFil", True)(0), ListView)
             CType(form.Controls.Find("tcMain", True)(0), TabControl).SelectTab("tpAutoCompleter")
@@ -88,12 +88,12 @@ Public NotInheritable Class XmlTableTests
             Next
             CType(form.Controls.Find("btnSave", True)(0), Button).PerformClick()
             form.Dispose()
-            Using again As New MainForm()
+            Using again As New BrowserSettingsForm()
                 list = CType(again.Controls.Find("lvWebFil", True)(0), ListView)
                 Assert.Equal({"*ads*", "*tracker*"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
             End Using
         Finally
-            Directory.Delete(Path.GetDirectoryName(MainForm.SettingsFile), True)
+            Directory.Delete(Path.GetDirectoryName(BrowserSettingsForm.SettingsFile), True)
         End Try
     End Sub
 End Class

@@ -4,7 +4,7 @@ Imports System.IO
 ''' Browser settings window. Its web filter list is kept as a table in an XML settings file
 ''' through XmlTableHelper.
 ''' </summary>
-Partial Public NotInheritable Class MainForm
+Partial Public NotInheritable Class BrowserSettingsForm
 
     ''' <summary>
     ''' The XML settings file: a root element with one section per table.

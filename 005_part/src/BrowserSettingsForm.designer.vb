@@ -1,4 +1,4 @@
-Partial Public NotInheritable Class MainForm
+Partial Public NotInheritable Class BrowserSettingsForm
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
