@@ -113,7 +113,7 @@ Partial Public NotInheritable Class BrowserSettingsForm
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Using help As New AboutForm()
+        Using help As New ImportEditDialog()
             help.ShowDialog(Me)
         End Using
     End Sub

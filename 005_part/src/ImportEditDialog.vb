@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Dialog explaining how data is imported into objects.
 ''' </summary>
-Public NotInheritable Class AboutForm
+Public NotInheritable Class ImportEditDialog
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -10,7 +10,7 @@ Public NotInheritable Class AboutForm
         Close()
     End Sub
 
-    Private Sub AboutForm_Load(sender As Object, e As EventArgs)
+    Private Sub ImportEditDialog_Load(sender As Object, e As EventArgs)
         Dim txt As TextBox = txtDescription
         ' There are 22 parts: each paragraph is followed by two line breaks to leave a blank line
         ' between paragraphs. Adding a paragraph needs a larger bound here.

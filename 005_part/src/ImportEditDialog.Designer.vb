@@ -1,4 +1,4 @@
-Partial NotInheritable Class AboutForm
+Partial NotInheritable Class ImportEditDialog
     Inherits Form
 
     ''' <summary>
@@ -24,7 +24,7 @@ Partial NotInheritable Class AboutForm
     ''' the contents of this method with the code editor.
     ''' </summary>
     Private Sub InitializeComponent()
-        Dim resources As New System.ComponentModel.ComponentResourceManager(GetType(AboutForm))
+        Dim resources As New System.ComponentModel.ComponentResourceManager(GetType(ImportEditDialog))
         Me.Label1 = New System.Windows.Forms.Label()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.txtDescription = New System.Windows.Forms.TextBox()
@@ -69,7 +69,7 @@ Partial NotInheritable Class AboutForm
         Me.btnClose.UseVisualStyleBackColor = True
         AddHandler Me.btnClose.Click, New System.EventHandler(AddressOf Me.btnClose_Click)
         '
-        'AboutForm
+        'ImportEditDialog
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0F, 13.0F)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -82,7 +82,7 @@ Partial NotInheritable Class AboutForm
         Me.Name = "ImportEditDialog"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Import data dialog"
-        AddHandler Me.Load, New System.EventHandler(AddressOf Me.AboutForm_Load)
+        AddHandler Me.Load, New System.EventHandler(AddressOf Me.ImportEditDialog_Load)
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
