@@ -44,7 +44,7 @@ Public NotInheritable Class MainWindow
     End Sub
 
     Private Sub About_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim about As New AboutForm2()
+        Dim about As New AboutForm()
         about.ShowDialog(Me)
     End Sub
 End Class

@@ -1,4 +1,4 @@
-Partial Public NotInheritable Class AboutForm2
+Partial Public NotInheritable Class AboutForm
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -13,7 +13,7 @@ Partial Public NotInheritable Class AboutForm2
     Private components As System.ComponentModel.IContainer
 
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AboutForm2))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AboutForm))
         Me.lblAbout = New System.Windows.Forms.Label()
         Me.pbIEMLogo = New System.Windows.Forms.PictureBox()
         Me.tbAbout = New System.Windows.Forms.TextBox()
@@ -58,7 +58,7 @@ Partial Public NotInheritable Class AboutForm2
         Me.btnAboutOK.UseVisualStyleBackColor = True
         AddHandler Me.btnAboutOK.Click, AddressOf Me.btnAboutOK_Click
         '
-        'AboutForm2
+        'AboutForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -71,7 +71,7 @@ Partial Public NotInheritable Class AboutForm2
         Me.Name = ""
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = ""
-        AddHandler Me.Load, AddressOf Me.AboutForm2_Load
+        AddHandler Me.Load, AddressOf Me.AboutForm_Load
         CType(Me.pbIEMLogo, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
