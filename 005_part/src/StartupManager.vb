@@ -32,11 +32,11 @@ Module StartupManager
     ''' </summary>
     Private Sub CopyRegistryKey(ByVal CurrentKey As RegistryKey, ByVal NewKey As RegistryKey)
 
-        Dim lpString As Integer, lvName() As String, lSubK() As String
+        Dim valueIndex As Integer, lvName() As String, lSubK() As String
         Dim lSubS As Integer
         lvName = CurrentKey.GetValueNames()
-        For lpString = 0 To lvName.Length - 1
-            NewKey.SetValue(lvName(lpString), CurrentKey.GetValue(lvName(lpString)))
+        For valueIndex = 0 To lvName.Length - 1
+            NewKey.SetValue(lvName(valueIndex), CurrentKey.GetValue(lvName(valueIndex)))
             ' Keeps the window responsive during large copies.
             Application.DoEvents()
         Next
@@ -277,10 +277,10 @@ Module StartupManager
             Select Case List.Name
                 Case StringDecoder.zi(-474931214)
                     lu = Registry.LocalMachine.OpenSubKey(StringDecoder.zi(-474927811))
-                    Dim BA() As String = lu.GetSubKeyNames()
+                    Dim subKeyNames() As String = lu.GetSubKeyNames()
                     Dim a As Integer = 0
-                    While a < BA.Length
-                        lea = BA(a)
+                    While a < subKeyNames.Length
+                        lea = subKeyNames(a)
                         Try
                             If lea.StartsWith(StringDecoder.zi(-474927747)) AndAlso lea.EndsWith(StringDecoder.zi(-474927755)) Then
                                 Items(0) = lea
@@ -322,11 +322,11 @@ Module StartupManager
                     For Each lea In lu.GetSubKeyNames()
                         Try
                             If lea.StartsWith(StringDecoder.zi(-474927747)) AndAlso lea.EndsWith(StringDecoder.zi(-474927755)) Then
-                                Dim karpur As RegistryKey = Registry.CurrentUser.OpenSubKey(StringDecoder.zi(-474927725) & lea & StringDecoder.zi(-474927656))
+                                Dim entryKey As RegistryKey = Registry.CurrentUser.OpenSubKey(StringDecoder.zi(-474927725) & lea & StringDecoder.zi(-474927656))
                                 ' Both values default to 0 when absent, so an entry lacking the
                                 ' second value is never listed. A missing per-entry key leaves
-                                ' karpur Nothing, and the Catch skips the entry.
-                                If karpur.GetValue(StringDecoder.zi(-474913702), 0) = 0 AndAlso karpur.GetValue(StringDecoder.zi(-474927672), 0) = 1 Then
+                                ' entryKey Nothing, and the Catch skips the entry.
+                                If entryKey.GetValue(StringDecoder.zi(-474913702), 0) = 0 AndAlso entryKey.GetValue(StringDecoder.zi(-474927672), 0) = 1 Then
                                     Items(0) = lea
                                     If IsEntryFlagged(lea) Then
                                         Items(2) = StringDecoder.zi(-474921249)
@@ -498,22 +498,22 @@ Module StartupManager
                                     Items(3) = StringDecoder.zi(-474929038)
                                     Items(4) = lea
                                     Items(5) = String.Empty
-                                    Dim _HealthyChecker As String = lu.GetValue(StringDecoder.zi(-474937111), String.Empty)
+                                    Dim kind As String = lu.GetValue(StringDecoder.zi(-474937111), String.Empty)
                                     ' An entry without a kind value is marked missing without
                                     ' resolving any path.
-                                    If _HealthyChecker = String.Empty Then
+                                    If kind = String.Empty Then
                                         Items(6) = StringDecoder.zi(-474927763)
                                     Else
                                         ' The kind value decides where the file path comes from.
                                         ' The first kind reads it directly and falls back to a
                                         ' class lookup through GetExecutablePath. The second kind
                                         ' goes through GetExecutablePath only.
-                                        If _HealthyChecker.ToString.ToLower = StringDecoder.zi(-474929011) Then
+                                        If kind.ToString.ToLower = StringDecoder.zi(-474929011) Then
                                             Items(5) = lu.GetValue(StringDecoder.zi(-474924400), String.Empty)
                                             If Items(5) = String.Empty Then
                                                 Items(5) = GetExecutablePath(lu.GetValue(StringDecoder.zi(-474928936), String.Empty))
                                             End If
-                                        ElseIf _HealthyChecker.ToString.ToLower = StringDecoder.zi(-474928957) Then
+                                        ElseIf kind.ToString.ToLower = StringDecoder.zi(-474928957) Then
                                             Items(5) = GetExecutablePath(lu.GetValue(StringDecoder.zi(-474928866), String.Empty))
                                         End If
                                         ' Paths containing this string count as present without an
@@ -557,16 +557,16 @@ Module StartupManager
                                     Items(3) = StringDecoder.zi(-474929038)
                                     Items(4) = lea
                                     Items(5) = String.Empty
-                                    Dim _HealthyChecker As String = lu.GetValue(StringDecoder.zi(-474937111), String.Empty)
-                                    If _HealthyChecker = String.Empty Then
+                                    Dim kind As String = lu.GetValue(StringDecoder.zi(-474937111), String.Empty)
+                                    If kind = String.Empty Then
                                         Items(6) = StringDecoder.zi(-474927763)
                                     Else
-                                        If _HealthyChecker.ToString.ToLower = StringDecoder.zi(-474929011) Then
+                                        If kind.ToString.ToLower = StringDecoder.zi(-474929011) Then
                                             Items(5) = lu.GetValue(StringDecoder.zi(-474924400), String.Empty)
                                             If Items(5) = String.Empty Then
                                                 Items(5) = GetExecutablePath(lu.GetValue(StringDecoder.zi(-474928936), String.Empty))
                                             End If
-                                        ElseIf _HealthyChecker.ToString.ToLower = StringDecoder.zi(-474928957) Then
+                                        ElseIf kind.ToString.ToLower = StringDecoder.zi(-474928957) Then
                                             Items(5) = GetExecutablePath(lu.GetValue(StringDecoder.zi(-474928866), String.Empty))
                                         End If
                                         If InStr(Items(5).ToLower, StringDecoder.zi(-474939098)) = 0 AndAlso Not System.IO.File.Exists(Environment.ExpandEnvironmentVariables(Items(5))) Then
@@ -646,21 +646,21 @@ Module StartupManager
     Private Sub MoveRegistryKey(ByVal k1 As RegistryKey, ByVal Path As String, ByVal k2 As RegistryKey, ByVal NewK As String)
 
         Dim k1_ID As RegistryKey
-        Dim ZamanFotograf As Integer
+        Dim childCount As Integer
 
         ' A missing Path leaves k1_ID Nothing, and the next line throws before anything is
         ' created.
         k1_ID = k1.OpenSubKey(Path, True)
         ' DeleteSubKey throws while the key still has subkeys, so the child count selects
         ' DeleteSubKeyTree in that case.
-        ZamanFotograf = k1_ID.SubKeyCount
+        childCount = k1_ID.SubKeyCount
 
         ' The copy runs before the source is deleted, so an exception during the copy leaves the
         ' source in place. CreateSubKey opens NewK if it already exists, and values are merged
         ' into it.
         CopyRegistryKey(k1_ID, k2.CreateSubKey(NewK))
 
-        If ZamanFotograf <> 0 Then
+        If childCount <> 0 Then
             k1.DeleteSubKeyTree(Path)
         Else
             k1.DeleteSubKey(Path)
@@ -821,14 +821,14 @@ Module StartupManager
 
     End Sub
 
-    Public Sub StartProcess(ByVal InfAd As String)
+    Public Sub StartProcess(ByVal entryName As String)
 
         Try
 
             Dim s2 As String = StringDecoder.zi(-474929638)
             Dim strInfo As String = StringDecoder.zi(-474929649)
             ' Any launch failure is swallowed and the caller gets no indication.
-            Dim Slepp As Process = System.Diagnostics.Process.Start(s2, strInfo + InfAd)
+            Dim Slepp As Process = System.Diagnostics.Process.Start(s2, strInfo + entryName)
 
         Catch e As Exception
         End Try
@@ -849,7 +849,7 @@ Module StartupManager
 
     End Function
 
-    Public Sub SetEntryFlag(ByVal Name As String, ByVal ohArs As Boolean)
+    Public Sub SetEntryFlag(ByVal Name As String, ByVal flagged As Boolean)
 
         Dim RegKey As RegistryKey
 
@@ -857,7 +857,7 @@ Module StartupManager
         ' root.
         RegKey = Registry.LocalMachine.CreateSubKey(StringDecoder.zi(-474929659) + Name)
 
-        If ohArs Then
+        If flagged Then
             ' An Integer is stored as a DWORD, which IsEntryFlagged compares with 1024.
             RegKey.SetValue(StringDecoder.zi(-474929477), 1024)
         Else
