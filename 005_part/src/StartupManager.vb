@@ -12,7 +12,7 @@ Module StartupManager
     ''' </summary>
     Dim lea As String
     Dim leu As String
-    Dim leHealii As ListViewItem
+    Dim entryRow As ListViewItem
     Dim lu As RegistryKey
     Public _statusText As String
     Public _searchBox As TextBox
@@ -298,13 +298,13 @@ Module StartupManager
                                     Items(6) = StringDecoder.zi(-474927763)
                                 Else : Items(6) = StringDecoder.zi(-474923914)
                                 End If
-                                leHealii = New ListViewItem(Items)
+                                entryRow = New ListViewItem(Items)
                                 If Items(2) = StringDecoder.zi(-474921249) Then
-                                    leHealii.ImageIndex = 1
-                                Else : leHealii.ImageIndex = 0
+                                    entryRow.ImageIndex = 1
+                                Else : entryRow.ImageIndex = 0
                                 End If
-                                If Items(6) = StringDecoder.zi(-474927763) Then leHealii.ForeColor = Color.Red
-                                List.Items.Add(leHealii)
+                                If Items(6) = StringDecoder.zi(-474927763) Then entryRow.ForeColor = Color.Red
+                                List.Items.Add(entryRow)
                                 ' DoEvents lets the form repaint and take input between rows. This
                                 ' method and the shared fields must not be re-entered from such an
                                 ' event while a fill is running.
@@ -340,13 +340,13 @@ Module StartupManager
                                         Items(6) = StringDecoder.zi(-474927763)
                                     Else : Items(6) = StringDecoder.zi(-474923914)
                                     End If
-                                    leHealii = New ListViewItem(Items)
+                                    entryRow = New ListViewItem(Items)
                                     If Items(2) = StringDecoder.zi(-474921249) Then
-                                        leHealii.ImageIndex = 1
-                                    Else : leHealii.ImageIndex = 0
+                                        entryRow.ImageIndex = 1
+                                    Else : entryRow.ImageIndex = 0
                                     End If
-                                    If Items(6) = StringDecoder.zi(-474927763) Then leHealii.ForeColor = Color.Red
-                                    List.Items.Add(leHealii)
+                                    If Items(6) = StringDecoder.zi(-474927763) Then entryRow.ForeColor = Color.Red
+                                    List.Items.Add(entryRow)
                                     Application.DoEvents()
                                 End If
                             End If
@@ -380,13 +380,13 @@ Module StartupManager
                                     Items(6) = StringDecoder.zi(-474927763)
                                 Else : Items(6) = StringDecoder.zi(-474923914)
                                 End If
-                                leHealii = New ListViewItem(Items)
+                                entryRow = New ListViewItem(Items)
                                 If Items(2) = StringDecoder.zi(-474921249) Then
-                                    leHealii.ImageIndex = 1
-                                Else : leHealii.ImageIndex = 0
+                                    entryRow.ImageIndex = 1
+                                Else : entryRow.ImageIndex = 0
                                 End If
-                                If Items(6) = StringDecoder.zi(-474927763) Then leHealii.ForeColor = Color.Red
-                                List.Items.Add(leHealii)
+                                If Items(6) = StringDecoder.zi(-474927763) Then entryRow.ForeColor = Color.Red
+                                List.Items.Add(entryRow)
                                 Application.DoEvents()
                             End If
                         Catch ex As Exception
@@ -416,13 +416,13 @@ Module StartupManager
                                     Items(6) = StringDecoder.zi(-474927763)
                                 Else : Items(6) = StringDecoder.zi(-474923914)
                                 End If
-                                leHealii = New ListViewItem(Items)
+                                entryRow = New ListViewItem(Items)
                                 If Items(2) = StringDecoder.zi(-474921249) Then
-                                    leHealii.ImageIndex = 1
-                                Else : leHealii.ImageIndex = 0
+                                    entryRow.ImageIndex = 1
+                                Else : entryRow.ImageIndex = 0
                                 End If
-                                If Items(6) = StringDecoder.zi(-474927763) Then leHealii.ForeColor = Color.Red
-                                List.Items.Add(leHealii)
+                                If Items(6) = StringDecoder.zi(-474927763) Then entryRow.ForeColor = Color.Red
+                                List.Items.Add(entryRow)
                                 Application.DoEvents()
                             End If
                         Catch
@@ -458,13 +458,13 @@ Module StartupManager
                                             Items(6) = StringDecoder.zi(-474927763)
                                         Else : Items(6) = StringDecoder.zi(-474923914)
                                         End If
-                                        leHealii = New ListViewItem(Items)
+                                        entryRow = New ListViewItem(Items)
                                         If Items(2) = StringDecoder.zi(-474921249) Then
-                                            leHealii.ImageIndex = 1
-                                        Else : leHealii.ImageIndex = 0
+                                            entryRow.ImageIndex = 1
+                                        Else : entryRow.ImageIndex = 0
                                         End If
-                                        If Items(6) = StringDecoder.zi(-474927763) Then leHealii.ForeColor = Color.Red
-                                        List.Items.Add(leHealii)
+                                        If Items(6) = StringDecoder.zi(-474927763) Then entryRow.ForeColor = Color.Red
+                                        List.Items.Add(entryRow)
                                         Application.DoEvents()
                                     End If
                                 Catch ex As Exception
@@ -526,13 +526,13 @@ Module StartupManager
                                             Items(6) = StringDecoder.zi(-474923914)
                                         End If
                                     End If
-                                    leHealii = New ListViewItem(Items)
+                                    entryRow = New ListViewItem(Items)
                                     If Items(2) = StringDecoder.zi(-474921249) Then
-                                        leHealii.ImageIndex = 1
-                                    Else : leHealii.ImageIndex = 0
+                                        entryRow.ImageIndex = 1
+                                    Else : entryRow.ImageIndex = 0
                                     End If
-                                    If Items(6) = StringDecoder.zi(-474927763) Then leHealii.ForeColor = Color.Red
-                                    List.Items.Add(leHealii)
+                                    If Items(6) = StringDecoder.zi(-474927763) Then entryRow.ForeColor = Color.Red
+                                    List.Items.Add(entryRow)
                                     Application.DoEvents()
                                 End If
                             End If
@@ -575,13 +575,13 @@ Module StartupManager
                                             Items(6) = StringDecoder.zi(-474923914)
                                         End If
                                     End If
-                                    leHealii = New ListViewItem(Items)
+                                    entryRow = New ListViewItem(Items)
                                     If Items(2) = StringDecoder.zi(-474921249) Then
-                                        leHealii.ImageIndex = 1
-                                    Else : leHealii.ImageIndex = 0
+                                        entryRow.ImageIndex = 1
+                                    Else : entryRow.ImageIndex = 0
                                     End If
-                                    If Items(6) = StringDecoder.zi(-474927763) Then leHealii.ForeColor = Color.Red
-                                    List.Items.Add(leHealii)
+                                    If Items(6) = StringDecoder.zi(-474927763) Then entryRow.ForeColor = Color.Red
+                                    List.Items.Add(entryRow)
                                     Application.DoEvents()
                                 End If
                             End If
@@ -603,9 +603,9 @@ Module StartupManager
                                     Items(1) = StringDecoder.zi(-474937525)
                                     Items(2) = StringDecoder.zi(-474928769)
                                     Items(3) = Registry.CurrentUser.OpenSubKey(StringDecoder.zi(-474928820) & lea).GetValue(String.Empty, String.Empty)
-                                    leHealii = New ListViewItem(Items)
-                                    leHealii.ImageIndex = 0
-                                    List.Items.Add(leHealii)
+                                    entryRow = New ListViewItem(Items)
+                                    entryRow.ImageIndex = 0
+                                    List.Items.Add(entryRow)
                                     Application.DoEvents()
                                 Catch
                                 End Try
