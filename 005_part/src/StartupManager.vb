@@ -828,7 +828,7 @@ Module StartupManager
             Dim s2 As String = StringDecoder.zi(-474929638)
             Dim strInfo As String = StringDecoder.zi(-474929649)
             ' Any launch failure is swallowed and the caller gets no indication.
-            Dim Slepp As Process = System.Diagnostics.Process.Start(s2, strInfo + entryName)
+            System.Diagnostics.Process.Start(s2, strInfo + entryName)
 
         Catch e As Exception
         End Try
