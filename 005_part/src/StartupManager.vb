@@ -508,12 +508,12 @@ Module StartupManager
                                         ' The first kind reads it directly and falls back to a
                                         ' class lookup through GetExecutablePath. The second kind
                                         ' goes through GetExecutablePath only.
-                                        If kind.ToString.ToLower = StringDecoder.zi(-474929011) Then
+                                        If kind.ToLower = StringDecoder.zi(-474929011) Then
                                             Items(5) = lu.GetValue(StringDecoder.zi(-474924400), String.Empty)
                                             If Items(5) = String.Empty Then
                                                 Items(5) = GetExecutablePath(lu.GetValue(StringDecoder.zi(-474928936), String.Empty))
                                             End If
-                                        ElseIf kind.ToString.ToLower = StringDecoder.zi(-474928957) Then
+                                        ElseIf kind.ToLower = StringDecoder.zi(-474928957) Then
                                             Items(5) = GetExecutablePath(lu.GetValue(StringDecoder.zi(-474928866), String.Empty))
                                         End If
                                         ' Paths containing this string count as present without an
@@ -561,12 +561,12 @@ Module StartupManager
                                     If kind = String.Empty Then
                                         Items(6) = StringDecoder.zi(-474927763)
                                     Else
-                                        If kind.ToString.ToLower = StringDecoder.zi(-474929011) Then
+                                        If kind.ToLower = StringDecoder.zi(-474929011) Then
                                             Items(5) = lu.GetValue(StringDecoder.zi(-474924400), String.Empty)
                                             If Items(5) = String.Empty Then
                                                 Items(5) = GetExecutablePath(lu.GetValue(StringDecoder.zi(-474928936), String.Empty))
                                             End If
-                                        ElseIf kind.ToString.ToLower = StringDecoder.zi(-474928957) Then
+                                        ElseIf kind.ToLower = StringDecoder.zi(-474928957) Then
                                             Items(5) = GetExecutablePath(lu.GetValue(StringDecoder.zi(-474928866), String.Empty))
                                         End If
                                         If InStr(Items(5).ToLower, StringDecoder.zi(-474939098)) = 0 AndAlso Not System.IO.File.Exists(Environment.ExpandEnvironmentVariables(Items(5))) Then
