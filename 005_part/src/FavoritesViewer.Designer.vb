@@ -29,7 +29,7 @@ Partial Class FavoritesViewer
         Me.HeaderStatus = New System.Windows.Forms.ColumnHeader()
         Me.DeleteField = New System.Windows.Forms.Button()
         Me.Select_Btn = New System.Windows.Forms.Button()
-        Me.CheckDead_Start = New System.Windows.Forms.Timer(Me.components)
+        Me.LoadTimer = New System.Windows.Forms.Timer(Me.components)
         Me.IEM_ImageList = New System.Windows.Forms.ImageList(Me.components)
         Me.SuspendLayout()
         '
@@ -100,9 +100,9 @@ Partial Class FavoritesViewer
         Me.Select_Btn.UseVisualStyleBackColor = True
         AddHandler Me.Select_Btn.Click, AddressOf Me.Select_Btn_Click
         '
-        'CheckDead_Start
+        'LoadTimer
         '
-        AddHandler Me.CheckDead_Start.Tick, AddressOf Me.CheckDead_Start_Tick
+        AddHandler Me.LoadTimer.Tick, AddressOf Me.LoadTimer_Tick
         '
         'IEM_ImageList
         '
@@ -136,7 +136,7 @@ Partial Class FavoritesViewer
     Private FavoritesList As System.Windows.Forms.ListView
     Private DeleteField As System.Windows.Forms.Button
     Private Select_Btn As System.Windows.Forms.Button
-    Private CheckDead_Start As System.Windows.Forms.Timer
+    Private LoadTimer As System.Windows.Forms.Timer
     Private HeaderName As System.Windows.Forms.ColumnHeader
     Private HeaderURL As System.Windows.Forms.ColumnHeader
     Private HeaderExtInfo As System.Windows.Forms.ColumnHeader

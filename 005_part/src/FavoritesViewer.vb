@@ -226,7 +226,7 @@ Public NotInheritable Class FavoritesViewer
         CheckForIllegalCrossThreadCalls = False
 
         ' Loading is deferred to the timer so the form is shown first.
-        Me.CheckDead_Start.Enabled = True
+        Me.LoadTimer.Enabled = True
     End Sub
 
     Private Sub FavoritesViewer_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
@@ -337,9 +337,9 @@ Public NotInheritable Class FavoritesViewer
         End If
     End Sub
 
-    Private Sub CheckDead_Start_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LoadTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Disposing the timer on its first tick makes loading run once.
-        Me.CheckDead_Start.Dispose()
+        Me.LoadTimer.Dispose()
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
         Dim loader As New ItemLoader()
