@@ -45,16 +45,16 @@ Public NotInheritable Class AddOnManagerForm
         Me.ShowDetails(Me, e)
     End Sub
 
-    Private Function Shown() As ListView
+    Private Function SelectedList() As ListView
         Return CType(Me.Lists.SelectedTab.Controls(0), ListView)
     End Function
 
     Private Sub ShowDetails(ByVal sender As Object, ByVal e As EventArgs)
-        ShowSelectedItemDetails(Me.Shown(), Me.Details)
+        ShowSelectedItemDetails(Me.SelectedList(), Me.Details)
     End Sub
 
     Private Sub btnToggle_Click(ByVal sender As Object, ByVal e As EventArgs)
-        If Me.Shown().SelectedItems.Count <> 0 Then ToggleStartupEntry(Me.Shown())
+        If Me.SelectedList().SelectedItems.Count <> 0 Then ToggleStartupEntry(Me.SelectedList())
     End Sub
 
     ''' <summary>
@@ -63,7 +63,7 @@ Public NotInheritable Class AddOnManagerForm
     ''' values, and the others hold subkeys of the path in column 3, under the root that has it.
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim list As ListView = Me.Shown()
+        Dim list As ListView = Me.SelectedList()
         If list.SelectedItems.Count = 0 Then Return
         Dim row As ListViewItem = list.SelectedItems(0)
         Dim name As String = row.Text
@@ -87,6 +87,6 @@ Public NotInheritable Class AddOnManagerForm
     End Sub
 
     Private Sub btnLookUp_Click(ByVal sender As Object, ByVal e As EventArgs)
-        If Me.Shown().SelectedItems.Count <> 0 Then StartProcess(Me.Shown().SelectedItems(0).Text)
+        If Me.SelectedList().SelectedItems.Count <> 0 Then StartProcess(Me.SelectedList().SelectedItems(0).Text)
     End Sub
 End Class
