@@ -13,7 +13,7 @@ Public NotInheritable Class FavoritesViewer
     Private check_thread As Thread
     Private threadcount As Integer
     Public Shared Status As MainWindow
-    Private writing_file As Boolean
+    Private updating As Boolean
     Private url_count As Integer
     Private progress As ProgressDialog
 
@@ -184,13 +184,13 @@ Public NotInheritable Class FavoritesViewer
             Return
         End If
 
-        ' writing_file marks an update in progress; with reports coming one at a time this does
+        ' updating is set while a report is applied; with reports coming one at a time this does
         ' not wait.
-        Do While Me.writing_file
+        Do While Me.updating
             Application.DoEvents()
         Loop
 
-        Me.writing_file = True
+        Me.updating = True
         Try
             Me.FavoritesList.Items(CInt(listviewPosition)).SubItems(2).Text = url
             Me.FavoritesList.Items(CInt(listviewPosition)).SubItems(3).Text = statustext
@@ -217,7 +217,7 @@ Public NotInheritable Class FavoritesViewer
         If Me.checked_counter >= Me.url_count Then
             Favoriten_Status_So_Setzen("Complete")
         End If
-        Me.writing_file = False
+        Me.updating = False
     End Sub
 
     Private Sub FavoritesViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
