@@ -79,8 +79,8 @@ Public NotInheritable Class FavoritesViewer
                     .Items(i).EnsureVisible()
                     Application.DoEvents()
                     Me.threadcount += 1
-                    Dim ipc As New ItemWorker(i, Me, .Items(i).SubItems(1).Text)
-                    Me.check_thread = New Thread(AddressOf ipc.CheckLink)
+                    Dim worker As New ItemWorker(i, Me, .Items(i).SubItems(1).Text)
+                    Me.check_thread = New Thread(AddressOf worker.CheckLink)
 
                     Me.check_thread.IsBackground = True
                     Me.check_thread.Start()
