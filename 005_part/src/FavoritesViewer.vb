@@ -242,7 +242,7 @@ Public NotInheritable Class FavoritesViewer
         Me.progress = New ProgressDialog()
         Dim selected As ListView.CheckedListViewItemCollection = Me.FavoritesList.CheckedItems
         If (selected.Count = 0) Then
-            Dim result As DialogResult = MessageBox.Show(Me, "Please select at least 1 favorite.", "unable to process.", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            MessageBox.Show(Me, "Please select at least 1 favorite.", "unable to process.", MessageBoxButtons.OK, MessageBoxIcon.Hand)
             Return
         End If
 
