@@ -146,7 +146,7 @@ Partial Public NotInheritable Class BrowserSettingsForm
 
     Private DeleteReturnCode As Short
     Private SettingsChanged As Boolean
-    Private bbaseSettings As ConfigData
+    Private baseSettings As ConfigData
     Private eData As ConfigItem
     Private Version As String
     Private LastRFavFilePath As String
