@@ -1,6 +1,5 @@
 ''' <summary>
 ''' Sorts a ListView by the clicked column; a second click on the same column reverses the order.
-''' SortColumn and ij are the two names the forms use for the same sort.
 ''' </summary>
 Public NotInheritable Class ColumnSorter
     Implements IComparer
@@ -21,10 +20,6 @@ Public NotInheritable Class ColumnSorter
         End If
         list.ListViewItemSorter = New ColumnSorter(e.Column, order)
         list.Sort()
-    End Sub
-
-    Public Shared Sub ij(ByVal list As ListView, ByVal e As ColumnClickEventArgs)
-        SortColumn(list, e)
     End Sub
 
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare

@@ -49,7 +49,7 @@ Public NotInheritable Class MainForm2
 	End Sub
 
 	Private Sub sortList(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
-		ColumnSorter.ij(Me.programList, e)
+		ColumnSorter.SortColumn(Me.programList, e)
 	End Sub
 
 	''' <summary>
