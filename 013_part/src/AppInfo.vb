@@ -1,14 +1,14 @@
 Imports System.Security.Principal
 
 ''' <summary>
-''' Window titles of the main window (GetTitle) and of the bulk folder cleaner (jd).
+''' Window titles of the main window (GetTitle) and of the bulk folder cleaner (GetMassUninstallTitle).
 ''' </summary>
 Public NotInheritable Class AppTitles
     Public Shared Function GetTitle() As String
         Return "Uninstaller"
     End Function
 
-    Public Shared Function jd() As String
+    Public Shared Function GetMassUninstallTitle() As String
         Return "Uninstaller - Mass Uninstall"
     End Function
 End Class
@@ -21,7 +21,7 @@ Public NotInheritable Class AppIcons
         Return My.Resources.AppIcon
     End Function
 
-    Public Shared Function ji() As Icon
+    Public Shared Function GetMassUninstallIcon() As Icon
         Return GetMainIcon()
     End Function
 

@@ -8,7 +8,7 @@ Public NotInheritable Class FileScanner
     ''' Adds one row per subfolder of folder: its full path (used to delete it and to show it), the
     ''' version of its largest program file and its parent folder. A missing folder adds nothing.
     ''' </summary>
-    Public Shared Sub ah(ByVal folder As String, ByVal list As ListView, ByVal status As ToolStripStatusLabel)
+    Public Shared Sub AddProgramFolders(ByVal folder As String, ByVal list As ListView, ByVal status As ToolStripStatusLabel)
         If Not String.IsNullOrEmpty(folder) AndAlso Directory.Exists(folder) Then
             For Each programFolder As String In Directory.GetDirectories(folder)
                 Dim version As String = String.Empty

@@ -15,8 +15,8 @@ Public NotInheritable Class MainForm2
 #Region "Subs"
 
 	Private Sub ApplyTitleAndIcon()
-		Me.Text = AppTitles.jd()
-		Me.Icon = AppIcons.ji()
+		Me.Text = AppTitles.GetMassUninstallTitle()
+		Me.Icon = AppIcons.GetMassUninstallIcon()
 	End Sub
 
 	Private Sub MainForm2_Load(sender As Object, e As EventArgs)
@@ -139,7 +139,7 @@ Public NotInheritable Class MainForm2
 		Dim folder As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString()
 		' The ProgramFiles folder is "" on Mono; the ProgramFiles variable names it there.
 		If folder = String.Empty Then folder = Environment.GetEnvironmentVariable("ProgramFiles")
-		FileScanner.ah(folder, Me.programList, StatusLabel)
+		FileScanner.AddProgramFolders(folder, Me.programList, StatusLabel)
 		Me.Cursor = Cursors.Default
 		validateForm(Nothing, Nothing)
 		genericProgramStatus(programList.Items.Count, programList.CheckedItems.Count)
