@@ -6,16 +6,16 @@ Imports Microsoft.VisualBasic
 
 ''' <summary>
 ''' Scans the file system and registry for entries matching the name, executable, install folder or
-''' key given to the constructor, and adds each match to MainForm.P. MainForm must be set before any
-''' instance is created, because the gT initializer below calls MainForm.CreateGraphics.
+''' key given to the constructor, and adds each match to Dialog.ResultList. Dialog must be set before any
+''' instance is created, because the PathGraphics initializer below calls Dialog.CreateGraphics.
 ''' </summary>
 Public NotInheritable Class ResidueScanner
-    Public Shared MainForm As InfoDialog
+    Public Shared Dialog As InfoDialog
     Public Shared CompactWidth As Integer
 
     Private Declare Auto Function PathCompactPath Lib "shlwapi.dll" (ByVal hDC As IntPtr, ByVal lpszPath As String, ByVal dx As Integer) As Boolean
 
-    Private gT As Graphics = MainForm.CreateGraphics
+    Private PathGraphics As Graphics = Dialog.CreateGraphics
     Private DisplayName As String = String.Empty
     Private InstallDir As String = String.Empty
     Private ExeFileName As String = String.Empty
@@ -68,8 +68,8 @@ Public NotInheritable Class ResidueScanner
                     ' When no icon is found, the default ImageIndex is kept.
                     Dim Icon As Icon = IconExtractor.GetShellIcon(sStrs(0), IconExtractor.ShellIconOptions.SmallIcon, String.Empty)
                     If Icon IsNot Nothing Then
-                        MainForm.I.Images.Add(Icon)
-                        LViewItem.ImageIndex = MainForm.I.Images.Count - 1
+                        Dialog.ResultImages.Images.Add(Icon)
+                        LViewItem.ImageIndex = Dialog.ResultImages.Images.Count - 1
                     End If
                 Case ResourceStrings.LookupString(-46789750)
                     sStrs(2) = ResourceStrings.LookupString(-46783814)
@@ -85,7 +85,7 @@ Public NotInheritable Class ResidueScanner
                     LViewItem.ImageIndex = 2
             End Select
 
-            MainForm.P.Items.Add(LViewItem).Checked = True
+            Dialog.ResultList.Items.Add(LViewItem).Checked = True
             LViewItem.EnsureVisible()
         Catch ex As Exception
         End Try
@@ -131,14 +131,14 @@ Public NotInheritable Class ResidueScanner
     ''' folder or denied access go to the caller.
     ''' </summary>
     Private Sub CheckFolder(ByVal sFolder As String)
-        MainForm.SL4.Text = sFolder
+        Dialog.StatusLabel.Text = sFolder
 
         Application.DoEvents()
 
         Dim dInfo As New DirectoryInfo(sFolder)
 
         For Each fInfo As FileSystemInfo In dInfo.GetFileSystemInfos
-            MainForm.SL4.Text = fInfo.FullName
+            Dialog.StatusLabel.Text = fInfo.FullName
 
             Application.DoEvents()
 
@@ -215,7 +215,7 @@ Public NotInheritable Class ResidueScanner
     ''' </summary>
     Private Sub CheckDisplayName(ByVal sFolder As String)
         Try
-            MainForm.SL4.Text = GetPath(sFolder, gT, CompactWidth)
+            Dialog.StatusLabel.Text = GetPath(sFolder, PathGraphics, CompactWidth)
 
             Application.DoEvents()
 
@@ -261,7 +261,7 @@ Public NotInheritable Class ResidueScanner
                 Dim valueName As String
 
                 Try
-                    MainForm.SL4.Text = GetPath(k.Name, gT, CompactWidth)
+                    Dialog.StatusLabel.Text = GetPath(k.Name, PathGraphics, CompactWidth)
 
                     Application.DoEvents()
 
@@ -315,7 +315,7 @@ Public NotInheritable Class ResidueScanner
                             ' comparison is not. A matching subkey is reported and not descended
                             ' into.
                             If SubName = Array OrElse (DisplayName <> String.Empty AndAlso SubName.ToLower = DisplayName.ToLower) Then
-                                MainForm.SL4.Text = GetPath(k.Name & ResourceStrings.LookupString(-46780592) & SubName, gT, CompactWidth)
+                                Dialog.StatusLabel.Text = GetPath(k.Name & ResourceStrings.LookupString(-46780592) & SubName, PathGraphics, CompactWidth)
 
                                 Application.DoEvents()
 
@@ -366,7 +366,7 @@ Public NotInheritable Class ResidueScanner
             ' under sFolder is checked.
             For Each sFile As String In Directory.GetFiles(sFolder, ResourceStrings.LookupString(-46781599), SearchOption.AllDirectories)
                 Try
-                    MainForm.SL4.Text = GetPath(sFile, gT, CompactWidth)
+                    Dialog.StatusLabel.Text = GetPath(sFile, PathGraphics, CompactWidth)
 
                     Application.DoEvents()
 

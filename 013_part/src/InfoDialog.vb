@@ -1,16 +1,17 @@
 ''' <summary>
 ''' The leftover scan for the program selected in OwnerForm: lists, checked, what ResidueScanner
-''' finds (P, with the images I: 0 registry, 1 folder, 2 desktop shortcut, 3 start menu shortcut,
-''' then file icons), shows the scanned path in SL4, and deletes the checked rows.
+''' finds (ResultList, with the images ResultImages: 0 registry, 1 folder, 2 desktop shortcut,
+''' 3 start menu shortcut, then file icons), shows the scanned path in StatusLabel, and deletes the
+''' checked rows.
 ''' </summary>
 Public NotInheritable Class InfoDialog
     Inherits Form
 
     Public Shared OwnerForm As MainForm3
 
-    Public P As New ListView
-    Public I As New ImageList
-    Public SL4 As New ToolStripStatusLabel
+    Public ResultList As New ListView
+    Public ResultImages As New ImageList
+    Public StatusLabel As New ToolStripStatusLabel
     Private WithEvents btnDelete As New Button
     Private WithEvents btnClose As New Button
     Private Scanner As ResidueScanner
@@ -21,16 +22,16 @@ Public NotInheritable Class InfoDialog
         ClientSize = New Size(640, 400)
         StartPosition = FormStartPosition.CenterParent
         For n As Integer = 0 To 3
-            I.Images.Add(AppIcons.GetMainIcon())
+            ResultImages.Images.Add(AppIcons.GetMainIcon())
         Next
-        P.SetBounds(8, 8, 624, 320)
-        P.View = View.Details
-        P.CheckBoxes = True
-        P.FullRowSelect = True
-        P.SmallImageList = I
-        P.Columns.Add("Name", 400)
-        P.Columns.Add("Value", 120)
-        P.Columns.Add("Type", 90)
+        ResultList.SetBounds(8, 8, 624, 320)
+        ResultList.View = View.Details
+        ResultList.CheckBoxes = True
+        ResultList.FullRowSelect = True
+        ResultList.SmallImageList = ResultImages
+        ResultList.Columns.Add("Name", 400)
+        ResultList.Columns.Add("Value", 120)
+        ResultList.Columns.Add("Type", 90)
         btnDelete.SetBounds(472, 338, 75, 23)
         btnDelete.Text = "Delete"
         btnClose.SetBounds(557, 338, 75, 23)
@@ -38,10 +39,10 @@ Public NotInheritable Class InfoDialog
         btnClose.DialogResult = DialogResult.Cancel
         CancelButton = btnClose
         Dim strip As New StatusStrip
-        strip.Items.Add(SL4)
-        SL4.Spring = True
-        SL4.TextAlign = ContentAlignment.MiddleLeft
-        Controls.AddRange(New Control() {P, btnDelete, btnClose, strip})
+        strip.Items.Add(StatusLabel)
+        StatusLabel.Spring = True
+        StatusLabel.TextAlign = ContentAlignment.MiddleLeft
+        Controls.AddRange(New Control() {ResultList, btnDelete, btnClose, strip})
     End Sub
 
     ''' <summary>
@@ -49,13 +50,13 @@ Public NotInheritable Class InfoDialog
     ''' install folder.
     ''' </summary>
     Private Sub InfoDialog_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
-        ResidueScanner.MainForm = Me
-        ResidueScanner.CompactWidth = SL4.Width
+        ResidueScanner.Dialog = Me
+        ResidueScanner.CompactWidth = StatusLabel.Width
         Dim selected As ListViewItem = OwnerForm._itemList.SelectedItems(0)
         Scanner = New ResidueScanner(selected.SubItems(6).Text, selected.Text, selected.SubItems(4).Text, selected.SubItems(5).Text)
         Scanner.ScanUserLocations()
         Scanner.ScanRegistryHives()
-        SL4.Text = P.Items.Count & " found"
+        StatusLabel.Text = ResultList.Items.Count & " found"
     End Sub
 
     ''' <summary>
@@ -63,7 +64,7 @@ Public NotInheritable Class InfoDialog
     ''' through FileOperation. A row goes once its key, file or folder is gone.
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete.Click
-        For Each item As ListViewItem In P.CheckedItems.Cast(Of ListViewItem).ToArray()
+        For Each item As ListViewItem In ResultList.CheckedItems.Cast(Of ListViewItem).ToArray()
             Dim path As String = item.Text
             If item.SubItems(2).Text = ResourceStrings.LookupString(-46783673) Then
                 If Scanner.TryDeleteRegistryPath(path) Then item.Remove()
@@ -72,6 +73,6 @@ Public NotInheritable Class InfoDialog
                 If Not (IO.File.Exists(item.Text) OrElse IO.Directory.Exists(item.Text)) Then item.Remove()
             End If
         Next
-        SL4.Text = P.Items.Count & " left"
+        StatusLabel.Text = ResultList.Items.Count & " left"
     End Sub
 End Class

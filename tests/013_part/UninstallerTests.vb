@@ -163,13 +163,13 @@ Public Class UninstallerTests
             Row(f, "Test013 App One").Selected = True
             Dim found As String() = Nothing, left As String() = Nothing
             OnDialog(Of InfoDialog)(Sub(d)
-                                        found = d.P.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+                                        found = d.ResultList.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
                                         ' What the program's uninstaller would have removed.
                                         Registry.LocalMachine.DeleteSubKeyTree(Uninstall & "\test013_app1")
                                         d.Controls.OfType(Of Button).First(Function(b) b.Text = "Delete").PerformClick()
-                                        left = d.P.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+                                        left = d.ResultList.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
                                         d.Close()
-                                    End Sub, Function(d) d.SL4.Text.EndsWith(" found"))
+                                    End Sub, Function(d) d.StatusLabel.Text.EndsWith(" found"))
             Tool(f, "tsbUninstall").PerformClick()
 
             Assert.True(File.Exists(Path.Combine(Dir, "ran")))
