@@ -19,24 +19,24 @@ Public NotInheritable Class ResidueScanner
     Private DisplayName As String = String.Empty
     Private InstallDir As String = String.Empty
     Private ExeFileName As String = String.Empty
-    Private Array As String = String.Empty
+    Private KeyName As String = String.Empty
 
 #Region "Constructor Sub New()"
-    Public Sub New(ByVal Executable As String, ByVal Name As String, ByVal Files As String, ByVal IdentifyingNumber As String)
+    Public Sub New(ByVal Executable As String, ByVal Name As String, ByVal UninstallKey As String, ByVal InstallLocation As String)
 
         ExeFileName = Executable
         DisplayName = Name
-        Array = Files
+        KeyName = UninstallKey
 
-        ' An empty IdentifyingNumber leaves InstallDir empty, which turns off the install-folder
+        ' An empty InstallLocation leaves InstallDir empty, which turns off the install-folder
         ' checks in ScanUserLocations and CheckKey.
-        If IdentifyingNumber <> String.Empty Then
+        If InstallLocation <> String.Empty Then
             ' When the last character equals this resource string, Path.GetDirectoryName drops the
             ' final path segment. Otherwise the value is used unchanged.
-            If IdentifyingNumber.Substring(IdentifyingNumber.Length - 1) = ResourceStrings.LookupString(-46780592) Then
-                InstallDir = Path.GetDirectoryName(IdentifyingNumber)
+            If InstallLocation.Substring(InstallLocation.Length - 1) = ResourceStrings.LookupString(-46780592) Then
+                InstallDir = Path.GetDirectoryName(InstallLocation)
             Else
-                InstallDir = IdentifyingNumber
+                InstallDir = InstallLocation
             End If
         End If
 
@@ -266,7 +266,7 @@ Public NotInheritable Class ResidueScanner
                     Application.DoEvents()
 
                     ' At most one item is added per key. Precedence is exact DisplayName, then
-                    ' exact ExeFileName, then InstallDir as a substring, then exact Array.
+                    ' exact ExeFileName, then InstallDir as a substring, then exact KeyName.
                     For Each valueName In k.GetValueNames()
                         Try
                             ' A value that cannot be converted to String throws here and is
@@ -294,10 +294,10 @@ Public NotInheritable Class ResidueScanner
                                 End If
                             End If
 
-                            ' When Array is empty, an empty string value matches, and so does a
+                            ' When KeyName is empty, an empty string value matches, and so does a
                             ' missing value, because GetValue defaults to String.Empty.
-                            If val = Array.ToLower Then
-                                AddItem(k.Name, Array, ResourceStrings.LookupString(-46789652))
+                            If val = KeyName.ToLower Then
+                                AddItem(k.Name, KeyName, ResourceStrings.LookupString(-46789652))
                                 Exit For
                             End If
                         Catch
@@ -311,16 +311,16 @@ Public NotInheritable Class ResidueScanner
                 For Each SubName As String In k.GetSubKeyNames
                     Try
                         If SubName <> ResourceStrings.LookupString(-46789753) Then
-                            ' The Array comparison is case-sensitive, while the DisplayName
+                            ' The KeyName comparison is case-sensitive, while the DisplayName
                             ' comparison is not. A matching subkey is reported and not descended
                             ' into.
-                            If SubName = Array OrElse (DisplayName <> String.Empty AndAlso SubName.ToLower = DisplayName.ToLower) Then
+                            If SubName = KeyName OrElse (DisplayName <> String.Empty AndAlso SubName.ToLower = DisplayName.ToLower) Then
                                 Dialog.StatusLabel.Text = GetPath(k.Name & ResourceStrings.LookupString(-46780592) & SubName, PathGraphics, CompactWidth)
 
                                 Application.DoEvents()
 
-                                If SubName = Array Then
-                                    AddItem(k.Name & ResourceStrings.LookupString(-46780592) & SubName, Array, ResourceStrings.LookupString(-46789652))
+                                If SubName = KeyName Then
+                                    AddItem(k.Name & ResourceStrings.LookupString(-46780592) & SubName, KeyName, ResourceStrings.LookupString(-46789652))
                                 Else
                                     AddItem(k.Name & ResourceStrings.LookupString(-46780592) & SubName, DisplayName, ResourceStrings.LookupString(-46789652))
                                 End If
@@ -414,8 +414,8 @@ Public NotInheritable Class ResidueScanner
             CheckDisplayName(xlocallocal)
 
 #Region "Look in ApplicationData"
-            ' Any folder whose name contains Array, ignoring case, has its direct children added.
-            If Array.StartsWith(ResourceStrings.LookupString(-46778894)) Then
+            ' Any folder whose name contains KeyName, ignoring case, has its direct children added.
+            If KeyName.StartsWith(ResourceStrings.LookupString(-46778894)) Then
                 Try
 
                     Dim sArray As String() = Nothing
@@ -431,7 +431,7 @@ Public NotInheritable Class ResidueScanner
                         Try
                             If Directory.Exists(sArray(j)) Then
                                 For Each sFolder As String In Directory.GetDirectories(sArray(j))
-                                    If InStr(sFolder.ToLower, Array.ToLower) <> 0 Then
+                                    If InStr(sFolder.ToLower, KeyName.ToLower) <> 0 Then
                                         CheckFolder(sFolder)
                                     End If
                                 Next
