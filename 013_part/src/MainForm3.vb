@@ -59,14 +59,14 @@ Public NotInheritable Class MainForm3
         ' what lets those writes through without an exception.
         Control.CheckForIllegalCrossThreadCalls = False
 
-        MainForm.Catalog = Me
+        ProgramDetailsDialog.OwnerForm = Me
         InfoDialog.OwnerForm = Me
         objFileIgnorer = New InstalledAppsScanner
         ' Must be True before the checkboxes are set below. Setting Checked raises CheckedChanged,
         ' and this flag stops that first event from starting a RefreshList of its own. The timer
         ' does the first load.
         IsFormOpened = True
-        MainForm.Catalog = Me
+        ProgramDetailsDialog.OwnerForm = Me
         InfoDialog.OwnerForm = Me
         objFileIgnorer = New InstalledAppsScanner
 
@@ -289,7 +289,7 @@ Public NotInheritable Class MainForm3
     End Sub
 
     Private Sub tsbAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbAdd.Click
-        Dim Add As DialogResult = New MainForm().ShowDialog()
+        Dim Add As DialogResult = New ProgramDetailsDialog().ShowDialog()
     End Sub
 
     ''' <summary>
@@ -378,7 +378,7 @@ Public NotInheritable Class MainForm3
     End Sub
 
     Private Sub ShortCutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShortCutToolStripMenuItem.Click
-        Dim Add As DialogResult = New MainForm().ShowDialog()
+        Dim Add As DialogResult = New ProgramDetailsDialog().ShowDialog()
     End Sub
 
     Private Sub ImageFileToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImageFileToolStripMenuItem.Click
@@ -429,7 +429,7 @@ Public NotInheritable Class MainForm3
     End Sub
 
     Private Sub lblPreviews_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblPreviews.LinkClicked
-        Dim Add As DialogResult = New MainForm().ShowDialog()
+        Dim Add As DialogResult = New ProgramDetailsDialog().ShowDialog()
     End Sub
 
     Private Sub lblInstallRegistry_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblInstallRegistry.LinkClicked

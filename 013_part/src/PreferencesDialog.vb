@@ -24,7 +24,7 @@ Public NotInheritable Class PreferencesDialog
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSave.Click
-        Call New InstalledAppsScanner().SaveItemNamesToFile(MainForm.Catalog._itemList)
+        Call New InstalledAppsScanner().SaveItemNamesToFile(ProgramDetailsDialog.OwnerForm._itemList)
         DialogResult = DialogResult.OK
     End Sub
 End Class

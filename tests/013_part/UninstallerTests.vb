@@ -140,10 +140,10 @@ Public Class UninstallerTests
             Assert.True(Tool(f, "tsbUninstall").Enabled)
 
             Dim rows As String() = Nothing
-            OnDialog(Of MainForm)(Sub(d)
-                                      rows = d.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "=" & i.SubItems(1).Text).ToArray()
-                                      d.Close()
-                                  End Sub)
+            OnDialog(Of ProgramDetailsDialog)(Sub(d)
+                                                     rows = d.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "=" & i.SubItems(1).Text).ToArray()
+                                                     d.Close()
+                                                 End Sub)
             Tool(f, "tsbAdd").PerformClick()
             Assert.Equal({"Uninstall String=" & Script, "WindowsInstaller=No", "InstallLocation=" & Path.Combine(Dir, "App1"),
                           "Publisher=Tester", "UninstallString=" & Script, "QuietUninstallString=-", "NoModify=-"}, rows)

@@ -1,15 +1,15 @@
 ''' <summary>
-''' The registry details of the program selected in Catalog, the main window.
+''' The registry details of the program selected in OwnerForm, the main window.
 ''' </summary>
-Public NotInheritable Class MainForm
+Public NotInheritable Class ProgramDetailsDialog
     Inherits Form
 
-    Public Shared Catalog As MainForm3
+    Public Shared OwnerForm As MainForm3
 
     Private Details As New ListView
 
     Public Sub New()
-        Dim selected As ListViewItem = Catalog._itemList.SelectedItems(0)
+        Dim selected As ListViewItem = OwnerForm._itemList.SelectedItems(0)
         Text = selected.Text
         Icon = AppIcons.GetMainIcon()
         ClientSize = New Size(520, 300)
