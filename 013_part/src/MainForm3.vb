@@ -425,7 +425,7 @@ Public NotInheritable Class MainForm3
 #Region "Labels"
 
     Private Sub lblLoading_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblLoading.LinkClicked
-        Dim Add As DialogResult = New MainForm2().ShowDialog()
+        Dim Add As DialogResult = New MassUninstallForm().ShowDialog()
     End Sub
 
     Private Sub lblPreviews_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblPreviews.LinkClicked

@@ -299,7 +299,7 @@ Public Class UninstallerTests
         Next
         Environment.SetEnvironmentVariable("ProgramFiles", pf)
         Try
-            Using f As New MainForm2
+            Using f As New MassUninstallForm
                 f.Show()
                 Find(Of Button)(f, "cmdopenfolder").PerformClick()
                 Dim list As ListView = Find(Of ListView)(f, "programList")

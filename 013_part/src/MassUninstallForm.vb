@@ -1,4 +1,4 @@
-Public NotInheritable Class MainForm2
+Public NotInheritable Class MassUninstallForm
 
 	Public Shared SharedSettings As MainForm3
 
@@ -19,7 +19,7 @@ Public NotInheritable Class MainForm2
 		Me.Icon = AppIcons.GetMassUninstallIcon()
 	End Sub
 
-	Private Sub MainForm2_Load(sender As Object, e As EventArgs)
+	Private Sub MassUninstallForm_Load(sender As Object, e As EventArgs)
 	End Sub
 
 	''' <summary>

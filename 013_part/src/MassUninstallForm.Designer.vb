@@ -1,4 +1,4 @@
-Partial Class MainForm2
+Partial Class MassUninstallForm
 	Inherits System.Windows.Forms.Form
 
 	'Form overrides dispose to clean up the component list.
@@ -18,7 +18,7 @@ Partial Class MainForm2
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> _
 	Private Sub InitializeComponent()
-		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm2))
+		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MassUninstallForm))
 		Me.lblinstruction = New System.Windows.Forms.Label()
 		Me.MainStatusStrip = New System.Windows.Forms.StatusStrip()
 		Me.StatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
@@ -140,7 +140,7 @@ Partial Class MainForm2
 		Me.cmdstart.UseVisualStyleBackColor = True
 		AddHandler Me.cmdstart.Click, AddressOf Me.startUninstall
 		'
-		'MainForm2
+		'MassUninstallForm
 		'
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -159,7 +159,7 @@ Partial Class MainForm2
 		Me.Name = "frmMass_Uninstall"
 		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
 		Me.Text = "frmMass_Uninstall"
-		AddHandler Me.Load, AddressOf Me.MainForm2_Load
+		AddHandler Me.Load, AddressOf Me.MassUninstallForm_Load
 		Me.MainStatusStrip.ResumeLayout(False)
 		Me.MainStatusStrip.PerformLayout()
 		Me.ResumeLayout(False)
