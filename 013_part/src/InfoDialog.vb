@@ -7,7 +7,7 @@
 Public NotInheritable Class InfoDialog
     Inherits Form
 
-    Public Shared OwnerForm As MainForm3
+    Public Shared OwnerForm As UninstallerForm
 
     Public ResultList As New ListView
     Public ResultImages As New ImageList

@@ -1,6 +1,6 @@
 Public NotInheritable Class MassUninstallForm
 
-	Public Shared SharedSettings As MainForm3
+	Public Shared SharedSettings As UninstallerForm
 
 	Public Sub New()
 

@@ -1,7 +1,7 @@
 Namespace My
     Partial Friend Class MyApplication
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = New Global.MainForm3()
+            Me.MainForm = New Global.UninstallerForm()
         End Sub
     End Class
 End Namespace

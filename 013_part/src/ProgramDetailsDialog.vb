@@ -4,7 +4,7 @@
 Public NotInheritable Class ProgramDetailsDialog
     Inherits Form
 
-    Public Shared OwnerForm As MainForm3
+    Public Shared OwnerForm As UninstallerForm
 
     Private Details As New ListView
 

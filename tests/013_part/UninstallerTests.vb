@@ -105,14 +105,14 @@ Public Class UninstallerTests
         Return Function() text
     End Function
 
-    Private Shared Function ShowMain() As MainForm3
-        Dim f As New MainForm3
+    Private Shared Function ShowMain() As UninstallerForm
+        Dim f As New UninstallerForm
         f.Show()
         Pump(Function() Row(f, "Test013 App Two") IsNot Nothing)
         Return f
     End Function
 
-    Private Shared Function Row(ByVal f As MainForm3, ByVal name As String) As ListViewItem
+    Private Shared Function Row(ByVal f As UninstallerForm, ByVal name As String) As ListViewItem
         Return f._itemList.Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.Text = name)
     End Function
 #End Region
@@ -125,7 +125,7 @@ Public Class UninstallerTests
             .SetValue("UninstallString", Path.Combine(Dir, "App2", "remove.exe"))
             .Close()
         End With
-        Using f As MainForm3 = ShowMain()
+        Using f As UninstallerForm = ShowMain()
             Dim one As ListViewItem = Row(f, "Test013 App One"), two As ListViewItem = Row(f, "Test013 App Two")
             Assert.Equal({"2020-01-02", Script, "test013_app1"}, {one.SubItems(2).Text, one.SubItems(3).Text, one.SubItems(4).Text})
             Assert.Equal(Path.Combine(Dir, "App2").ToLower(), Row(f, "Test013 App Three").SubItems(5).Text)
@@ -159,7 +159,7 @@ Public Class UninstallerTests
         Directory.CreateDirectory(Path.GetDirectoryName(shortcut))
         File.WriteAllText(shortcut, "")
         Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Path.GetDirectoryName(shortcut))
-        Using f As MainForm3 = ShowMain()
+        Using f As UninstallerForm = ShowMain()
             Row(f, "Test013 App One").Selected = True
             Dim found As String() = Nothing, left As String() = Nothing
             OnDialog(Of InfoDialog)(Sub(d)
@@ -185,7 +185,7 @@ Public Class UninstallerTests
 
     <Fact>
     Public Sub DeletesOnlyTheRegistryEntryWhenConfirmed()
-        Using f As MainForm3 = ShowMain()
+        Using f As UninstallerForm = ShowMain()
             Row(f, "Test013 App Two").Selected = True
             AnswerBox(DialogResult.No)
             Tool(f, "tsbDelete").PerformClick()
@@ -201,7 +201,7 @@ Public Class UninstallerTests
 
     <Fact>
     Public Sub ReferenceListMarksNewProgramsAndMsiEntriesHide()
-        Using f As MainForm3 = ShowMain()
+        Using f As UninstallerForm = ShowMain()
             OnDialog(Of PreferencesDialog)(Sub(d) d.Controls.OfType(Of Button).First().PerformClick())
             Tool(f, "tsbRefresh").PerformClick()
             AddEntry("test013_app3", "Test013 App Three", "App2")
@@ -238,7 +238,7 @@ Public Class UninstallerTests
 
     <Fact>
     Public Sub ViewsSearchSortAndClose()
-        Using f As MainForm3 = ShowMain()
+        Using f As UninstallerForm = ShowMain()
             Dim options As ToolStripSplitButton = Tool(f, "tsbOptions")
             options.PerformButtonClick()
             Assert.Equal(View.List, f._itemList.View)

@@ -1,4 +1,4 @@
-Partial Class MainForm3
+Partial Class UninstallerForm
     Inherits System.Windows.Forms.Form
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
@@ -19,7 +19,7 @@ Partial Class MainForm3
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm3))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(UninstallerForm))
         Me.StatusStrip = New System.Windows.Forms.StatusStrip()
         Me._statusLabel = New System.Windows.Forms.ToolStripStatusLabel()
         Me.ToolStrip = New System.Windows.Forms.ToolStrip()
@@ -542,7 +542,7 @@ Partial Class MainForm3
         'opfReg
         '
         '
-        'MainForm3
+        'UninstallerForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -550,7 +550,7 @@ Partial Class MainForm3
         Me.Controls.Add(Me.SplitContainer2)
         Me.Controls.Add(Me.ToolStrip)
         Me.Controls.Add(Me.StatusStrip)
-        Me.Name = "MainForm3"
+        Me.Name = "UninstallerForm"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Smart Uninstaller 8.2"
         Me.StatusStrip.ResumeLayout(False)

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Threading
 
-Public NotInheritable Class MainForm3
+Public NotInheritable Class UninstallerForm
     Dim Index As Boolean
     Dim ApplicationsInstalledThread As Thread
     Dim IsFormOpened As Boolean
@@ -37,7 +37,7 @@ Public NotInheritable Class MainForm3
         _largeImages.Images.Add(AppIcons.GetLargeDefaultImage())
     End Sub
 
-    Private Sub MainForm3_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub UninstallerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         If Not (AppState.IsAdministrator() OrElse AppState.GetElevationState() <> 0) Then
             ' 6 is the numeric value of DialogResult.Yes.
             Dim res As Integer = 6
@@ -81,7 +81,7 @@ Public NotInheritable Class MainForm3
     End Sub
 
 
-    Private Sub MainForm3_Closing(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub UninstallerForm_Closing(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
         Try
             Application.DoEvents()
             ' Any failure while closing the registry roots ends the process immediately through
@@ -330,7 +330,7 @@ Public NotInheritable Class MainForm3
 
     Private Sub tsbExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbExit.Click
         ' The close handler ignores its arguments, so passing Nothing is accepted.
-        MainForm3_Closing(Nothing, Nothing)
+        UninstallerForm_Closing(Nothing, Nothing)
         Application.Exit()
     End Sub
 
@@ -394,7 +394,7 @@ Public NotInheritable Class MainForm3
     End Sub
 
     Private Sub btnCloseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click
-        MainForm3_Closing(Nothing, Nothing)
+        UninstallerForm_Closing(Nothing, Nothing)
         Application.Exit()
     End Sub
 
