@@ -3,7 +3,7 @@ Imports System.Threading
 
 Public NotInheritable Class UninstallerForm
     Dim Index As Boolean
-    Dim ApplicationsInstalledThread As Thread
+    Dim SizesThread As Thread
     Dim IsFormOpened As Boolean
     Dim objFileIgnorer As InstalledAppsScanner
     Dim WinPath As String
@@ -55,7 +55,7 @@ Public NotInheritable Class UninstallerForm
             Application.Exit()
         End If
 
-        ' ApplicationsInstalled writes SubItems text from a background thread. This setting is
+        ' FillSizes writes SubItems text from a background thread. This setting is
         ' what lets those writes through without an exception.
         Control.CheckForIllegalCrossThreadCalls = False
 
@@ -135,9 +135,9 @@ Public NotInheritable Class UninstallerForm
         Try
             ' Sizes are filled in after the list is built so the list appears without waiting for
             ' them. A new thread starts on every refresh.
-            ApplicationsInstalledThread = New Thread(AddressOf ApplicationsInstalled)
-            ApplicationsInstalledThread.IsBackground = True
-            ApplicationsInstalledThread.Start()
+            SizesThread = New Thread(AddressOf FillSizes)
+            SizesThread.IsBackground = True
+            SizesThread.Start()
         Catch ex As Exception
         End Try
 
@@ -162,7 +162,7 @@ Public NotInheritable Class UninstallerForm
     ''' <summary>
     ''' Requires at least one selected item. Reads the item text and SubItems 1 and 2.
     ''' </summary>
-    Private Sub bwPicAndName()
+    Private Sub ShowSelectedProgram()
         With lblDate
             .Text = _itemList.SelectedItems(0).Text
         End With
@@ -174,7 +174,7 @@ Public NotInheritable Class UninstallerForm
     ''' Requires a selected item. Shell waits, with no timeout, for the command in SubItems(3) to
     ''' exit. Only then does the registry check run.
     ''' </summary>
-    Private Sub AddApplicationToList()
+    Private Sub UninstallSelectedProgram()
         Dim selectedApp As ListViewItem = _itemList.SelectedItems(0)
         Try
             Dim exitCode As Integer = Shell(selectedApp.SubItems(3).Text, AppWinStyle.NormalFocus, True, -1)
@@ -209,7 +209,7 @@ Public NotInheritable Class UninstallerForm
     ''' Nothing is touched unless the user answers Yes. The list item is removed only when
     ''' RemoveSubKeyTree reports success.
     ''' </summary>
-    Private Sub UnUninstallSelApp()
+    Private Sub DeleteSelectedEntry()
         Dim msg As String = ResourceStrings.LookupString(-46779504)
         If MessageBox.Show(msg & _itemList.SelectedItems(0).Text & ResourceStrings.LookupString(-46779473), _
                             ResourceStrings.LookupString(-46777083), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
@@ -226,7 +226,7 @@ Public NotInheritable Class UninstallerForm
     ''' Runs off the UI thread. Reads SubItems 4 and 5 and writes the result into SubItems 1. A
     ''' failure on one item is swallowed so the remaining items still get a size.
     ''' </summary>
-    Private Sub ApplicationsInstalled()
+    Private Sub FillSizes()
         Dim lvli As ListViewItem
         For Each lvli In _itemList.Items
             Try
@@ -244,7 +244,7 @@ Public NotInheritable Class UninstallerForm
     ''' </summary>
     Private Sub UpdateToolStripMenuItemPreview()
         If _itemList.SelectedItems.Count > 0 Then
-            bwPicAndName()
+            ShowSelectedProgram()
             Index = True
             _statusLabel.Text = ResourceStrings.LookupString(-46779700) & _itemList.SelectedItems(0).Text & _
                 ResourceStrings.LookupString(-46779695) & _itemList.SelectedItems(0).SubItems(3).Text
@@ -281,11 +281,11 @@ Public NotInheritable Class UninstallerForm
 #Region " Tool "
 
     Private Sub tsbUninstall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbUninstall.Click
-        AddApplicationToList()
+        UninstallSelectedProgram()
     End Sub
 
     Private Sub tsbDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbDelete.Click
-        UnUninstallSelApp()
+        DeleteSelectedEntry()
     End Sub
 
     Private Sub tsbAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbAdd.Click
@@ -325,7 +325,7 @@ Public NotInheritable Class UninstallerForm
     End Sub
 
     Private Sub tsbbackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbbackup.Click
-        RegistryBack()
+        RestoreBackup()
     End Sub
 
     Private Sub tsbExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbExit.Click
@@ -370,11 +370,11 @@ Public NotInheritable Class UninstallerForm
 #Region "Context Menu"
 
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
-        AddApplicationToList()
+        UninstallSelectedProgram()
     End Sub
 
     Private Sub UninstallToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UninstallToolStripMenuItem.Click
-        UnUninstallSelApp()
+        DeleteSelectedEntry()
     End Sub
 
     Private Sub ShortCutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShortCutToolStripMenuItem.Click
@@ -385,15 +385,15 @@ Public NotInheritable Class UninstallerForm
         RefreshList()
     End Sub
 
-    Private Sub miOpenReg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToolStripMenuItem.Click
+    Private Sub ExportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToolStripMenuItem.Click
         StartBackup()
     End Sub
 
     Private Sub RefreshToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshToolStripMenuItem.Click
-        RegistryBack()
+        RestoreBackup()
     End Sub
 
-    Private Sub btnCloseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click
+    Private Sub CloseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click
         UninstallerForm_Closing(Nothing, Nothing)
         Application.Exit()
     End Sub
@@ -408,7 +408,7 @@ Public NotInheritable Class UninstallerForm
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub RegistryBack()
+    Private Sub RestoreBackup()
         Me.Cursor = Cursors.WaitCursor
         _statusLabel.Text = ResourceStrings.LookupString(-46776823)
         Application.DoEvents()
@@ -433,11 +433,11 @@ Public NotInheritable Class UninstallerForm
     End Sub
 
     Private Sub lblInstallRegistry_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblInstallRegistry.LinkClicked
-        UnUninstallSelApp()
+        DeleteSelectedEntry()
     End Sub
 
     Private Sub lblRestoreRegistry_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblRestoreRegistry.LinkClicked
-        AddApplicationToList()
+        UninstallSelectedProgram()
     End Sub
 
     ''' <summary>
