@@ -2,10 +2,10 @@ Imports System.IO
 Imports System.Threading
 
 Public NotInheritable Class UninstallerForm
-    Dim Index As Boolean
+    Dim HasSelection As Boolean
     Dim SizesThread As Thread
     Dim IsFormOpened As Boolean
-    Dim objFileIgnorer As InstalledAppsScanner
+    Dim AppsScanner As InstalledAppsScanner
     Dim WinPath As String
 
     Public Sub New()
@@ -61,20 +61,20 @@ Public NotInheritable Class UninstallerForm
 
         ProgramDetailsDialog.OwnerForm = Me
         InfoDialog.OwnerForm = Me
-        objFileIgnorer = New InstalledAppsScanner
+        AppsScanner = New InstalledAppsScanner
         ' Must be True before the checkboxes are set below. Setting Checked raises CheckedChanged,
         ' and this flag stops that first event from starting a RefreshList of its own. The timer
         ' does the first load.
         IsFormOpened = True
         ProgramDetailsDialog.OwnerForm = Me
         InfoDialog.OwnerForm = Me
-        objFileIgnorer = New InstalledAppsScanner
+        AppsScanner = New InstalledAppsScanner
 
-        ' Must follow the creation of objFileIgnorer, because both CheckedChanged handlers call
+        ' Must follow the creation of AppsScanner, because both CheckedChanged handlers call
         ' it. The events fire only when the stored flag differs from the designer default of
         ' False.
-        chkHideSystemComponents.Checked = objFileIgnorer.ReadPrimaryFlag()
-        chkHideMicrosoftUpdate.Checked = objFileIgnorer.ReadSecondaryFlag()
+        chkHideSystemComponents.Checked = AppsScanner.ReadPrimaryFlag()
+        chkHideMicrosoftUpdate.Checked = AppsScanner.ReadSecondaryFlag()
 
         Application.DoEvents()
         TmrStart.Enabled = True
@@ -86,14 +86,14 @@ Public NotInheritable Class UninstallerForm
             Application.DoEvents()
             ' Any failure while closing the registry roots ends the process immediately through
             ' End.
-            objFileIgnorer.CloseRegistryRoots()
+            AppsScanner.CloseRegistryRoots()
         Catch ex As Exception
             End
         End Try
     End Sub
 
     Private Sub chkHideMicrosoftUpdate_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkHideMicrosoftUpdate.CheckedChanged
-        objFileIgnorer.SaveSecondaryFlag(chkHideMicrosoftUpdate.Checked)
+        AppsScanner.SaveSecondaryFlag(chkHideMicrosoftUpdate.Checked)
         If Not IsFormOpened Then
             RefreshList()
         End If
@@ -102,10 +102,10 @@ Public NotInheritable Class UninstallerForm
     End Sub
 
     Private Sub chkHideSystemComponents_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkHideSystemComponents.CheckedChanged
-        objFileIgnorer.SavePrimaryFlag(chkHideSystemComponents.Checked)
+        AppsScanner.SavePrimaryFlag(chkHideSystemComponents.Checked)
         ' Unlike the other checkbox, this one does not reload. It only re-marks the items already
         ' in the list.
-        objFileIgnorer.MarkItemsNotInSavedList(_itemList)
+        AppsScanner.MarkItemsNotInSavedList(_itemList)
     End Sub
 
     Private Sub RefreshList()
@@ -125,7 +125,7 @@ Public NotInheritable Class UninstallerForm
         Loop
         _statusLabel.Text = ResourceStrings.LookupString(-46777216)
         Application.DoEvents()
-        objFileIgnorer.LoadInstalledPrograms(_itemList, ilsmall, _largeImages)
+        AppsScanner.LoadInstalledPrograms(_itemList, ilsmall, _largeImages)
         Application.DoEvents()
         ButtonAdd.Text = ResourceStrings.LookupString(-46777168) & _itemList.Items.Count
         _statusLabel.Text = ResourceStrings.LookupString(-46777264)
@@ -190,7 +190,7 @@ Public NotInheritable Class UninstallerForm
         Application.DoEvents()
         ' If the subkey named in SubItems(4) is still present, the item stays listed. This is the
         ' case when the uninstaller was cancelled or failed.
-        If objFileIgnorer.SubKeyExists(selectedApp.SubItems(4).Text) = False Then
+        If AppsScanner.SubKeyExists(selectedApp.SubItems(4).Text) = False Then
             ListViewHelper.RemoveSelectedItems(_itemList)
         End If
         ButtonAdd.Text = _itemList.Items.Count & ResourceStrings.LookupString(-46779520)
@@ -214,7 +214,7 @@ Public NotInheritable Class UninstallerForm
         If MessageBox.Show(msg & _itemList.SelectedItems(0).Text & ResourceStrings.LookupString(-46779473), _
                             ResourceStrings.LookupString(-46777083), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
     DialogResult.Yes Then
-            With objFileIgnorer
+            With AppsScanner
                 If .RemoveSubKeyTree(_itemList.SelectedItems(0).SubItems(4).Text) Then
                     ListViewHelper.RemoveSelectedItems(_itemList)
                 End If
@@ -230,7 +230,7 @@ Public NotInheritable Class UninstallerForm
         Dim lvli As ListViewItem
         For Each lvli In _itemList.Items
             Try
-                lvli.SubItems(1).Text = objFileIgnorer.GetEstimatedSizeText(lvli.SubItems(4).Text, lvli.SubItems(5).Text)
+                lvli.SubItems(1).Text = AppsScanner.GetEstimatedSizeText(lvli.SubItems(4).Text, lvli.SubItems(5).Text)
                 Application.DoEvents()
             Catch
             End Try
@@ -239,42 +239,42 @@ Public NotInheritable Class UninstallerForm
     End Sub
 
     ''' <summary>
-    ''' Index turns True here when an item is selected and False when the selection is empty, so
+    ''' HasSelection turns True here when an item is selected and False when the selection is empty, so
     ''' the buttons follow the current selection.
     ''' </summary>
     Private Sub UpdateToolStripMenuItemPreview()
         If _itemList.SelectedItems.Count > 0 Then
             ShowSelectedProgram()
-            Index = True
+            HasSelection = True
             _statusLabel.Text = ResourceStrings.LookupString(-46779700) & _itemList.SelectedItems(0).Text & _
                 ResourceStrings.LookupString(-46779695) & _itemList.SelectedItems(0).SubItems(3).Text
             _itemList.Focus()
             lblPreviews.Enabled = True
         Else
-            Index = False
+            HasSelection = False
             lblPreviews.Enabled = False
         End If
-        tsbUninstall.Enabled = Index
-        tsbDelete.Enabled = Index
-        tsbAdd.Enabled = Index
-        lblRestoreRegistry.Enabled = Index
-        lblInstallRegistry.Enabled = Index
+        tsbUninstall.Enabled = HasSelection
+        tsbDelete.Enabled = HasSelection
+        tsbAdd.Enabled = HasSelection
+        lblRestoreRegistry.Enabled = HasSelection
+        lblInstallRegistry.Enabled = HasSelection
     End Sub
 
     ''' <summary>
-    ''' Called on MouseUp and after a refresh. It clears Index when nothing is selected and never
+    ''' Called on MouseUp and after a refresh. It clears HasSelection when nothing is selected and never
     ''' sets it to True.
     ''' </summary>
     Private Sub UpdateContextMenuePreviews()
         If _itemList.SelectedItems.Count = 0 Then
-            Index = False
+            HasSelection = False
             _statusLabel.Text = ResourceStrings.LookupString(-46779635)
         End If
-        tsbUninstall.Enabled = Index
-        tsbDelete.Enabled = Index
-        tsbAdd.Enabled = Index
-        lblRestoreRegistry.Enabled = Index
-        lblInstallRegistry.Enabled = Index
+        tsbUninstall.Enabled = HasSelection
+        tsbDelete.Enabled = HasSelection
+        tsbAdd.Enabled = HasSelection
+        lblRestoreRegistry.Enabled = HasSelection
+        lblInstallRegistry.Enabled = HasSelection
     End Sub
 
 
