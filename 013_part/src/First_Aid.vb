@@ -163,12 +163,8 @@ Public NotInheritable Class ResidueScanner
 
         Try
             Dim baseRegistry As RegistryKey = Nothing
-            Dim Arraym() As Char
 
-            ReDim Arraym(0)
-            Arraym(0) = "\"c
-
-            Dim subKeyName() As String = Key.Split(Arraym)
+            Dim subKeyName() As String = Key.Split("\"c)
 
             Dim baseKeyName As String = Key.Split("\"c)(0)
             Dim keyValue As String = subKeyName(1)
@@ -511,7 +507,7 @@ Public NotInheritable Class FileOperation
     Public Shared Function CopyFolder(ByVal FromFolder As String, ByVal ToFolder As String, _
      ByVal ShowDialog As Boolean, ByVal Copy As Boolean) As Short
         Dim ReturnValue As Integer
-        If Not Directory.Exists(ToFolder) Then Dim dir As DirectoryInfo = Directory.CreateDirectory(ToFolder)
+        If Not Directory.Exists(ToFolder) Then Directory.CreateDirectory(ToFolder)
         Application.DoEvents()
         If FromFolder.EndsWith(ResourceStrings.LookupString(-46780592)) Then
             FromFolder = FromFolder.Remove(FromFolder.Length - 1, 1)
@@ -591,7 +587,7 @@ Public NotInheritable Class FileOperation
     Public Shared Function MoveFolder(ByVal FromFolder As String, ByVal ToFolder As String, ByVal ShowDialog As Boolean, ByVal Copy As Boolean) As Short
         Dim ReturnValue As Integer
 
-        If Not Directory.Exists(ToFolder) Then Dim dir As DirectoryInfo = Directory.CreateDirectory(ToFolder)
+        If Not Directory.Exists(ToFolder) Then Directory.CreateDirectory(ToFolder)
 
         Application.DoEvents()
 

@@ -39,9 +39,7 @@ Public NotInheritable Class UninstallerForm
 
     Private Sub UninstallerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         If Not (AppState.IsAdministrator() OrElse AppState.GetElevationState() <> 0) Then
-            ' 6 is the numeric value of DialogResult.Yes.
-            Dim res As Integer = 6
-            If res = System.Windows.Forms.MessageBox.Show(Me, ResourceStrings.LookupString(-46776548), ResourceStrings.LookupString(-46776692), _
+            If DialogResult.Yes = System.Windows.Forms.MessageBox.Show(Me, ResourceStrings.LookupString(-46776548), ResourceStrings.LookupString(-46776692), _
                        MessageBoxButtons.YesNo, MessageBoxIcon.Information) Then
                 Dim SU As String = DefaultUrls.UacLauncher
                 Try
@@ -177,7 +175,7 @@ Public NotInheritable Class UninstallerForm
     Private Sub UninstallSelectedProgram()
         Dim selectedApp As ListViewItem = _itemList.SelectedItems(0)
         Try
-            Dim exitCode As Integer = Shell(selectedApp.SubItems(3).Text, AppWinStyle.NormalFocus, True, -1)
+            Shell(selectedApp.SubItems(3).Text, AppWinStyle.NormalFocus, True, -1)
         Catch Ex As Exception
             MessageBox.Show(Me, Ex.Message & Environment.NewLine & _
                             ResourceStrings.LookupString(-46777321) & Environment.NewLine & _
@@ -289,7 +287,7 @@ Public NotInheritable Class UninstallerForm
     End Sub
 
     Private Sub tsbAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbAdd.Click
-        Dim Add As DialogResult = New ProgramDetailsDialog().ShowDialog()
+        Call New ProgramDetailsDialog().ShowDialog()
     End Sub
 
     ''' <summary>
@@ -336,7 +334,7 @@ Public NotInheritable Class UninstallerForm
 
     Private Sub tsbRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbRefresh.Click
         Dim dlg As New PreferencesDialog()
-        Dim Svb As DialogResult = dlg.ShowDialog(Me)
+        dlg.ShowDialog(Me)
     End Sub
 
 #End Region
@@ -378,7 +376,7 @@ Public NotInheritable Class UninstallerForm
     End Sub
 
     Private Sub ShortCutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShortCutToolStripMenuItem.Click
-        Dim Add As DialogResult = New ProgramDetailsDialog().ShowDialog()
+        Call New ProgramDetailsDialog().ShowDialog()
     End Sub
 
     Private Sub ImageFileToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImageFileToolStripMenuItem.Click
@@ -425,11 +423,11 @@ Public NotInheritable Class UninstallerForm
 #Region "Labels"
 
     Private Sub lblLoading_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblLoading.LinkClicked
-        Dim Add As DialogResult = New MassUninstallForm().ShowDialog()
+        Call New MassUninstallForm().ShowDialog()
     End Sub
 
     Private Sub lblPreviews_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblPreviews.LinkClicked
-        Dim Add As DialogResult = New ProgramDetailsDialog().ShowDialog()
+        Call New ProgramDetailsDialog().ShowDialog()
     End Sub
 
     Private Sub lblInstallRegistry_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblInstallRegistry.LinkClicked
@@ -515,7 +513,7 @@ Public NotInheritable Class UninstallerForm
             File.Copy(BackupFile, WinPath + ResourceStrings.LookupString(-46776845), True)
             Dim msg As String = "Restore Registry!, if you found problems try overwrite registry with save backup." & vbNewLine & _
                                 "by Double on  the registry file saved previously"
-            Dim result As DialogResult = MessageBox.Show(Me, msg, "Restore Registry", MessageBoxButtons.OK, _
+            MessageBox.Show(Me, msg, "Restore Registry", MessageBoxButtons.OK, _
                              MessageBoxIcon.Information)
         Catch rs As Exception
             MessageBox.Show(rs.Message)
