@@ -389,7 +389,7 @@ Public NotInheritable Class ResidueScanner
                 CheckFolder(InstallDir)
             End If
 
-            Dim xstart As String = Environment.GetFolderPath(Environment.SpecialFolder.StartMenu).ToString
+            Dim xstart As String = Environment.GetFolderPath(Environment.SpecialFolder.StartMenu)
             ' Replace is case-sensitive and replaces every occurrence of the user name in the
             ' path, not only the profile folder segment.
             Dim xstartall As String = xstart.Replace(Environment.UserName, ResourceStrings.LookupString(-46779225))

@@ -441,7 +441,7 @@ Public NotInheritable Class InstalledAppsScanner
             While read.Peek >= 0
                 ReDim Preserve apps(iCounter)
                 apps(iCounter) = read.ReadLine
-                iCounter += CShort(1)
+                iCounter += 1S
             End While
         Catch ex As Exception
             MessageBox.Show(ex.Message, My.Resources.Common_MsgboxTitleInformation, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -88,7 +88,7 @@ Public NotInheritable Class MassUninstallForm
 
 		If MessageBox.Show(Me, ResourceStrings.LookupString(-46782494), ResourceStrings.LookupString(-46782559), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
 
-		k.SetAnimation(CType(162, ProgressAnimation))
+		k.SetAnimation(ProgressAnimation.FileDelete)
 		k.StartWithLines(0, ResourceStrings.LookupString(-46782648), ResourceStrings.LookupString(-46782625))
 
 		' DoEvents lets the progress dialog paint and take a cancel while this loop runs on the UI
@@ -136,7 +136,7 @@ Public NotInheritable Class MassUninstallForm
 		Me.Cursor = Cursors.WaitCursor
 		' Clearing first keeps a rescan from listing folders twice.
 		Me.programList.Items.Clear()
-		Dim folder As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString()
+		Dim folder As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
 		' The ProgramFiles folder is "" on Mono; the ProgramFiles variable names it there.
 		If folder = String.Empty Then folder = Environment.GetEnvironmentVariable("ProgramFiles")
 		FileScanner.AddProgramFolders(folder, Me.programList, StatusLabel)
