@@ -13,7 +13,7 @@ Public NotInheritable Class InstalledAppsScanner
     ''' Write position into filePath, shared by every nested DirSearch call; it is reset only when
     ''' DirSearch is called with recursive True.
     ''' </summary>
-    Private step_Renamed As Short
+    Private fileCount As Short
     Private filePath() As String = {}
     Private fileShortcutPath() As String
     ''' <summary>
@@ -190,12 +190,12 @@ Public NotInheritable Class InstalledAppsScanner
         ' restarts, so True starts a fresh list and False appends to it.
         Try
             If recursive Then
-                step_Renamed = 0
+                fileCount = 0
             End If
             For Each sFile As String In Directory.GetFiles(root, filter)
-                ReDim Preserve filePath(step_Renamed)
-                filePath(step_Renamed) = sFile
-                step_Renamed += 1S
+                ReDim Preserve filePath(fileCount)
+                filePath(fileCount) = sFile
+                fileCount += 1S
             Next
             For Each sDir As String In Directory.GetDirectories(root)
                 DirSearch(sDir, False, filter)
@@ -204,11 +204,11 @@ Public NotInheritable Class InstalledAppsScanner
         End Try
     End Sub
     ''' <summary>
-    ''' Get Program from Shortcut Path.
+    ''' Get the largest program file of a folder.
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function GetProgramFromShortcut(ByVal path As String) As String
+    Private Function GetLargestProgramFile(ByVal path As String) As String
         ' Only the top level of the folder is searched; the largest matching file wins and a tie
         ' keeps the first one found. The folder must exist, or GetFiles throws.
         If Directory.GetFiles(path, My.Resources.Common_ProgramFilter).Length > 0 Then
@@ -330,18 +330,18 @@ Public NotInheritable Class InstalledAppsScanner
                                 End If
                                 If iconPath = String.Empty AndAlso args(5) <> String.Empty _
                                 AndAlso Directory.Exists(args(5)) Then
-                                    iconPath = GetProgramFromShortcut(args(5))
+                                    iconPath = GetLargestProgramFile(args(5))
                                 End If
                                 args(6) = String.Empty
                                 If iconPath <> String.Empty Then
 
                                     If InStr(iconPath, My.Resources.Common_Komma, CompareMethod.Binary) > 0 Then
-                                        Dim sIndex As String = iconPath.Split(New Char() {","c})(0)
+                                        Dim iconFile As String = iconPath.Split(New Char() {","c})(0)
                                         Dim iIndex As String = iconPath.Split(New Char() {","c})(1)
                                         ' A non-numeric index after the comma makes CInt throw;
                                         ' the Catch below then drops the whole entry, not just its
                                         ' icon.
-                                        ico = IconExtractor.ExtractIconFromFile(sIndex, CInt(iIndex))
+                                        ico = IconExtractor.ExtractIconFromFile(iconFile, CInt(iIndex))
                                     End If
                                     If ico Is Nothing Then
                                         ico = IconExtractor.GetShellIcon(iconPath, IconExtractor.ShellIconOptions.LargeIcon, String.Empty)
@@ -506,25 +506,25 @@ Public NotInheritable Class InstalledAppsScanner
     ''' Returns the uninstall command, quiet uninstall string and NoModify in that order, with a
     ''' placeholder for each one missing or empty.
     ''' </summary>
-    Public Function GetVersionInfo(ByVal keyName As String) As String()
-        Dim test(2) As String
+    Public Function GetUninstallValues(ByVal keyName As String) As String()
+        Dim values(2) As String
         Dim subkey As RegistryKey = myKey.OpenSubKey(keyName)
         If myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_UninstallCommand, String.Empty) <> String.Empty Then
-            test(0) = myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_UninstallCommand)
+            values(0) = myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_UninstallCommand)
         Else
-            test(0) = My.Resources.Common_Nothing
+            values(0) = My.Resources.Common_Nothing
         End If
         If myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_QuietUninstallString, String.Empty) <> String.Empty Then
-            test(1) = myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_QuietUninstallString)
+            values(1) = myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_QuietUninstallString)
         Else
-            test(1) = My.Resources.Common_Nothing
+            values(1) = My.Resources.Common_Nothing
         End If
         If myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_NoModify, String.Empty) <> String.Empty Then
-            test(2) = myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_NoModify)
+            values(2) = myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_NoModify)
         Else
-            test(2) = My.Resources.Common_Nothing
+            values(2) = My.Resources.Common_Nothing
         End If
-        Return test
+        Return values
     End Function
     ''' <summary>
     ''' Deletes the program's whole entry tree under the uninstall key, not its files. Any failure,

@@ -23,7 +23,7 @@ Public NotInheritable Class ProgramDetailsDialog
 
         Dim scanner As New InstalledAppsScanner
         scanner.AddRegistryEntryDetails(selected.SubItems(4).Text, Details)
-        Dim info() As String = scanner.GetVersionInfo(selected.SubItems(4).Text)
+        Dim info() As String = scanner.GetUninstallValues(selected.SubItems(4).Text)
         Dim captions() As String = {My.Resources.Reg_UninstallCommand, My.Resources.Reg_QuietUninstallString, My.Resources.Reg_NoModify}
         For n As Integer = 0 To 2
             Details.Items.Add(New ListViewItem(New String() {captions(n), info(n)}))
