@@ -53,22 +53,22 @@ Public NotInheritable Class MassUninstallForm
 	End Sub
 
 	''' <summary>
-	''' selectedIndex is the item count and checkedIndex the checked count. With 0 items everything
+	''' itemCount counts the items and checkedCount the checked ones. With 0 items everything
 	''' is off. With 0 checked only cmdselectall is on. With 5 of 5 checked cmdselectall is off and
 	''' the rest are on.
 	''' </summary>
-	Private Sub genericProgramStatus(ByVal selectedIndex As Integer, ByVal checkedIndex As Integer)
+	Private Sub genericProgramStatus(ByVal itemCount As Integer, ByVal checkedCount As Integer)
 
-		If selectedIndex = 0 Then
+		If itemCount = 0 Then
 			cmdselectall.Enabled = False
 			btnremovelog.Enabled = False
 			cmdstart.Enabled = False
 		Else
-			If checkedIndex = 0 Then
+			If checkedCount = 0 Then
 				cmdselectall.Enabled = True
 				btnremovelog.Enabled = False
 				cmdstart.Enabled = False
-			ElseIf selectedIndex = checkedIndex Then
+			ElseIf itemCount = checkedCount Then
 				cmdselectall.Enabled = False
 				btnremovelog.Enabled = True
 				cmdstart.Enabled = True
@@ -82,24 +82,24 @@ Public NotInheritable Class MassUninstallForm
 
 	Private Sub startUninstall(ByVal sender As Object, ByVal e As EventArgs)
 
-		Dim k As New ProgressDialog
+		Dim progress As New ProgressDialog
 
 		Dim checkedItems As ListView.CheckedListViewItemCollection = programList.CheckedItems
 
 		If MessageBox.Show(Me, ResourceStrings.LookupString(-46782494), ResourceStrings.LookupString(-46782559), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
 
-		k.SetAnimation(ProgressAnimation.FileDelete)
-		k.StartWithLines(0, ResourceStrings.LookupString(-46782648), ResourceStrings.LookupString(-46782625))
+		progress.SetAnimation(ProgressAnimation.FileDelete)
+		progress.StartWithLines(0, ResourceStrings.LookupString(-46782648), ResourceStrings.LookupString(-46782625))
 
 		' DoEvents lets the progress dialog paint and take a cancel while this loop runs on the UI
 		' thread.
 		Application.DoEvents()
 
-		Dim k1 As Integer = 0
-		For Each aUninstaller As ListViewItem In checkedItems
+		Dim done As Integer = 0
+		For Each folderItem As ListViewItem In checkedItems
 
-			If k.UpdateProgress(k1, checkedItems.Count, ResourceStrings.LookupString(-46783752) & aUninstaller.Text) Then
-				k.Dispose()
+			If progress.UpdateProgress(done, checkedItems.Count, ResourceStrings.LookupString(-46783752) & folderItem.Text) Then
+				progress.Dispose()
 				'Function exited or cancel pressed
 				Me.Enabled = True
 				Exit Sub
@@ -108,17 +108,17 @@ Public NotInheritable Class MassUninstallForm
 			' Only a deleted folder leaves the list; a failed one stays listed and checked. The text
 			' goes by value, so the suffix the delete appends does not reach the item.
 			Try
-				If FileOperation.DeleteFolderQuietly((aUninstaller.Text), False) = 0 Then aUninstaller.Remove()
+				If FileOperation.DeleteFolderQuietly((folderItem.Text), False) = 0 Then folderItem.Remove()
 			Catch
 			End Try
 
-			k1 += 1
+			done += 1
 
 			Application.DoEvents()
 
 		Next
 
-		k.Dispose()
+		progress.Dispose()
 
 		Application.DoEvents()
 
