@@ -538,12 +538,12 @@ Public NotInheritable Class FileOperation
     End Function
 #End Region
 
-#Region "DeleteFolderQuietly"
+#Region "RecycleFolder"
     ''' <summary>
     ''' FolderName is ByRef, so the caller's variable gets the suffix. Reusing the same variable
     ''' appends the suffix again.
     ''' </summary>
-    Public Shared Function DeleteFolderQuietly(ByRef FolderName As String, ByVal ShowDialog As Boolean) As Short
+    Public Shared Function RecycleFolder(ByRef FolderName As String, ByVal ShowDialog As Boolean) As Short
         Dim ReturnValue As Integer
         FolderName = FolderName + ResourceStrings.LookupString(-46789671)
         With FileOp
@@ -568,7 +568,7 @@ Public NotInheritable Class FileOperation
             .Operation = 3
             .SourcePath = FolderName
             If ShowDialog Then
-                ' Without flag 64 the deletion is permanent, unlike DeleteFolderQuietly.
+                ' Without flag 64 the deletion is permanent, unlike RecycleFolder.
                 ' FolderName is changed ByRef in the same way.
                 .Flags = 16 + 1024
             Else

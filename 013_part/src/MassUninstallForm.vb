@@ -108,7 +108,7 @@ Public NotInheritable Class MassUninstallForm
 			' Only a deleted folder leaves the list; a failed one stays listed and checked. The text
 			' goes by value, so the suffix the delete appends does not reach the item.
 			Try
-				If FileOperation.DeleteFolderQuietly((folderItem.Text), False) = 0 Then folderItem.Remove()
+				If FileOperation.RecycleFolder((folderItem.Text), False) = 0 Then folderItem.Remove()
 			Catch
 			End Try
 
