@@ -139,18 +139,18 @@ Public NotInheritable Class UninstallerForm
         Catch ex As Exception
         End Try
 
-        UpdateContextMenuePreviews()
-        UpdateToolStripMenuItemPreview()
+        UpdateForEmptySelection()
+        UpdateForSelection()
         Me.Cursor = Cursors.Default
     End Sub
 
 
     Private Sub _itemList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _itemList.SelectedIndexChanged
-        UpdateToolStripMenuItemPreview()
+        UpdateForSelection()
     End Sub
 
     Private Sub _itemList_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles _itemList.MouseUp
-        UpdateContextMenuePreviews()
+        UpdateForEmptySelection()
     End Sub
 
     Private Sub _itemList_ColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs) Handles _itemList.ColumnClick
@@ -240,7 +240,7 @@ Public NotInheritable Class UninstallerForm
     ''' HasSelection turns True here when an item is selected and False when the selection is empty, so
     ''' the buttons follow the current selection.
     ''' </summary>
-    Private Sub UpdateToolStripMenuItemPreview()
+    Private Sub UpdateForSelection()
         If _itemList.SelectedItems.Count > 0 Then
             ShowSelectedProgram()
             HasSelection = True
@@ -263,7 +263,7 @@ Public NotInheritable Class UninstallerForm
     ''' Called on MouseUp and after a refresh. It clears HasSelection when nothing is selected and never
     ''' sets it to True.
     ''' </summary>
-    Private Sub UpdateContextMenuePreviews()
+    Private Sub UpdateForEmptySelection()
         If _itemList.SelectedItems.Count = 0 Then
             HasSelection = False
             _statusLabel.Text = ResourceStrings.LookupString(-46779635)
