@@ -508,7 +508,6 @@ Public NotInheritable Class InstalledAppsScanner
     ''' </summary>
     Public Function GetUninstallValues(ByVal keyName As String) As String()
         Dim values(2) As String
-        Dim subkey As RegistryKey = myKey.OpenSubKey(keyName)
         If myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_UninstallCommand, String.Empty) <> String.Empty Then
             values(0) = myKey.OpenSubKey(keyName).GetValue(My.Resources.Reg_UninstallCommand)
         Else
