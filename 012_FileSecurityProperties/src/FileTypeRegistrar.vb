@@ -48,10 +48,10 @@ Public NotInheritable Class FileTypeRegistrar 'Shell Utility
             key = Registry.ClassesRoot.CreateSubKey(GetProgId())
             key.SetValue(String.Empty, GetDescription())
             key.Close()
-            ' A null friendly name compares equal to String.Empty and skips this key.
+            ' A null icon path compares equal to String.Empty and skips this key.
             If GetFriendlyName() <> String.Empty Then
                 key = Registry.ClassesRoot.CreateSubKey(GetProgId() + ResourceStrings.GetString(998327115))
-                ' The version is appended as decimal text, so version 2 adds "2".
+                ' The icon index is appended as decimal text, so index 2 adds "2".
                 key.SetValue(String.Empty, GetFriendlyName() + ResourceStrings.GetString(998327134) + GetVersion().ToString())
                 key.Close()
             End If
@@ -76,10 +76,10 @@ Public NotInheritable Class FileTypeRegistrar 'Shell Utility
         End Try
     End Sub 'Unregister
     Public Function GetIcon() As String
-        Return registration.Icon
+        Return registration.ContentType
     End Function
     Public Sub SetIcon(ByVal value As String)
-        registration.Icon = value
+        registration.ContentType = value
     End Sub
     Public Function GetExtension() As String
         Return registration.Extension
@@ -99,16 +99,16 @@ Public NotInheritable Class FileTypeRegistrar 'Shell Utility
         registration.Description = value
     End Sub
     Public Function GetVersion() As Short
-        Return registration.Version
+        Return registration.IconIndex
     End Function
     Public Sub SetVersion(ByVal value As Short)
-        registration.Version = value
+        registration.IconIndex = value
     End Sub
     Public Function GetFriendlyName() As String
-        Return registration.FriendlyName
+        Return registration.IconPath
     End Function
     Public Sub SetFriendlyName(ByVal value As String)
-        registration.FriendlyName = value
+        registration.IconPath = value
     End Sub
     Public Function GetProgId() As String
         Return registration.ProgId

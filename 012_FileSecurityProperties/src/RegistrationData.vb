@@ -6,7 +6,7 @@ Friend Structure RegistrationData
     Public Extension As String
     Public ProgId As String
     Public Description As String
-    Public Icon As String
-    Public FriendlyName As String
-    Public Version As Short
+    Public ContentType As String
+    Public IconPath As String
+    Public IconIndex As Short
 End Structure
