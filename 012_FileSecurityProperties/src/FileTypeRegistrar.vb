@@ -6,7 +6,6 @@ Imports System.Security
 ''' lines are kept in two parallel lists.
 ''' </summary>
 Public NotInheritable Class FileTypeRegistrar 'Shell Utility
-    Inherits System.Object
     ''' <summary>
     ''' RegistrationData is a structure, so this starts with every field null or zero.
     ''' </summary>
