@@ -32,7 +32,7 @@ internal sealed partial class RegistryAccess
 			return RegistryFlag.Value(basSystem.DecodeString(-289813834), basSystem.DecodeString(-289823207));
 		}
 
-		public void SetUserAutoStart(bool enabled)
+		public void SetUserStartupEnabled(bool enabled)
 		{
 			RegistryAccess.RootKey = Registry.CurrentUser;
 			RegistryFlag.Value(basSystem.DecodeString(-289813834), basSystem.DecodeString(-289823207), enabled);
@@ -45,7 +45,7 @@ internal sealed partial class RegistryAccess
 			return RegistryFlag.Value(basSystem.DecodeString(-289813834), basSystem.DecodeString(-289822977));
 		}
 
-		public void SetUserTrayIcon(bool enabled)
+		public void SetUserTaskbarShown(bool enabled)
 		{
 			RegistryAccess.RootKey = Registry.CurrentUser;
 			RegistryFlag.Value(basSystem.DecodeString(-289813834), basSystem.DecodeString(-289822977), enabled);
@@ -58,7 +58,7 @@ internal sealed partial class RegistryAccess
 			return RegistryFlag.Value(basSystem.DecodeString(-289813834), basSystem.DecodeString(-289822998));
 		}
 
-		public void SetUserStartupEnabled(bool enabled)
+		public void SetUserCompactMode(bool enabled)
 		{
 			RegistryAccess.RootKey = Registry.CurrentUser;
 			RegistryFlag.Value(basSystem.DecodeString(-289813834), basSystem.DecodeString(-289822998), enabled);
@@ -75,11 +75,7 @@ internal sealed partial class RegistryAccess
 			return RegistryFlag.Value(true, basSystem.DecodeString(-289823038), basSystem.DecodeString(-289823086));
 		}
 
-		/// <summary>
-		/// This writes the same machine-hive value that IsMachineUpdatesEnabled reads, even though
-		/// the name says user taskbar.
-		/// </summary>
-		public void SetUserTaskbarShown(bool enabled)
+		public void SetMachineUpdatesEnabled(bool enabled)
 		{
 			RegistryAccess.RootKey = Registry.LocalMachine;
 			RegistryFlag.Value(true, basSystem.DecodeString(-289823038), basSystem.DecodeString(-289823086), enabled);
@@ -95,7 +91,7 @@ internal sealed partial class RegistryAccess
 			return RegistryMultiFlag.Value(basSystem.DecodeString(-289815695), basSystem.DecodeString(-289815737), basSystem.DecodeString(-289815754));
 		}
 
-		public void SetUserCompactMode(bool enabled)
+		public void SetUserSoundEnabled(bool enabled)
 		{
 			RegistryAccess.RootKey = Registry.CurrentUser;
 			RegistryMultiFlag.Value(basSystem.DecodeString(-289815695), basSystem.DecodeString(-289815737), basSystem.DecodeString(-289815754), enabled);
@@ -185,7 +181,7 @@ internal sealed partial class RegistryAccess
 			return RegistryFlag.Value(basSystem.DecodeString(-289801129), basSystem.DecodeString(-289822871));
 		}
 
-		public void SetMachineSoundEnabled(bool enabled)
+		public void SetMachineRunOnceEnabled(bool enabled)
 		{
 			RegistryAccess.RootKey = Registry.LocalMachine;
 			RegistryFlag.Value(basSystem.DecodeString(-289801129), basSystem.DecodeString(-289822871), enabled);

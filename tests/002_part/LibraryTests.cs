@@ -141,13 +141,13 @@ public sealed class LibraryTests : IDisposable
 	{
 		foreach (bool on in new[] { true, false })
 		{
-			settings.SetUserAutoStart(on);
-			settings.SetUserTrayIcon(on);
 			settings.SetUserStartupEnabled(on);
-			settings.SetUserLockEnabled(on);
-			settings.SetUserCompactMode(on);
 			settings.SetUserTaskbarShown(on);
-			settings.SetMachineSoundEnabled(on);
+			settings.SetUserCompactMode(on);
+			settings.SetUserLockEnabled(on);
+			settings.SetUserSoundEnabled(on);
+			settings.SetMachineUpdatesEnabled(on);
+			settings.SetMachineRunOnceEnabled(on);
 			settings.SetMachineDisplayEnabled(on);
 			settings.SetMachineThemeEnabled(on);
 
