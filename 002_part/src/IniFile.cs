@@ -5,16 +5,16 @@ using System.Runtime.InteropServices;
 public sealed class IniFile
 {
 	[DllImport("kernel32", EntryPoint = "GetPrivateProfileStringW", ExactSpelling = true, CharSet = CharSet.Unicode, SetLastError = true)]
-	private static extern int GetPrivateProfileString(string p0, string p1, string p2, [MarshalAs(UnmanagedType.VBByRefStr)] ref string p3, int p4, string p5);
+	private static extern int GetPrivateProfileString(string section, string key, string defaultValue, [MarshalAs(UnmanagedType.VBByRefStr)] ref string buffer, int size, string fileName);
 
 	[DllImport("kernel32", EntryPoint = "WritePrivateProfileStringW", ExactSpelling = true, CharSet = CharSet.Unicode, SetLastError = true)]
-	private static extern int WritePrivateProfileString(string p0, string p1, string p2, string p3);
+	private static extern int WritePrivateProfileString(string section, string key, string value, string fileName);
 
 
     /// <summary>
     /// Passing a null key and null value to WritePrivateProfileString removes the whole section.
     /// </summary>
-    public static void WriteIniValue(string uFILE, string uSec)
+    public static void DeleteIniSection(string uFILE, string uSec)
     {
         string simpleNull = null;
         string tmpNull = null;
@@ -25,7 +25,7 @@ public sealed class IniFile
     /// <summary>
     /// A null value removes just this key from the section.
     /// </summary>
-    public static void WriteIniValue(string uFILE, string uSec, string uKey)
+    public static void DeleteIniKey(string uFILE, string uSec, string uKey)
     {
         string tmpNull = null;
         int uResult = WritePrivateProfileString(uSec, uKey, tmpNull, uFILE);
@@ -36,7 +36,7 @@ public sealed class IniFile
     /// With a null section the API fills the buffer with all section names, each ending in a null
     /// character.
     /// </summary>
-    public static string ReadIniValue(string uFILE)
+    public static string ReadIniSections(string uFILE)
     {
         var returnValue = ReadIniValue(uFILE, null, null, string.Empty);
 

@@ -49,14 +49,14 @@ public sealed class LibraryTests : IDisposable
 		IniFile.WriteIniEntry(file, "One", "B", "2");
 		IniFile.WriteIniEntry(file, "Two", "C", "3");
 
-		Assert.Equal("One\0Two\0", IniFile.ReadIniValue(file));
+		Assert.Equal("One\0Two\0", IniFile.ReadIniSections(file));
 		Assert.Equal("A\0B\0", IniFile.ReadIniEntry(file, "One"));
 
-		IniFile.WriteIniValue(file, "One", "A");
+		IniFile.DeleteIniKey(file, "One", "A");
 		Assert.Equal("B\0", IniFile.ReadIniEntry(file, "One"));
 
-		IniFile.WriteIniValue(file, "One");
-		Assert.Equal("Two\0", IniFile.ReadIniValue(file));
+		IniFile.DeleteIniSection(file, "One");
+		Assert.Equal("Two\0", IniFile.ReadIniSections(file));
 		Assert.Equal("3", IniFile.ReadIniEntryFromSection(file, "Two", "C"));
 	}
 
