@@ -16,9 +16,7 @@ public sealed class IniFile
     /// </summary>
     public static void DeleteIniSection(string uFILE, string uSec)
     {
-        string simpleNull = null;
-        string tmpNull = null;
-        int uResult = WritePrivateProfileString(uSec, simpleNull, tmpNull, uFILE);
+        WritePrivateProfileString(uSec, null, null, uFILE);
         return;
     }
 
@@ -27,8 +25,7 @@ public sealed class IniFile
     /// </summary>
     public static void DeleteIniKey(string uFILE, string uSec, string uKey)
     {
-        string tmpNull = null;
-        int uResult = WritePrivateProfileString(uSec, uKey, tmpNull, uFILE);
+        WritePrivateProfileString(uSec, uKey, null, uFILE);
         return;
     }
 
@@ -76,7 +73,7 @@ public sealed class IniFile
 
     public static void WriteIniEntry(string uFILE, string uSec, string uKey, string uVal)
     {
-        int uResult = WritePrivateProfileString(uSec, uKey, uVal, uFILE);
+        WritePrivateProfileString(uSec, uKey, uVal, uFILE);
         return;
     }
 }
