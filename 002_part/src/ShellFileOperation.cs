@@ -106,7 +106,7 @@ public sealed class ShellFileOperation
 	/// <summary>
 	/// Same as DeleteFiles but without FOF_ALLOWUNDO, so items are removed for good.
 	/// </summary>
-	public static short DeleteFilesSilently(ref string uSorDIR, bool uSilent)
+	public static short DeleteFilesPermanently(ref string uSorDIR, bool uSilent)
 	{
         uSorDIR = uSorDIR + basSystem.DecodeString(-289818007);
 		shfileop.ownerWindow = 0;

@@ -76,11 +76,11 @@ public sealed class LibraryTests : IDisposable
 		Assert.False(Directory.Exists(Path.Combine(root, "copy", "data" + suffix)));
 
 		string gone = Path.Combine(root, "moved", "data");
-		Assert.Equal(0, ShellFileOperation.DeleteFilesSilently(ref gone, true));
+		Assert.Equal(0, ShellFileOperation.DeleteFilesPermanently(ref gone, true));
 		Assert.False(Directory.Exists(gone));
 
 		string failing = Path.Combine(root, "missing");
-		Assert.NotEqual(0, ShellFileOperation.DeleteFilesSilently(ref failing, true));
+		Assert.NotEqual(0, ShellFileOperation.DeleteFilesPermanently(ref failing, true));
 	}
 
 	[Fact]
@@ -112,7 +112,7 @@ public sealed class LibraryTests : IDisposable
 			string first = Path.Combine(root, "missing"), second = first;
 			ShellFileOperation.DeleteFiles(ref first, silent);
 			Assert.Equal(silent, passedSilent());
-			ShellFileOperation.DeleteFilesSilently(ref second, silent);
+			ShellFileOperation.DeleteFilesPermanently(ref second, silent);
 			Assert.Equal(silent, passedSilent());
 		}
 	}
