@@ -38,7 +38,7 @@ public sealed class ShellFileOperation
 
 		if (!Directory.Exists(uDestDIR))
 		{
-			DirectoryInfo i = Directory.CreateDirectory(uDestDIR);
+			Directory.CreateDirectory(uDestDIR);
 		}
 
         // Lets pending window messages run before the blocking shell call.
@@ -130,7 +130,7 @@ public sealed class ShellFileOperation
 
 		if (!Directory.Exists(uDestDIR))
 		{
-			DirectoryInfo i = Directory.CreateDirectory(uDestDIR);
+			Directory.CreateDirectory(uDestDIR);
 		}
 
         Application.DoEvents();
