@@ -41,15 +41,14 @@ public sealed class ApplicationInfo
     }
 
     // Held for the life of the process, so the name stays taken after a garbage collection.
-    static System.Threading.Mutex m;
+    static System.Threading.Mutex instanceMutex;
 
     // Detect an already running instance of our app.
-    public static bool IsFirstInstance()
+    public static bool IsAnotherInstanceRunning()
     {
         bool createdNew;
-        m = new System.Threading.Mutex(false, basSystem.DecodeString(-289823489) + GetProcessName(), out createdNew);
-        // createdNew true means no other copy holds the name, yet this returns false; callers get
-        // true only when another copy exists.
+        instanceMutex = new System.Threading.Mutex(false, basSystem.DecodeString(-289823489) + GetProcessName(), out createdNew);
+        // createdNew true means no other copy holds the name.
         if (createdNew) return false;
 
         return true;

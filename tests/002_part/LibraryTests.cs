@@ -220,9 +220,9 @@ public sealed class LibraryTests : IDisposable
 		Assert.Equal(new Version(entry.GetCustomAttribute<AssemblyFileVersionAttribute>().Version).Major, ApplicationInfo.GetFileMajorPart());
 
 		// The mutex taken by the first call is still held after a collection (true: the name is taken).
-		ApplicationInfo.IsFirstInstance();
+		ApplicationInfo.IsAnotherInstanceRunning();
 		GC.Collect();
 		GC.WaitForPendingFinalizers();
-		Assert.True(ApplicationInfo.IsFirstInstance());
+		Assert.True(ApplicationInfo.IsAnotherInstanceRunning());
 	}
 }
