@@ -269,17 +269,13 @@ public sealed partial class ProgressDialog : IDisposable
 		return;
 	}
 
-	/// <summary>
-	/// The name says minimize, but this flag only decides whether StartDialog hides the progress
-	/// bar.
-	/// </summary>
-	public bool GetAllowMinimize()
+	public bool GetShowProgress()
 	{
 		bool returnValue = pbShowProgress;
 		return returnValue;
 	}
 
-	public void SetAllowMinimize(bool value)
+	public void SetShowProgress(bool value)
 	{
 		pbShowProgress = value;
 		return;
