@@ -94,19 +94,19 @@ public sealed partial class ProgressDialog : IDisposable
 	}
 
 	// Very Simple useage of the progress dialog
-	public void StartWithFlags(int pValue)
+	public void StartWithFlags(int hwndParent)
 	{
-		StartWithLines(pValue, GetTitle(), GetLine1());
+		StartWithLines(hwndParent, GetTitle(), GetLine1());
 	}
 
 	// Not too simple and not too compleated.
-	public void StartWithLines(int pValue, string pTitle, string pMessage1)
+	public void StartWithLines(int hwndParent, string pTitle, string pMessage1)
 	{
-		StartDialog(pValue, pTitle, pMessage1, GetProgressTotal());
+		StartDialog(hwndParent, pTitle, pMessage1, GetProgressTotal());
 	}
 
 	// This is the one you want to initilize the Progress dialog with
-	public void StartDialog(int pValue, string pTitle, string pMessage1, decimal pTotal)
+	public void StartDialog(int hwndParent, string pTitle, string pMessage1, decimal pTotal)
 	{
 		// Loads the animation library when the default animation is still in use and nothing has
 		// been loaded yet.
@@ -123,7 +123,7 @@ public sealed partial class ProgressDialog : IDisposable
 
 		SetProgressTotal(pTotal);
 		Start(pTitle, pMessage1);
-		pdProgDlg.StartProgressDialog(pValue, null, flgPopupDlg, IntPtr.Zero);
+		pdProgDlg.StartProgressDialog(hwndParent, null, flgPopupDlg, IntPtr.Zero);
 
 		return;
 	}
