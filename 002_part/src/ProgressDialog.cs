@@ -10,10 +10,10 @@ public sealed partial class ProgressDialog : IDisposable
 	private int pLibMods;
 	private VBProgressDialog.IProgressDialog pdProgDlg;
 	[DllImport("kernel32", EntryPoint = "FreeLibrary", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-	private static extern int FreeLibrary(int p0);
+	private static extern int FreeLibrary(int hLibModule);
 
 	[DllImport("kernel32", EntryPoint = "LoadLibraryA", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-	private static extern int LoadLibrary([MarshalAs(UnmanagedType.VBByRefStr)] ref string p0);
+	private static extern int LoadLibrary([MarshalAs(UnmanagedType.VBByRefStr)] ref string lpLibFileName);
 
 	private string psMessage1 = string.Empty;
 	private string psMessage2 = string.Empty;
