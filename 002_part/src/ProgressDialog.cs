@@ -39,7 +39,6 @@ public sealed partial class ProgressDialog : IDisposable
 	/// </summary>
 	public void Dispose()
 	{
-		int uResult;
 		if (pdProgDlg != null)
 		{
 			try
@@ -57,7 +56,7 @@ public sealed partial class ProgressDialog : IDisposable
 
 		if (pLibMods != 0)
 		{
-			uResult = FreeLibrary(pLibMods);
+			FreeLibrary(pLibMods);
 		}
 
 		return;
