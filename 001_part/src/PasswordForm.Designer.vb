@@ -12,24 +12,24 @@ Partial Class PasswordForm
 
     Private components As System.ComponentModel.IContainer
 
-    Private About2 As System.Windows.Forms.Button
-    Private btnUpdate As System.Windows.Forms.Button
-    Private txtLicense As System.Windows.Forms.TextBox
-    Private txtContact As System.Windows.Forms.TextBox
+    Private btnCancel As System.Windows.Forms.Button
+    Private btnOK As System.Windows.Forms.Button
+    Private txtPassword As System.Windows.Forms.TextBox
+    Private txtConfirm As System.Windows.Forms.TextBox
     Private Timer1 As System.Windows.Forms.Timer
     Private ToolTip1 As System.Windows.Forms.ToolTip
-    Private FormEffect1 As System.Windows.Forms.Label
+    Private lblCapsLock As System.Windows.Forms.Label
     Private lblDonationeMail As System.Windows.Forms.Label
 
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Me.About2 = New System.Windows.Forms.Button()
-        Me.btnUpdate = New System.Windows.Forms.Button()
-        Me.txtLicense = New System.Windows.Forms.TextBox()
-        Me.txtContact = New System.Windows.Forms.TextBox()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.btnOK = New System.Windows.Forms.Button()
+        Me.txtPassword = New System.Windows.Forms.TextBox()
+        Me.txtConfirm = New System.Windows.Forms.TextBox()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.FormEffect1 = New System.Windows.Forms.Label()
+        Me.lblCapsLock = New System.Windows.Forms.Label()
         Me.lblDonationeMail = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
@@ -42,50 +42,50 @@ Partial Class PasswordForm
         Me.lblDonationeMail.TabIndex = 0
         Me.lblDonationeMail.Text = ""
         '
-        'txtLicense
+        'txtPassword
         '
-        Me.txtLicense.Location = New System.Drawing.Point(14, 36)
-        Me.txtLicense.Name = "txtLicense"
-        Me.txtLicense.Size = New System.Drawing.Size(266, 20)
-        Me.txtLicense.TabIndex = 1
+        Me.txtPassword.Location = New System.Drawing.Point(14, 36)
+        Me.txtPassword.Name = "txtPassword"
+        Me.txtPassword.Size = New System.Drawing.Size(266, 20)
+        Me.txtPassword.TabIndex = 1
         '
-        'txtContact
+        'txtConfirm
         '
-        Me.txtContact.Location = New System.Drawing.Point(14, 64)
-        Me.txtContact.Name = "txtContact"
-        Me.txtContact.Size = New System.Drawing.Size(266, 20)
-        Me.txtContact.TabIndex = 2
+        Me.txtConfirm.Location = New System.Drawing.Point(14, 64)
+        Me.txtConfirm.Name = "txtConfirm"
+        Me.txtConfirm.Size = New System.Drawing.Size(266, 20)
+        Me.txtConfirm.TabIndex = 2
         '
-        'FormEffect1
+        'lblCapsLock
         '
-        Me.FormEffect1.AutoSize = True
-        Me.FormEffect1.BackColor = System.Drawing.Color.Transparent
-        Me.FormEffect1.ForeColor = System.Drawing.Color.Red
-        Me.FormEffect1.Location = New System.Drawing.Point(14, 92)
-        Me.FormEffect1.Name = "FormEffect1"
-        Me.FormEffect1.TabIndex = 3
-        Me.FormEffect1.Text = ""
-        Me.FormEffect1.Visible = False
+        Me.lblCapsLock.AutoSize = True
+        Me.lblCapsLock.BackColor = System.Drawing.Color.Transparent
+        Me.lblCapsLock.ForeColor = System.Drawing.Color.Red
+        Me.lblCapsLock.Location = New System.Drawing.Point(14, 92)
+        Me.lblCapsLock.Name = "lblCapsLock"
+        Me.lblCapsLock.TabIndex = 3
+        Me.lblCapsLock.Text = ""
+        Me.lblCapsLock.Visible = False
         '
-        'btnUpdate
+        'btnOK
         '
-        Me.btnUpdate.Location = New System.Drawing.Point(124, 116)
-        Me.btnUpdate.Name = "btnUpdate"
-        Me.btnUpdate.Size = New System.Drawing.Size(75, 23)
-        Me.btnUpdate.TabIndex = 4
-        Me.btnUpdate.Text = ""
-        Me.btnUpdate.UseVisualStyleBackColor = True
-        AddHandler Me.btnUpdate.Click, AddressOf Me.btnUpdate_Click
+        Me.btnOK.Location = New System.Drawing.Point(124, 116)
+        Me.btnOK.Name = "btnOK"
+        Me.btnOK.Size = New System.Drawing.Size(75, 23)
+        Me.btnOK.TabIndex = 4
+        Me.btnOK.Text = ""
+        Me.btnOK.UseVisualStyleBackColor = True
+        AddHandler Me.btnOK.Click, AddressOf Me.btnUpdate_Click
         '
-        'About2
+        'btnCancel
         '
-        Me.About2.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.About2.Location = New System.Drawing.Point(205, 116)
-        Me.About2.Name = "About2"
-        Me.About2.Size = New System.Drawing.Size(75, 23)
-        Me.About2.TabIndex = 5
-        Me.About2.Text = ""
-        Me.About2.UseVisualStyleBackColor = True
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.Location = New System.Drawing.Point(205, 116)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(75, 23)
+        Me.btnCancel.TabIndex = 5
+        Me.btnCancel.Text = ""
+        Me.btnCancel.UseVisualStyleBackColor = True
         '
         'Timer1
         '
@@ -95,16 +95,16 @@ Partial Class PasswordForm
         '
         'PasswordForm
         '
-        Me.AcceptButton = Me.btnUpdate
+        Me.AcceptButton = Me.btnOK
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.CancelButton = Me.About2
+        Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(294, 151)
-        Me.Controls.Add(Me.About2)
-        Me.Controls.Add(Me.btnUpdate)
-        Me.Controls.Add(Me.FormEffect1)
-        Me.Controls.Add(Me.txtContact)
-        Me.Controls.Add(Me.txtLicense)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnOK)
+        Me.Controls.Add(Me.lblCapsLock)
+        Me.Controls.Add(Me.txtConfirm)
+        Me.Controls.Add(Me.txtPassword)
         Me.Controls.Add(Me.lblDonationeMail)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

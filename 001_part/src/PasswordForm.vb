@@ -9,24 +9,24 @@ Public NotInheritable Class PasswordForm
         InitializeComponent()
         ' The gradient fills the form's whole background image.
         AppState.ApplyGradientBackground(Me, Color.White, Color.LightSteelBlue)
-        AppState.StylePasswordBox(txtLicense)
-        AppState.StylePasswordBox(txtContact)
+        AppState.StylePasswordBox(txtPassword)
+        AppState.StylePasswordBox(txtConfirm)
     End Sub
 
     ''' <summary>
     ''' An empty password, or one that the confirmation does not repeat, keeps the dialog open.
     ''' </summary>
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If txtLicense.Text = String.Empty OrElse txtLicense.Text <> txtContact.Text Then
-            txtLicense.Focus()
+        If txtPassword.Text = String.Empty OrElse txtPassword.Text <> txtConfirm.Text Then
+            txtPassword.Focus()
             Exit Sub
         End If
-        AppState.Password = txtLicense.Text
+        AppState.Password = txtPassword.Text
         Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        FormEffect1.Visible = AppState.IsCapsLockOn()
+        lblCapsLock.Visible = AppState.IsCapsLockOn()
     End Sub
 
 End Class

@@ -49,9 +49,9 @@ Public Class MainFormTests
             Sub()
                 For Each open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                     If TypeOf open Is PasswordForm Then
-                        open.Controls("txtLicense").Text = password
-                        open.Controls("txtContact").Text = password
-                        CType(open.Controls("btnUpdate"), Button).PerformClick()
+                        open.Controls("txtPassword").Text = password
+                        open.Controls("txtConfirm").Text = password
+                        CType(open.Controls("btnOK"), Button).PerformClick()
                     ElseIf open.Modal Then
                         open.Close()
                     End If
@@ -121,14 +121,14 @@ Public Class MainFormTests
     Public Sub PasswordFormRefusesAnEmptyOrUnconfirmedPassword()
         Using dialog As New PasswordForm()
             dialog.Show()
-            Dim ok As Button = CType(dialog.Controls("btnUpdate"), Button)
+            Dim ok As Button = CType(dialog.Controls("btnOK"), Button)
             ok.PerformClick()
             Assert.Equal(DialogResult.None, dialog.DialogResult)
-            dialog.Controls("txtLicense").Text = "secret"
-            dialog.Controls("txtContact").Text = "secrets"
+            dialog.Controls("txtPassword").Text = "secret"
+            dialog.Controls("txtConfirm").Text = "secrets"
             ok.PerformClick()
             Assert.Equal(DialogResult.None, dialog.DialogResult)
-            dialog.Controls("txtContact").Text = "secret"
+            dialog.Controls("txtConfirm").Text = "secret"
             ok.PerformClick()
             Assert.Equal(DialogResult.OK, dialog.DialogResult)
             Assert.Equal("secret", AppState.Password)
