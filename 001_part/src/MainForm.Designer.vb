@@ -153,7 +153,7 @@ Partial Class MainForm
         Me.Name = "MainForm"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = ""
-        AddHandler Me.Load, AddressOf Me.Form1_Load
+        AddHandler Me.Load, AddressOf Me.MainForm_Load
         AddHandler Me.FormClosed, AddressOf Me.MainForm_FormClosed
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -212,7 +212,7 @@ Public NotInheritable Class MainForm
     ''' <summary>
     ''' The file association is registered on every load, before the list is filled.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         ' The content type is kept as the icon, and the default icon is "executable,index".
         Dim Pro As New FileSecurity.Properties.FileTypeRegistrar()

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Form1_Load sets every association value on it before calling Register.
+''' MainForm_Load sets every association value on it before calling Register.
 ''' </summary>
 Public NotInheritable Class StateHolder
 
