@@ -6,7 +6,7 @@ Imports System.IO
 Public NotInheritable Class MainForm
 
     Dim stFile As String()
-    Dim MyFileUD As Crypto.CryptoState
+    Dim MyFileCrypto As Crypto.CryptoState
     Dim MyFileFinder As AppState.FileScanner
     Dim LvItem As ListViewItem
 
@@ -17,7 +17,7 @@ Public NotInheritable Class MainForm
 
     Private Sub InitializeFields()
         AppState.BasePath = ""
-        MyFileUD = New Crypto.CryptoState()
+        MyFileCrypto = New Crypto.CryptoState()
         stFile = New String(1) {}
         MyFileFinder = New AppState.FileScanner()
         ' Images 0 and 1 mark a file done or failed; the file icons follow them.
@@ -106,8 +106,8 @@ Public NotInheritable Class MainForm
                             Application.DoEvents()
                             ' Only files that CanEncrypt rejects are decrypted, and the others are
                             ' left as they are but get the same icon index as a success.
-                            If Not MyFileUD.CanEncrypt(LvItem.Text) Then
-                                If MyFileUD.DecryptFile(LvItem.Text, AppState.Password, Me.ProgressBar1) Then
+                            If Not MyFileCrypto.CanEncrypt(LvItem.Text) Then
+                                If MyFileCrypto.DecryptFile(LvItem.Text, AppState.Password, Me.ProgressBar1) Then
                                     LvItem.SubItems.Item(1).Text = ""
                                     LvItem.ImageIndex = 0
                                 Else
@@ -169,11 +169,11 @@ Public NotInheritable Class MainForm
                             LvItem.Selected = True
                             LvItem.EnsureVisible()
                             Application.DoEvents()
-                            If MyFileUD.CanEncrypt(LvItem.Text) Then
+                            If MyFileCrypto.CanEncrypt(LvItem.Text) Then
                                 ' A failed encrypt stops the remaining files, and Finally still
                                 ' disposes the enumerator. The buttons are re-enabled here since
                                 ' EndEnableButton is not reached.
-                                If Not MyFileUD.EncryptFile(LvItem.Text, AppState.Password, Me.ProgressBar1) Then
+                                If Not MyFileCrypto.EncryptFile(LvItem.Text, AppState.Password, Me.ProgressBar1) Then
                                     LvItem.SubItems.Item(1).Text = ""
                                     MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
