@@ -68,8 +68,7 @@ Public NotInheritable Class MainForm
 
         ' If the number of files choosing = 0 then Alert the user & EXIT
         If ListView1.Items.Count = 0 Then
-            Dim Res1 As System.Windows.Forms.DialogResult
-            Res1 = MessageBox.Show(Me, "", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(Me, "", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         Else
             'Password insertion process
@@ -142,8 +141,7 @@ Public NotInheritable Class MainForm
 
         ' If the number of files choosing = 0 then Alert the user & EXIT
         If ListView1.Items.Count = 0 Then
-            Dim Res1 As System.Windows.Forms.DialogResult
-            Res1 = MessageBox.Show(Me, "", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(Me, "", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         Else
             'Password insertion process
