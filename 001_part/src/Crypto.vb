@@ -7,12 +7,12 @@ Friend Module Crypto
     ''' The extension of encrypted files and the ProgId of their association. The literals that
     ''' named them are blanked, so the program's own assembly name stands in for both.
     ''' </summary>
-    Public ReadOnly EncryptedExtension As String = GetType(CryptoState).Assembly.GetName().Name
+    Public ReadOnly EncryptedExtension As String = GetType(FileCipher).Assembly.GetName().Name
 
     ''' <summary>
     ''' MainForm creates one instance and reuses it for every file in both runs.
     ''' </summary>
-    Public NotInheritable Class CryptoState
+    Public NotInheritable Class FileCipher
 
         Private _cryptoStream As CryptoStream
         Private _attributes As FileAttribute

@@ -6,7 +6,7 @@ Imports System.IO
 Public NotInheritable Class MainForm
 
     Dim stFile As String()
-    Dim MyFileCrypto As Crypto.CryptoState
+    Dim MyFileCipher As Crypto.FileCipher
     Dim MyFileFinder As AppState.FileScanner
     Dim LvItem As ListViewItem
 
@@ -17,7 +17,7 @@ Public NotInheritable Class MainForm
 
     Private Sub InitializeFields()
         AppState.BasePath = ""
-        MyFileCrypto = New Crypto.CryptoState()
+        MyFileCipher = New Crypto.FileCipher()
         stFile = New String(1) {}
         MyFileFinder = New AppState.FileScanner()
         ' Images 0 and 1 mark a file done or failed; the file icons follow them.
@@ -105,8 +105,8 @@ Public NotInheritable Class MainForm
                             Application.DoEvents()
                             ' Only files that CanEncrypt rejects are decrypted, and the others are
                             ' left as they are but get the same icon index as a success.
-                            If Not MyFileCrypto.CanEncrypt(LvItem.Text) Then
-                                If MyFileCrypto.DecryptFile(LvItem.Text, AppState.Password, Me.ProgressBar1) Then
+                            If Not MyFileCipher.CanEncrypt(LvItem.Text) Then
+                                If MyFileCipher.DecryptFile(LvItem.Text, AppState.Password, Me.ProgressBar1) Then
                                     LvItem.SubItems.Item(1).Text = ""
                                     LvItem.ImageIndex = 0
                                 Else
@@ -167,11 +167,11 @@ Public NotInheritable Class MainForm
                             LvItem.Selected = True
                             LvItem.EnsureVisible()
                             Application.DoEvents()
-                            If MyFileCrypto.CanEncrypt(LvItem.Text) Then
+                            If MyFileCipher.CanEncrypt(LvItem.Text) Then
                                 ' A failed encrypt stops the remaining files, and Finally still
                                 ' disposes the enumerator. The buttons are re-enabled here since
                                 ' EndEnableButton is not reached.
-                                If Not MyFileCrypto.EncryptFile(LvItem.Text, AppState.Password, Me.ProgressBar1) Then
+                                If Not MyFileCipher.EncryptFile(LvItem.Text, AppState.Password, Me.ProgressBar1) Then
                                     LvItem.SubItems.Item(1).Text = ""
                                     MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
