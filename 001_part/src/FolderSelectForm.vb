@@ -1,5 +1,3 @@
-Imports System.Security.Cryptography
-
 ''' <summary>
 ''' BtnAnnulla_Click shows a new one of these before disposing MainForm.
 ''' </summary>
