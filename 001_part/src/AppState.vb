@@ -13,7 +13,7 @@ Friend Module AppState
         Dim keyState(255) As Byte
         ' The API fills all 256 bytes through the first element, and its return value is not
         ' checked.
-        Dim result As Integer = GetKeyboardState(keyState(0))
+        GetKeyboardState(keyState(0))
         ' Index 20 is the Caps Lock virtual key; its low bit is the toggle state.
         Return (keyState(20) And 1) <> 0
     End Function
