@@ -212,14 +212,13 @@ Public NotInheritable Class MainForm
     ''' </summary>
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        ' The content type is kept as the icon, and the default icon is "executable,index".
         Dim Pro As New FileSecurity.Properties.FileTypeRegistrar()
         Pro.SetExtension(Crypto.EncryptedExtension)
         Pro.SetProgId(Crypto.EncryptedExtension)
         Pro.SetDescription("")
-        Pro.SetIcon("")
-        Pro.SetFriendlyName(Application.ExecutablePath)
-        Pro.SetVersion(0S)
+        Pro.SetContentType("")
+        Pro.SetIconPath(Application.ExecutablePath)
+        Pro.SetIconIndex(0S)
         Pro.AddVerb("", Application.ExecutablePath)
         Pro.Register()
         ' Showing the form first, then calling DoEvents, paints the window before the possibly

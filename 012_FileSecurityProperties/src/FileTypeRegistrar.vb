@@ -40,18 +40,18 @@ Public NotInheritable Class FileTypeRegistrar 'Shell Utility
         Try
             Dim key As RegistryKey = Registry.ClassesRoot.CreateSubKey(GetExtension())
             key.SetValue(String.Empty, GetProgId())
-            If GetIcon() IsNot Nothing AndAlso GetIcon() <> String.Empty Then
-                key.SetValue(ResourceStrings.GetString(998327160), GetIcon())
+            If GetContentType() IsNot Nothing AndAlso GetContentType() <> String.Empty Then
+                key.SetValue(ResourceStrings.GetString(998327160), GetContentType())
             End If
             key.Close()
             key = Registry.ClassesRoot.CreateSubKey(GetProgId())
             key.SetValue(String.Empty, GetDescription())
             key.Close()
             ' A null icon path compares equal to String.Empty and skips this key.
-            If GetFriendlyName() <> String.Empty Then
+            If GetIconPath() <> String.Empty Then
                 key = Registry.ClassesRoot.CreateSubKey(GetProgId() + ResourceStrings.GetString(998327115))
                 ' The icon index is appended as decimal text, so index 2 adds "2".
-                key.SetValue(String.Empty, GetFriendlyName() + ResourceStrings.GetString(998327134) + GetVersion().ToString())
+                key.SetValue(String.Empty, GetIconPath() + ResourceStrings.GetString(998327134) + GetIconIndex().ToString())
                 key.Close()
             End If
             Dim index As Integer
@@ -74,10 +74,10 @@ Public NotInheritable Class FileTypeRegistrar 'Shell Utility
         Catch ex As Exception
         End Try
     End Sub 'Unregister
-    Public Function GetIcon() As String
+    Public Function GetContentType() As String
         Return registration.ContentType
     End Function
-    Public Sub SetIcon(ByVal value As String)
+    Public Sub SetContentType(ByVal value As String)
         registration.ContentType = value
     End Sub
     Public Function GetExtension() As String
@@ -97,16 +97,16 @@ Public NotInheritable Class FileTypeRegistrar 'Shell Utility
     Public Sub SetDescription(ByVal value As String)
         registration.Description = value
     End Sub
-    Public Function GetVersion() As Short
+    Public Function GetIconIndex() As Short
         Return registration.IconIndex
     End Function
-    Public Sub SetVersion(ByVal value As Short)
+    Public Sub SetIconIndex(ByVal value As Short)
         registration.IconIndex = value
     End Sub
-    Public Function GetFriendlyName() As String
+    Public Function GetIconPath() As String
         Return registration.IconPath
     End Function
-    Public Sub SetFriendlyName(ByVal value As String)
+    Public Sub SetIconPath(ByVal value As String)
         registration.IconPath = value
     End Sub
     Public Function GetProgId() As String
