@@ -43,7 +43,7 @@ public sealed class IniFile
     /// <summary>
     /// A null key returns every key name in the section, null-separated.
     /// </summary>
-    public static string ReadIniEntry(string uFILE, string uSec)
+    public static string ReadIniKeys(string uFILE, string uSec)
     {
         var returnValue = ReadIniValue(uFILE, uSec, null, string.Empty);
 

@@ -93,7 +93,7 @@ public sealed partial class ProgressDialog : IDisposable
 	}
 
 	// Very Simple useage of the progress dialog
-	public void StartWithFlags(int hwndParent)
+	public void StartWithParent(int hwndParent)
 	{
 		StartWithLines(hwndParent, GetTitle(), GetLine1());
 	}

@@ -112,7 +112,7 @@ Public NotInheritable Class UninstallerForm
         ' redrawn item by item.
         _itemList.BeginUpdate()
         Dim frmWait As New ProgressDialog
-        frmWait.StartWithFlags(0)
+        frmWait.StartWithParent(0)
         Application.DoEvents()
         _itemList.Items.Clear()
         ' Index 0 of both image lists is the default image added in InitializeObjects, and it is
@@ -477,7 +477,7 @@ Public NotInheritable Class UninstallerForm
             ' The backup copy is taken before any value is rewritten, and overwrite True replaces
             ' any earlier backup at that path.
             File.Copy(WinPath + ResourceStrings.LookupString(-46776845), Application.StartupPath + ResourceStrings.LookupString(-46776956), True)
-            Dim KeyNames As String = IniFile.ReadIniEntry(WinPath + ResourceStrings.LookupString(-46776845), ResourceStrings.LookupString(-46776916))
+            Dim KeyNames As String = IniFile.ReadIniKeys(WinPath + ResourceStrings.LookupString(-46776845), ResourceStrings.LookupString(-46776916))
             ' A one-element Char array holds ChrW(0), so the key names are split on NUL.
             Dim separatorApplication(0) As Char
             For Each FileName As String In KeyNames.Split(separatorApplication)

@@ -50,10 +50,10 @@ public sealed class LibraryTests : IDisposable
 		IniFile.WriteIniEntry(file, "Two", "C", "3");
 
 		Assert.Equal("One\0Two\0", IniFile.ReadIniSections(file));
-		Assert.Equal("A\0B\0", IniFile.ReadIniEntry(file, "One"));
+		Assert.Equal("A\0B\0", IniFile.ReadIniKeys(file, "One"));
 
 		IniFile.DeleteIniKey(file, "One", "A");
-		Assert.Equal("B\0", IniFile.ReadIniEntry(file, "One"));
+		Assert.Equal("B\0", IniFile.ReadIniKeys(file, "One"));
 
 		IniFile.DeleteIniSection(file, "One");
 		Assert.Equal("Two\0", IniFile.ReadIniSections(file));
